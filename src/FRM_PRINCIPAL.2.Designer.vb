@@ -1,0 +1,54 @@
+Partial Class FRM_PRINCIPAL
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents PNL_DTO As System.Windows.Forms.Panel
+    Friend WithEvents CMD_AD As System.Windows.Forms.Button
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TXT_AD As System.Windows.Forms.TextBox
+    Friend WithEvents CMD_LIMPIAR As System.Windows.Forms.Button
+    Friend WithEvents CMB_CLIENTE_NUEVO As System.Windows.Forms.Button
+    Friend WithEvents CMD_CLIENTE As System.Windows.Forms.Button
+    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents LW_FAMILIAS As System.Windows.Forms.ListView
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TXT_DTO As System.Windows.Forms.TextBox
+    Friend WithEvents TXT_SUMA As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TXT_TOTAL As System.Windows.Forms.TextBox
+    Friend WithEvents TXT_IVA As System.Windows.Forms.TextBox
+    Friend WithEvents TXT_BASE_IMP As System.Windows.Forms.TextBox
+    Friend WithEvents BTN_ACCESO_14 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_4 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_13 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_12 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_11 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_3 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_2 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_1 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_20 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_19 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_18 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_17 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_16 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_15 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_10 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_9 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_8 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_7 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_6 As System.Windows.Forms.Button
+    Friend WithEvents BTN_ACCESO_5 As System.Windows.Forms.Button
+    Friend WithEvents CMD_FACTURAR As System.Windows.Forms.Button
+    Friend WithEvents CMD_PRESUPUESTO As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TST_BOTONERA As System.Windows.Forms.ToolStrip
+    Friend WithEvents CMD_SALIR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CMD_CONTROL_REMOTO As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,325 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FRM_REFERENCIAS
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FRM_REFERENCIAS))
+        Me.GRID_REFERENCIAS = New System.Windows.Forms.DataGridView()
+        Me.TXT_BUSCAR = New System.Windows.Forms.TextBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.TextBox2 = New System.Windows.Forms.TextBox()
+        Me.CMB_GRUPO = New System.Windows.Forms.ComboBox()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.TST_BOTONERA = New System.Windows.Forms.ToolStrip()
+        Me.CMD_SALIR = New System.Windows.Forms.ToolStripButton()
+        Me.CMD_VIDEO = New System.Windows.Forms.ToolStripButton()
+        Me.CMD_ELIMINAR = New System.Windows.Forms.ToolStripButton()
+        Me.CMD_CONSUMO = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.CambiarStockToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RealizarInventarioToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImprimirEtiquetasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.CambiarIVAToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IncrementoDePreciosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ImportarListadoDeReferenciasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExportarStockToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportarStockToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CMD_NUEVO = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripLabel4 = New System.Windows.Forms.ToolStripLabel()
+        CType(Me.GRID_REFERENCIAS, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TST_BOTONERA.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GRID_REFERENCIAS
+        '
+        Me.GRID_REFERENCIAS.AllowUserToAddRows = False
+        Me.GRID_REFERENCIAS.AllowUserToDeleteRows = False
+        Me.GRID_REFERENCIAS.AllowUserToResizeColumns = False
+        Me.GRID_REFERENCIAS.AllowUserToResizeRows = False
+        Me.GRID_REFERENCIAS.BackgroundColor = System.Drawing.Color.Ivory
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Tahoma", 10.0!)
+        DataGridViewCellStyle1.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.GRID_REFERENCIAS.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.GRID_REFERENCIAS.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Tahoma", 10.0!)
+        DataGridViewCellStyle2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.GRID_REFERENCIAS.DefaultCellStyle = DataGridViewCellStyle2
+        Me.GRID_REFERENCIAS.Location = New System.Drawing.Point(12, 162)
+        Me.GRID_REFERENCIAS.Name = "GRID_REFERENCIAS"
+        Me.GRID_REFERENCIAS.ReadOnly = True
+        Me.GRID_REFERENCIAS.RowHeadersVisible = False
+        Me.GRID_REFERENCIAS.Size = New System.Drawing.Size(905, 477)
+        Me.GRID_REFERENCIAS.TabIndex = 14
+        '
+        'TXT_BUSCAR
+        '
+        Me.TXT_BUSCAR.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.TXT_BUSCAR.Font = New System.Drawing.Font("Tahoma", 10.0!)
+        Me.TXT_BUSCAR.Location = New System.Drawing.Point(135, 132)
+        Me.TXT_BUSCAR.Name = "TXT_BUSCAR"
+        Me.TXT_BUSCAR.Size = New System.Drawing.Size(494, 24)
+        Me.TXT_BUSCAR.TabIndex = 15
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.FromArgb(CType(CType(158, Byte), Integer), CType(CType(196, Byte), Integer), CType(CType(243, Byte), Integer))
+        Me.Label2.Font = New System.Drawing.Font("Tahoma", 10.0!)
+        Me.Label2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label2.Location = New System.Drawing.Point(12, 136)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(117, 17)
+        Me.Label2.TabIndex = 17
+        Me.Label2.Text = "Buscar referencia:"
+        '
+        'TextBox2
+        '
+        Me.TextBox2.BackColor = System.Drawing.Color.FromArgb(CType(CType(158, Byte), Integer), CType(CType(196, Byte), Integer), CType(CType(243, Byte), Integer))
+        Me.TextBox2.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.TextBox2.Font = New System.Drawing.Font("Tahoma", 11.0!)
+        Me.TextBox2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.TextBox2.Location = New System.Drawing.Point(15, 53)
+        Me.TextBox2.Multiline = True
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(902, 76)
+        Me.TextBox2.TabIndex = 18
+        Me.TextBox2.TabStop = False
+        Me.TextBox2.Text = resources.GetString("TextBox2.Text")
+        '
+        'CMB_GRUPO
+        '
+        Me.CMB_GRUPO.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.CMB_GRUPO.Font = New System.Drawing.Font("Tahoma", 10.0!)
+        Me.CMB_GRUPO.Location = New System.Drawing.Point(692, 132)
+        Me.CMB_GRUPO.MaxDropDownItems = 20
+        Me.CMB_GRUPO.MaxLength = 50
+        Me.CMB_GRUPO.Name = "CMB_GRUPO"
+        Me.CMB_GRUPO.Size = New System.Drawing.Size(225, 24)
+        Me.CMB_GRUPO.TabIndex = 805
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.BackColor = System.Drawing.Color.FromArgb(CType(CType(158, Byte), Integer), CType(CType(196, Byte), Integer), CType(CType(243, Byte), Integer))
+        Me.Label9.Font = New System.Drawing.Font("Tahoma", 10.0!)
+        Me.Label9.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Label9.Location = New System.Drawing.Point(635, 136)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(51, 17)
+        Me.Label9.TabIndex = 806
+        Me.Label9.Text = "Grupo:"
+        '
+        'TST_BOTONERA
+        '
+        Me.TST_BOTONERA.BackgroundImage = My.Resources.Iconos.button
+        Me.TST_BOTONERA.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.TST_BOTONERA.CanOverflow = False
+        Me.TST_BOTONERA.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.TST_BOTONERA.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.TST_BOTONERA.ImageScalingSize = New System.Drawing.Size(36, 36)
+        Me.TST_BOTONERA.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CMD_SALIR, Me.CMD_VIDEO, Me.CMD_ELIMINAR, Me.CMD_CONSUMO, Me.CMD_NUEVO, Me.ToolStripLabel4})
+        Me.TST_BOTONERA.Location = New System.Drawing.Point(0, 0)
+        Me.TST_BOTONERA.MaximumSize = New System.Drawing.Size(1024, 46)
+        Me.TST_BOTONERA.Name = "TST_BOTONERA"
+        Me.TST_BOTONERA.Size = New System.Drawing.Size(929, 43)
+        Me.TST_BOTONERA.TabIndex = 13
+        '
+        'CMD_SALIR
+        '
+        Me.CMD_SALIR.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.CMD_SALIR.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.CMD_SALIR.Image = My.Resources.Iconos._37_Salir
+        Me.CMD_SALIR.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CMD_SALIR.Name = "CMD_SALIR"
+        Me.CMD_SALIR.Size = New System.Drawing.Size(80, 40)
+        Me.CMD_SALIR.Text = "Salir"
+        '
+        'CMD_VIDEO
+        '
+        Me.CMD_VIDEO.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.CMD_VIDEO.BackColor = System.Drawing.Color.Red
+        Me.CMD_VIDEO.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.CMD_VIDEO.ForeColor = System.Drawing.Color.White
+        Me.CMD_VIDEO.Image = My.Resources.Iconos.camara
+        Me.CMD_VIDEO.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CMD_VIDEO.Name = "CMD_VIDEO"
+        Me.CMD_VIDEO.Size = New System.Drawing.Size(161, 40)
+        Me.CMD_VIDEO.Text = "Ayuda en Video"
+        '
+        'CMD_ELIMINAR
+        '
+        Me.CMD_ELIMINAR.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.CMD_ELIMINAR.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.CMD_ELIMINAR.Image = My.Resources.Iconos._12_Eliminar
+        Me.CMD_ELIMINAR.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CMD_ELIMINAR.Name = "CMD_ELIMINAR"
+        Me.CMD_ELIMINAR.Size = New System.Drawing.Size(107, 40)
+        Me.CMD_ELIMINAR.Text = "Eliminar"
+        '
+        'CMD_CONSUMO
+        '
+        Me.CMD_CONSUMO.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.CMD_CONSUMO.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CambiarStockToolStripMenuItem, Me.RealizarInventarioToolStripMenuItem, Me.ImprimirEtiquetasToolStripMenuItem, Me.ToolStripMenuItem1, Me.CambiarIVAToolStripMenuItem, Me.IncrementoDePreciosToolStripMenuItem, Me.ToolStripMenuItem2, Me.ImportarListadoDeReferenciasToolStripMenuItem, Me.ExportarStockToolStripMenuItem, Me.ImportarStockToolStripMenuItem})
+        Me.CMD_CONSUMO.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.CMD_CONSUMO.Image = My.Resources.Iconos.icono_actualizar
+        Me.CMD_CONSUMO.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CMD_CONSUMO.Name = "CMD_CONSUMO"
+        Me.CMD_CONSUMO.Size = New System.Drawing.Size(152, 40)
+        Me.CMD_CONSUMO.Text = "Herramientas"
+        '
+        'CambiarStockToolStripMenuItem
+        '
+        Me.CambiarStockToolStripMenuItem.Name = "CambiarStockToolStripMenuItem"
+        Me.CambiarStockToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.CambiarStockToolStripMenuItem.Text = "Cambiar Stock (consumo propio)"
+        '
+        'RealizarInventarioToolStripMenuItem
+        '
+        Me.RealizarInventarioToolStripMenuItem.Name = "RealizarInventarioToolStripMenuItem"
+        Me.RealizarInventarioToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.RealizarInventarioToolStripMenuItem.Text = "Realizar Inventario"
+        '
+        'ImprimirEtiquetasToolStripMenuItem
+        '
+        Me.ImprimirEtiquetasToolStripMenuItem.Name = "ImprimirEtiquetasToolStripMenuItem"
+        Me.ImprimirEtiquetasToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.ImprimirEtiquetasToolStripMenuItem.Text = "Imprimir etiquetas"
+        '
+        'ToolStripMenuItem1
+        '
+        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(309, 6)
+        '
+        'CambiarIVAToolStripMenuItem
+        '
+        Me.CambiarIVAToolStripMenuItem.Name = "CambiarIVAToolStripMenuItem"
+        Me.CambiarIVAToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.CambiarIVAToolStripMenuItem.Text = "Cambiar IVA"
+        '
+        'IncrementoDePreciosToolStripMenuItem
+        '
+        Me.IncrementoDePreciosToolStripMenuItem.Name = "IncrementoDePreciosToolStripMenuItem"
+        Me.IncrementoDePreciosToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.IncrementoDePreciosToolStripMenuItem.Text = "Incremento de precios"
+        '
+        'ToolStripMenuItem2
+        '
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(309, 6)
+        '
+        'ImportarListadoDeReferenciasToolStripMenuItem
+        '
+        Me.ImportarListadoDeReferenciasToolStripMenuItem.Name = "ImportarListadoDeReferenciasToolStripMenuItem"
+        Me.ImportarListadoDeReferenciasToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.ImportarListadoDeReferenciasToolStripMenuItem.Text = "Importar Listado de Referencias"
+        '
+        'ExportarStockToolStripMenuItem
+        '
+        Me.ExportarStockToolStripMenuItem.Name = "ExportarStockToolStripMenuItem"
+        Me.ExportarStockToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.ExportarStockToolStripMenuItem.Text = "Exportar Stock"
+        '
+        'ImportarStockToolStripMenuItem
+        '
+        Me.ImportarStockToolStripMenuItem.Name = "ImportarStockToolStripMenuItem"
+        Me.ImportarStockToolStripMenuItem.Size = New System.Drawing.Size(312, 24)
+        Me.ImportarStockToolStripMenuItem.Text = "Importar Stock"
+        '
+        'CMD_NUEVO
+        '
+        Me.CMD_NUEVO.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.CMD_NUEVO.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.CMD_NUEVO.Image = My.Resources.Iconos._20_Nuevo
+        Me.CMD_NUEVO.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CMD_NUEVO.Name = "CMD_NUEVO"
+        Me.CMD_NUEVO.Size = New System.Drawing.Size(167, 40)
+        Me.CMD_NUEVO.Text = "Nueva referencia"
+        '
+        'ToolStripLabel4
+        '
+        Me.ToolStripLabel4.Font = New System.Drawing.Font("Tahoma", 12.0!)
+        Me.ToolStripLabel4.Name = "ToolStripLabel4"
+        Me.ToolStripLabel4.Size = New System.Drawing.Size(214, 40)
+        Me.ToolStripLabel4.Text = "Utilice las opciones del menu"
+        '
+        'FRM_REFERENCIAS
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(158, Byte), Integer), CType(CType(196, Byte), Integer), CType(CType(243, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(929, 651)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.CMB_GRUPO)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.TextBox2)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.TXT_BUSCAR)
+        Me.Controls.Add(Me.GRID_REFERENCIAS)
+        Me.Controls.Add(Me.TST_BOTONERA)
+        Me.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.Name = "FRM_REFERENCIAS"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Precios"
+        CType(Me.GRID_REFERENCIAS, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TST_BOTONERA.ResumeLayout(False)
+        Me.TST_BOTONERA.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents TST_BOTONERA As System.Windows.Forms.ToolStrip
+    Friend WithEvents CMD_SALIR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CMD_NUEVO As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GRID_REFERENCIAS As System.Windows.Forms.DataGridView
+    Friend WithEvents TXT_BUSCAR As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents CMD_ELIMINAR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CMB_GRUPO As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents CMD_CONSUMO As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents RealizarInventarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImprimirEtiquetasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambiarIVAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IncrementoDePreciosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CambiarStockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ImportarListadoDeReferenciasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMD_VIDEO As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ExportarStockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportarStockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

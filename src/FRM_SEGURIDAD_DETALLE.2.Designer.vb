@@ -1,0 +1,55 @@
+Partial Class FRM_SEGURIDAD_DETALLE
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TST_BOTONERA As System.Windows.Forms.ToolStrip
+    Friend WithEvents CMD_SALIR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CMD_GUARDAR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TXT_PASSWORD As System.Windows.Forms.TextBox
+    Friend WithEvents TXT_CONFIRMAR As System.Windows.Forms.TextBox
+    Friend WithEvents CMD_ELIMINAR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TXT_USUARIO As System.Windows.Forms.TextBox
+    Friend WithEvents PNL_TABLAS_PRINCIPALES As System.Windows.Forms.Panel
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents CHK_AUXILIARES2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_AUXILIARES1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_STOCK2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_STOCK1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_REFERENCIAS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_REFERENCIAS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_PROVEEDORES2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_PROVEEDORES1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_CLIENTES2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_CLIENTES1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_DIETARIO2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_DIETARIO1 As System.Windows.Forms.CheckBox
+    Friend WithEvents PNL_CONFIGURACIONES As System.Windows.Forms.Panel
+    Friend WithEvents CHK_CONFIGIMPRESORA2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_CONFIGIMPRESORA1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_DATOSEMPRESA2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_DATOSEMPRESA1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents PNL_VENTAS As System.Windows.Forms.Panel
+    Friend WithEvents CHK_TOTALCAJA2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_TOTALCAJA1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_GASTOS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_GASTOS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_DEUDAS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_DEUDAS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_FACTURAS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_FACTURAS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_TICKETS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_TICKETS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CHK_PRESUPUESTOS2 As System.Windows.Forms.CheckBox
+End Class
