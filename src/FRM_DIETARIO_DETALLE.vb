@@ -167,18 +167,18 @@ Public Class FRM_DIETARIO_DETALLE
                 Dim dt_tabla As DataTable = .DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
                 Dim dt_reader As DataTableReader = dt_tabla.CreateDataReader
                 While dt_reader.Read
-                    Me.DTP_FECHA.Text = STR_FORMATO(dt_reader.Item("FECHA").ToString, eTipoDato.Fecha, 2)
+                    Me.DTP_FECHA.Text = STR_FORMATO(dt_reader.Item("FECHA").ToString, INT_FORMATOS.FECHA_CORTA, 2)
 
-                    Me.CMB_HORA.Text = STR_FORMATO(dt_reader.Item("HORA").ToString, eTipoDato.Hora, 2)
+                    Me.CMB_HORA.Text = STR_FORMATO(dt_reader.Item("HORA").ToString, INT_FORMATOS.HORA, 2)
 
-                    Me.CMB_TIEMPO.Text = STR_FORMATO(dt_reader.Item("TIEMPO").ToString.Trim, eTipoDato.Cadena, 2)
-                    Me.CMB_EMPLEADO.Text = STR_FORMATO(dt_reader.Item("EMPLEADO").ToString.Trim, eTipoDato.Cadena, 2)
+                    Me.CMB_TIEMPO.Text = STR_FORMATO(dt_reader.Item("TIEMPO").ToString.Trim, INT_FORMATOS.TEXTO, 2)
+                    Me.CMB_EMPLEADO.Text = STR_FORMATO(dt_reader.Item("EMPLEADO").ToString.Trim, INT_FORMATOS.TEXTO, 2)
 
                     Me.CMB_CLIENTE.SelectedValue = LNG_FILTRO(dt_reader.Item("CLIENTE").ToString)
 
                     Me.CMB_UBICACION.SelectedValue = LNG_FILTRO(dt_reader.Item("UBICACION").ToString)
 
-                    Me.TXT_DESCRIPCION.Text = STR_FORMATO(dt_reader.Item("DESCRIPCION").ToString.Trim, eTipoDato.Cadena, 2)
+                    Me.TXT_DESCRIPCION.Text = STR_FORMATO(dt_reader.Item("DESCRIPCION").ToString.Trim, INT_FORMATOS.TEXTO, 2)
                     Me.CHK_AVISO.Checked = CBool(dt_reader.Item("AVISO").ToString.Trim)
 
                     LID_TICKET = LNG_FILTRO(dt_reader.Item("ID_FACTURA").ToString)
@@ -247,12 +247,12 @@ Public Class FRM_DIETARIO_DETALLE
                         End If
                         STR_REFERENCIA = STR_SCALAR(STR_SQL, "", "")
                     End If
-                    GRID_LINEAS.Rows.Add(New Object() {STR_FORMATO(dt_reader.Item("ID").ToString, eTipoDato.Entero, 2), _
-                                                       STR_FORMATO(dt_reader.Item("ID_REFERENCIA").ToString, eTipoDato.Entero, 2), _
-                                                       STR_FORMATO(STR_REFERENCIA, eTipoDato.Cadena, 2), _
-                                                       STR_FORMATO(dt_reader.Item("DESCRIPCION").ToString, eTipoDato.Cadena, 2), _
-                                                       STR_FORMATO(dt_reader.Item("CANTIDAD").ToString, eTipoDato.Cadena, 2), _
-                                                       STR_FORMATO(STR_PVP, eTipoDato.Moneda, 2)})
+                    GRID_LINEAS.Rows.Add(New Object() {STR_FORMATO(dt_reader.Item("ID").ToString, INT_FORMATOS.ENTERO, 2), _
+                                                       STR_FORMATO(dt_reader.Item("ID_REFERENCIA").ToString, INT_FORMATOS.ENTERO, 2), _
+                                                       STR_FORMATO(STR_REFERENCIA, INT_FORMATOS.TEXTO, 2), _
+                                                       STR_FORMATO(dt_reader.Item("DESCRIPCION").ToString, INT_FORMATOS.TEXTO, 2), _
+                                                       STR_FORMATO(dt_reader.Item("CANTIDAD").ToString, INT_FORMATOS.TEXTO, 2), _
+                                                       STR_FORMATO(STR_PVP, INT_FORMATOS.MONEDA, 2)})
 
                 End While
                 dt_reader.Close()
@@ -303,21 +303,21 @@ Public Class FRM_DIETARIO_DETALLE
                 STR_SQL = "INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO)"
                 STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & ","
 
-                STR_SQL = STR_SQL & SQL_FORMATO(Me.DTP_FECHA.Text, eTipoDato.Fecha, 2) & ","
-                STR_SQL = STR_SQL & SQL_FORMATO(Me.CMB_HORA.Text, eTipoDato.Cadena, 2) & ","
-                STR_SQL = STR_SQL & SQL_FORMATO(Me.CMB_TIEMPO.Text, eTipoDato.Entero, 2) & ","
-                STR_SQL = STR_SQL & SQL_FORMATO(Me.TXT_DESCRIPCION.Text, eTipoDato.Cadena, 2) & ","
-                STR_SQL = STR_SQL & SQL_FORMATO(Me.CMB_EMPLEADO.Text, eTipoDato.Entero, 2) & ","
+                STR_SQL = STR_SQL & SQL_FORMATO(Me.DTP_FECHA.Text, INT_FORMATOS.FECHA_CORTA, 2) & ","
+                STR_SQL = STR_SQL & SQL_FORMATO(Me.CMB_HORA.Text, INT_FORMATOS.TEXTO, 2) & ","
+                STR_SQL = STR_SQL & SQL_FORMATO(Me.CMB_TIEMPO.Text, INT_FORMATOS.ENTERO, 2) & ","
+                STR_SQL = STR_SQL & SQL_FORMATO(Me.TXT_DESCRIPCION.Text, INT_FORMATOS.TEXTO, 2) & ","
+                STR_SQL = STR_SQL & SQL_FORMATO(Me.CMB_EMPLEADO.Text, INT_FORMATOS.ENTERO, 2) & ","
                 STR_SQL = STR_SQL & COMBO_FORMATO(Me.CMB_CLIENTE) & "," & LID_BONO & ","
                 STR_SQL = STR_SQL & COMBO_FORMATO(Me.CMB_UBICACION) & ","
                 STR_SQL = STR_SQL & BOOL_FORMATO(Me.CHK_AVISO.Checked) & ",0)"
             Case 1
                 STR_SQL = "UPDATE TBL_DIETARIO"
-                STR_SQL = STR_SQL & " SET FECHA = " & SQL_FORMATO(Me.DTP_FECHA.Text, eTipoDato.Fecha, 2)
-                STR_SQL = STR_SQL & " ,HORA = " & SQL_FORMATO(Me.CMB_HORA.Text, eTipoDato.Cadena, 2)
-                STR_SQL = STR_SQL & " ,TIEMPO = " & SQL_FORMATO(Me.CMB_TIEMPO.Text, eTipoDato.Entero, 2)
-                STR_SQL = STR_SQL & " ,DESCRIPCION = " & SQL_FORMATO(Me.TXT_DESCRIPCION.Text, eTipoDato.Cadena, 2)
-                STR_SQL = STR_SQL & " ,EMPLEADO = " & SQL_FORMATO(Me.CMB_EMPLEADO.Text, eTipoDato.Entero, 2)
+                STR_SQL = STR_SQL & " SET FECHA = " & SQL_FORMATO(Me.DTP_FECHA.Text, INT_FORMATOS.FECHA_CORTA, 2)
+                STR_SQL = STR_SQL & " ,HORA = " & SQL_FORMATO(Me.CMB_HORA.Text, INT_FORMATOS.TEXTO, 2)
+                STR_SQL = STR_SQL & " ,TIEMPO = " & SQL_FORMATO(Me.CMB_TIEMPO.Text, INT_FORMATOS.ENTERO, 2)
+                STR_SQL = STR_SQL & " ,DESCRIPCION = " & SQL_FORMATO(Me.TXT_DESCRIPCION.Text, INT_FORMATOS.TEXTO, 2)
+                STR_SQL = STR_SQL & " ,EMPLEADO = " & SQL_FORMATO(Me.CMB_EMPLEADO.Text, INT_FORMATOS.ENTERO, 2)
                 STR_SQL = STR_SQL & " ,CLIENTE = " & COMBO_FORMATO(Me.CMB_CLIENTE)
                 STR_SQL = STR_SQL & " ,ID_BONO = " & LID_BONO
                 STR_SQL = STR_SQL & " ,UBICACION = " & COMBO_FORMATO(Me.CMB_UBICACION)
@@ -344,10 +344,10 @@ Public Class FRM_DIETARIO_DETALLE
 
                     STR_SQL = " INSERT INTO TBL_DIETARIO_REF (ID_USUARIO, ID_DIETARIO, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, ELIMINADO)"
                     STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & "," & LID_LOCAL & ","
-                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, eTipoDato.Entero, 2) & ","
-                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, eTipoDato.Entero, 2) & ",0)"
+                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
+                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ",0)"
 
                     If SQL_QUERY(STR_SQL, "", "") = False Then
                         MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DEL DIETARIO ...", MsgBoxStyle.Exclamation)
@@ -362,19 +362,19 @@ Public Class FRM_DIETARIO_DETALLE
                     Dim LID_COD As Long = GRID_LINEAS.Rows(I).Cells(0).Value
                     If LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO_REF WHERE ID = " & LID_COD & " AND ID_DIETARIO = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "") > 0 Then
                         STR_SQL = " UPDATE TBL_DIETARIO_REF SET"
-                        STR_SQL = STR_SQL & " ID_REFERENCIA = " & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, eTipoDato.Entero, 2) & ","
-                        STR_SQL = STR_SQL & " COD_REFERENCIA = " & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-                        STR_SQL = STR_SQL & " DESCRIPCION = " & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-                        STR_SQL = STR_SQL & " CANTIDAD = " & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, eTipoDato.Entero, 2)
+                        STR_SQL = STR_SQL & " ID_REFERENCIA = " & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
+                        STR_SQL = STR_SQL & " COD_REFERENCIA = " & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                        STR_SQL = STR_SQL & " DESCRIPCION = " & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                        STR_SQL = STR_SQL & " CANTIDAD = " & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2)
                         STR_SQL = STR_SQL & " WHERE ID = " & LID_COD & " AND ID_USUARIO = " & LID_LOGIN
                     Else
                         LID_COD = OBTENER_ID("TBL_DIETARIO_REF", "ID")
                         STR_SQL = " INSERT INTO TBL_DIETARIO_REF (ID_USUARIO, ID_DIETARIO, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, ELIMINADO)"
                         STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & "," & LID_LOCAL & ","
-                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, eTipoDato.Entero, 2) & ","
-                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, eTipoDato.Entero, 2) & ",0)"
+                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
+                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ",0)"
                     End If
 
                     If SQL_QUERY(STR_SQL, "", "") = False Then
@@ -430,16 +430,16 @@ Public Class FRM_DIETARIO_DETALLE
             Return False
         End If
 
-        Dim STR_CONTROL_HORAS As String = DateAdd(DateInterval.Minute, CLng(CMB_TIEMPO.Text) - 15, CDate(STR_FORMATO(Me.CMB_HORA.Text, eTipoDato.Hora, 2))).ToString
+        Dim STR_CONTROL_HORAS As String = DateAdd(DateInterval.Minute, CLng(CMB_TIEMPO.Text) - 15, CDate(STR_FORMATO(Me.CMB_HORA.Text, INT_FORMATOS.HORA, 2))).ToString
 
         Dim LID_EMPLEADOS_NO_ASIGNADO As Long = LNG_SCALAR("SELECT ID FROM TBL_DIETARIO_UBICACIONES WHERE UBICACION = 'NO ASIGNADO' AND ID_USUARIO = " & LID_LOGIN, "", "")
 
         If CLng(CMB_TIEMPO.Text) > 15 Then
 
             STR_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS "
-            STR_SQL = STR_SQL & " WHERE FECHA = " & SQL_FORMATO(Me.DTP_FECHA.Text, eTipoDato.Fecha, 2)
-            STR_SQL = STR_SQL & " AND HORA BETWEEN " & SQL_FORMATO(Me.CMB_HORA.Text, eTipoDato.Hora, 2)
-            STR_SQL = STR_SQL & " AND " & SQL_FORMATO(STR_FORMATO(STR_CONTROL_HORAS, eTipoDato.Hora, 2), eTipoDato.Hora, 2)
+            STR_SQL = STR_SQL & " WHERE FECHA = " & SQL_FORMATO(Me.DTP_FECHA.Text, INT_FORMATOS.FECHA_CORTA, 2)
+            STR_SQL = STR_SQL & " AND HORA BETWEEN " & SQL_FORMATO(Me.CMB_HORA.Text, INT_FORMATOS.HORA, 2)
+            STR_SQL = STR_SQL & " AND " & SQL_FORMATO(STR_FORMATO(STR_CONTROL_HORAS, INT_FORMATOS.HORA, 2), INT_FORMATOS.HORA, 2)
             STR_SQL = STR_SQL & " AND (EMPLEADO = " & LNG_FILTRO(Me.CMB_EMPLEADO.Text)
             If COMBO_FORMATO(CMB_UBICACION) > 0.0 And COMBO_FORMATO(CMB_UBICACION) <> LID_EMPLEADOS_NO_ASIGNADO Then
                 STR_SQL = STR_SQL & " OR UBICACION = " & COMBO_FORMATO(CMB_UBICACION)
@@ -448,8 +448,8 @@ Public Class FRM_DIETARIO_DETALLE
 
         Else
 
-            STR_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(Me.DTP_FECHA.Text, eTipoDato.Fecha, 2)
-            STR_SQL = STR_SQL & " AND HORA = " & SQL_FORMATO(Me.CMB_HORA.Text, eTipoDato.Hora, 2)
+            STR_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(Me.DTP_FECHA.Text, INT_FORMATOS.FECHA_CORTA, 2)
+            STR_SQL = STR_SQL & " AND HORA = " & SQL_FORMATO(Me.CMB_HORA.Text, INT_FORMATOS.HORA, 2)
             STR_SQL = STR_SQL & " AND (EMPLEADO = " & LNG_FILTRO(Me.CMB_EMPLEADO.Text)
             If COMBO_FORMATO(CMB_UBICACION) > 0.0 And COMBO_FORMATO(CMB_UBICACION) <> LID_EMPLEADOS_NO_ASIGNADO Then
                 STR_SQL = STR_SQL & " OR UBICACION = " & COMBO_FORMATO(CMB_UBICACION)
@@ -552,7 +552,7 @@ Public Class FRM_DIETARIO_DETALLE
             Dim STR_CODIGO As String = GRID_LINEAS.Item("Referencia", Me.GRID_LINEAS.CurrentRow.Index).Value
             If STR_CODIGO Is Nothing Then Exit Sub
 
-            STR_SQL = "SELECT ID FROM TBL_REFERENCIAS WHERE ELIMINADO = 0 AND UPPER(CODIGO) = " & SQL_FORMATO(STR_CODIGO, eTipoDato.Cadena, 2).ToString.ToUpper
+            STR_SQL = "SELECT ID FROM TBL_REFERENCIAS WHERE ELIMINADO = 0 AND UPPER(CODIGO) = " & SQL_FORMATO(STR_CODIGO, INT_FORMATOS.TEXTO, 2).ToString.ToUpper
             If LID_GRUPO > 0 And BLN_REFERENCIAS Then
                 STR_SQL = STR_SQL & " AND ID_GRUPO = " & LID_GRUPO
             Else
@@ -583,7 +583,7 @@ Public Class FRM_DIETARIO_DETALLE
                 STR_SQL = STR_SQL & " AND ID_USUARIO = " & LID_LOGIN
             End If
 
-            GRID_LINEAS.Item("Pvp", Me.GRID_LINEAS.CurrentRow.Index).Value = STR_FORMATO(STR_SCALAR(STR_SQL, "", ""), eTipoDato.Moneda, 2)
+            GRID_LINEAS.Item("Pvp", Me.GRID_LINEAS.CurrentRow.Index).Value = STR_FORMATO(STR_SCALAR(STR_SQL, "", ""), INT_FORMATOS.MONEDA, 2)
             CALCULAR_TOTALES()
         End If
 
@@ -662,7 +662,7 @@ Public Class FRM_DIETARIO_DETALLE
                         GRID_LINEAS.Item("Nombre", Me.GRID_LINEAS.CurrentRow.Index).Value = STR_SCALAR(STR_SQL, "", "")
 
                         GRID_LINEAS.Item("cantidad", Me.GRID_LINEAS.CurrentRow.Index).Value = "1"
-                        GRID_LINEAS.Item("Pvp", Me.GRID_LINEAS.CurrentRow.Index).Value = STR_FORMATO(STR_PVP, eTipoDato.Moneda, 2)
+                        GRID_LINEAS.Item("Pvp", Me.GRID_LINEAS.CurrentRow.Index).Value = STR_FORMATO(STR_PVP, INT_FORMATOS.MONEDA, 2)
                         CALCULAR_TOTALES()
                     End If
                 Case Else
@@ -710,7 +710,7 @@ Public Class FRM_DIETARIO_DETALLE
 
         Next
 
-        TXT_PRECIO_VALORADO.Text = STR_FORMATO(dbl_gran_Total.ToString, eTipoDato.Moneda, 2)
+        TXT_PRECIO_VALORADO.Text = STR_FORMATO(dbl_gran_Total.ToString, INT_FORMATOS.MONEDA, 2)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -755,9 +755,9 @@ Public Class FRM_DIETARIO_DETALLE
         Dim STR_NUMERO As String = OBTENER_ID("(SELECT * FROM CS_FACTURAS_TICKET WHERE ELIMINADO = 0) AS ACS_FACTURAS_TICKET", "NUMERO").ToString.PadLeft(8, "0")
         STR_SQL = " INSERT INTO TBL_FACTURAS_CABECERAS (ID_USUARIO, NUMERO, FECHA, HORA, CLIENTE, TIPO, FPAGO, DEUDA, ELIMINADO)"
         STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & ","
-        STR_SQL = STR_SQL & SQL_FORMATO(STR_NUMERO, eTipoDato.Cadena, 2) & ","
-        STR_SQL = STR_SQL & SQL_FORMATO(Today.ToShortDateString, eTipoDato.Fecha, 2) & ","
-        STR_SQL = STR_SQL & SQL_FORMATO(Now.ToShortTimeString, eTipoDato.Hora, 2) & ","
+        STR_SQL = STR_SQL & SQL_FORMATO(STR_NUMERO, INT_FORMATOS.TEXTO, 2) & ","
+        STR_SQL = STR_SQL & SQL_FORMATO(Today.ToShortDateString, INT_FORMATOS.FECHA_CORTA, 2) & ","
+        STR_SQL = STR_SQL & SQL_FORMATO(Now.ToShortTimeString, INT_FORMATOS.HORA, 2) & ","
         STR_SQL = STR_SQL & COMBO_FORMATO(CMB_CLIENTE) & ",2,1,0,0)"
 
         If SQL_QUERY(STR_SQL, "", "") = False Then
@@ -801,9 +801,9 @@ Public Class FRM_DIETARIO_DETALLE
             STR_SQL = " INSERT INTO TBL_FACTURAS_LINEAS (ID_USUARIO, ID_FACTURA, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, PRECIO,"
             STR_SQL = STR_SQL & " IVA, DESCUENTO, EMPLEADO, ELIMINADO)"
             STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & "," & LID_TICKET & "," & LID_REFERENCIA & ","
-            STR_SQL = STR_SQL & SQL_FORMATO(COD_REFERENCIA, eTipoDato.Cadena, 2) & ","
-            STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, eTipoDato.Cadena, 2) & ","
-            STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, eTipoDato.Entero, 2) & ","
+            STR_SQL = STR_SQL & SQL_FORMATO(COD_REFERENCIA, INT_FORMATOS.TEXTO, 2) & ","
+            STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+            STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
             STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(5, I).Value.ToString, 2, 2) & ","
             STR_SQL = STR_SQL & LID_IVA & ",0, " & LNG_FILTRO(Me.CMB_EMPLEADO.Text) & " ,0)"
 

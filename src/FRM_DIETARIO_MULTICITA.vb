@@ -7,13 +7,13 @@ Public Class FRM_DIETARIO_MULTICITA
     Private Sub FRM_DIETARIO_DETALLE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(ACCESOS.Acceso_a_Dietario) = False Then
+        If BLN_SEG(INT_BLNSEG.DIETARIO) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.", MsgBoxStyle.OkOnly)
             Me.Dispose()
         End If
 
         'Revisar permisos '--------------------------------------------------------------------------------------------------------------------------------------------
-        If BLN_SEG(ACCESOS.Solo_consultar_agenda) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             'Permisos de solo consulta
             CMD_GUARDAR.Enabled = False
             CMD_CLIENTE.Enabled = False
@@ -121,11 +121,11 @@ Public Class FRM_DIETARIO_MULTICITA
                 lng_contador += 1
                 Str_SQL = "INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, UBICACION, AVISO, ELIMINADO)"
                 Str_SQL = Str_SQL & " VALUES (" & LID_LOGIN & ","
-                Str_SQL = Str_SQL & SQL_FORMATO(DTM_Temporal, TIPO.Fecha, 2) & ","
-                Str_SQL = Str_SQL & SQL_FORMATO(CMB_HORA.Text, TIPO.Cadena, 2) & ","
-                Str_SQL = Str_SQL & SQL_FORMATO(CMB_TIEMPO.Text, TIPO.entero_largo, 2) & ","
-                Str_SQL = Str_SQL & SQL_FORMATO(TXT_DESCRIPCION.Text, TIPO.Cadena, 2) & ","
-                Str_SQL = Str_SQL & SQL_FORMATO(CMB_EMPLEADO.Text, TIPO.entero_largo, 2) & ","
+                Str_SQL = Str_SQL & SQL_FORMATO(DTM_Temporal, INT_FORMATOS.FECHA_CORTA, 2) & ","
+                Str_SQL = Str_SQL & SQL_FORMATO(CMB_HORA.Text, INT_FORMATOS.TEXTO, 2) & ","
+                Str_SQL = Str_SQL & SQL_FORMATO(CMB_TIEMPO.Text, INT_FORMATOS.ENTERO, 2) & ","
+                Str_SQL = Str_SQL & SQL_FORMATO(TXT_DESCRIPCION.Text, INT_FORMATOS.TEXTO, 2) & ","
+                Str_SQL = Str_SQL & SQL_FORMATO(CMB_EMPLEADO.Text, INT_FORMATOS.ENTERO, 2) & ","
                 Str_SQL = Str_SQL & COMBO_FORMATO(CMB_CLIENTE) & ","
                 Str_SQL = Str_SQL & COMBO_FORMATO(CMB_UBICACION) & ","
                 Str_SQL = Str_SQL & BOOL_FORMATO(CHK_AVISO.Checked) & ",0)"
@@ -217,19 +217,19 @@ Public Class FRM_DIETARIO_MULTICITA
                 ' For 10:00 and 60 minutes that is 10:00 to 10:45, with both ends included by
                 ' BETWEEN.
                 If CLng(CMB_TIEMPO.Text) > 15 Then
-                    Dim str_Hora2 As String = DateAdd(DateInterval.Minute, CLng(CMB_TIEMPO.Text) - 15, STR_FORMATO(CMB_HORA.Text, TIPO.Hora, 2)).ToString
-                    Str_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(DTM_Temporal, TIPO.Fecha, 2)
-                    Str_SQL = Str_SQL & " AND HORA BETWEEN " & SQL_FORMATO(CMB_HORA.Text, TIPO.Hora, 2)
-                    Str_SQL = Str_SQL & " AND " & SQL_FORMATO(STR_FORMATO(str_Hora2, TIPO.Hora, 2), TIPO.Hora, 2)
+                    Dim str_Hora2 As String = DateAdd(DateInterval.Minute, CLng(CMB_TIEMPO.Text) - 15, CDate(STR_FORMATO(CMB_HORA.Text, INT_FORMATOS.HORA, 2))).ToString
+                    Str_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(DTM_Temporal, INT_FORMATOS.FECHA_CORTA, 2)
+                    Str_SQL = Str_SQL & " AND HORA BETWEEN " & SQL_FORMATO(CMB_HORA.Text, INT_FORMATOS.HORA, 2)
+                    Str_SQL = Str_SQL & " AND " & SQL_FORMATO(STR_FORMATO(str_Hora2, INT_FORMATOS.HORA, 2), INT_FORMATOS.HORA, 2)
                     Str_SQL = Str_SQL & " AND EMPLEADO = " & CMB_EMPLEADO.Text
                     Str_SQL = Str_SQL & " AND ID_USUARIO = " & LID_LOGIN
                 Else
                     ' A 15-minute booking only clashes with one starting at the same hour and
                     ' minute. The hour text must contain a colon, or vec_string(1) does not exist.
                     Dim vec_string() As String = Split(CMB_HORA.Text, ":", , vbBinaryCompare)
-                    Str_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(DTM_Temporal, TIPO.Fecha, 2)
-                    Str_SQL = Str_SQL & " AND HOUR(HORA) = " & SQL_FORMATO(vec_string(0), TIPO.entero_largo, 2)
-                    Str_SQL = Str_SQL & " AND MINUTE(HORA) = " & SQL_FORMATO(vec_string(1), TIPO.entero_largo, 2)
+                    Str_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(DTM_Temporal, INT_FORMATOS.FECHA_CORTA, 2)
+                    Str_SQL = Str_SQL & " AND HOUR(HORA) = " & SQL_FORMATO(vec_string(0), INT_FORMATOS.ENTERO, 2)
+                    Str_SQL = Str_SQL & " AND MINUTE(HORA) = " & SQL_FORMATO(vec_string(1), INT_FORMATOS.ENTERO, 2)
                     Str_SQL = Str_SQL & " AND EMPLEADO = " & CMB_EMPLEADO.Text
                     Str_SQL = Str_SQL & " AND ID_USUARIO = " & LID_LOGIN
                 End If
@@ -294,7 +294,7 @@ Public Class FRM_DIETARIO_MULTICITA
             Case Keys.F2
                 'Antes de borrar, buscar
 
-                Select Case BLN_SEG(ACCESOS.Ver_telefonos_de_clientes_en_agenda)
+                Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
 
                     Case False
                         str_sql = " SELECT ID, NOM AS NOMBRE, TELEFONO, MOVIL, EMAIL "

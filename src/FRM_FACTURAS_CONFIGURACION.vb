@@ -82,7 +82,7 @@ Public Class FRM_FACTURAS_CONFIGURACION
                     If System.IO.File.Exists(Application.StartupPath & "\Logo.png") Then
                         PIC_LOGO.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\logo.png")
                     Else
-                        PIC_LOGO.Image = My.Resources.Iconos.Intacto
+                        PIC_LOGO.Image = My.Resources.Iconos.Mirotix
                     End If
                     DLG_IMAGEN.FileName = ""
                 End If
@@ -189,7 +189,7 @@ Public Class FRM_FACTURAS_CONFIGURACION
             If System.IO.File.Exists(Application.StartupPath & "\Logo.png") Then
                 PIC_LOGO.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\logo.png")
             Else
-                PIC_LOGO.Image = My.Resources.Iconos.Intacto
+                PIC_LOGO.Image = My.Resources.Iconos.Mirotix
             End If
             DLG_IMAGEN.FileName = ""
         End If

@@ -4,8 +4,6 @@ Option Explicit On
 Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
     Inherits System.Windows.Forms.Form
 
-    Dim LID_LOCAL As Long
-    Dim LID_FACTURA As Long
 
     Private Sub CMD_GUARDAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_GUARDAR.Click
         If VALIDAR_CONTROLES() Then

@@ -1,7 +1,6 @@
 Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
     Inherits System.Windows.Forms.Form
 
-    Dim LID_TIPO As Long
 
     Private Function GUARDAR() As Boolean
         Dim LID_IVA As Long

@@ -258,7 +258,7 @@ Partial Public Class FRM_MAIN
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub GuiaRápidaMirotixRedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GuiaRápidaMirotixRedToolStripMenuItem.Click
+    Private Sub GuiaRápidaMirotixRedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GuiaRápidaIntactoRedToolStripMenuItem.Click
         Try
             Dim myProcess As New Process()
             myProcess.StartInfo.FileName = "http://docs.example/guia_rapida.pdf"
@@ -267,7 +267,7 @@ Partial Public Class FRM_MAIN
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub GuiaCompletaMirotixRedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GuiaCompletaMirotixRedToolStripMenuItem.Click
+    Private Sub GuiaCompletaMirotixRedToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GuiaCompletaIntactoRedToolStripMenuItem.Click
         Try
             Dim myProcess As New Process()
             myProcess.StartInfo.FileName = "http://docs.example/guia_completa.pdf"

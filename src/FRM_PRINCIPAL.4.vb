@@ -189,7 +189,7 @@ Partial Public Class FRM_PRINCIPAL
 
             '045 SI PONEN PUNTO CAMBIAR POR COMA
             If e.KeyChar = "." Then e.KeyChar = ","
-            If Not (IsNumeric(e.KeyChar)) And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," And e.KeyChar <> ControlChars.Etx Then e.KeyChar = Nothing
+            If Not (IsNumeric(e.KeyChar)) And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," And e.KeyChar <> Chr(3) Then e.KeyChar = Nothing
             If (e.KeyChar = ",") Then
                 Dim STR_LONGITUD As String = CType(sender, TextBox).Text
                 If STR_LONGITUD.Length = 0 Then e.KeyChar = Nothing
@@ -294,7 +294,7 @@ Partial Public Class FRM_PRINCIPAL
 
         If DBL_TOTAL_FACTURA > 0 Then
 
-            FRM_COBROS.Ficha(ACTION_VALUES.CREATE_RECORD, 0, DBL_TOTAL_FACTURA)
+            FRM_COBROS.Ficha(INT_ACCIONES.AÑADIR, 0, DBL_TOTAL_FACTURA)
 
             Select Case FRM_COBROS.RESULTADO
 
@@ -312,7 +312,7 @@ Partial Public Class FRM_PRINCIPAL
                         End If
 
                         'MOSTRAR FACTURA
-                        If DBL_FILTRO(STR_MOSTRAR) = 1 Then FRM_FACTURAS_DETALLE.Ficha(ACTION_VALUES.VIEW_RECORD, LID_LOCAL)
+                        If DBL_FILTRO(STR_MOSTRAR) = 1 Then FRM_FACTURAS_DETALLE.Ficha(INT_ACCIONES.MODIFICAR, LID_LOCAL)
 
                         Call LIMPIAR()
                         CMB_CLIENTE.SelectedValue = LID_PRIMER_CLIENTE
@@ -327,11 +327,11 @@ Partial Public Class FRM_PRINCIPAL
 
                             Case 3
 
-                                FRM_IMPAGADOS_DETALLE_OPTICA.Ficha(ACTION_VALUES.VIEW_RECORD, LID_LOCAL)
+                                FRM_IMPAGADOS_DETALLE_OPTICA.Ficha(INT_ACCIONES.MODIFICAR, LID_LOCAL)
 
                             Case Else
 
-                                FRM_IMPAGADOS_DETALLE.Ficha(ACTION_VALUES.VIEW_RECORD, LID_LOCAL)
+                                FRM_IMPAGADOS_DETALLE.Ficha(INT_ACCIONES.MODIFICAR, LID_LOCAL)
 
                         End Select
 
@@ -346,7 +346,7 @@ Partial Public Class FRM_PRINCIPAL
 
             If GUARDAR_FACTURA(0, FRM_COBROS.FPAGO) = True Then
 
-                FRM_FACTURAS_DETALLE.Ficha(ACTION_VALUES.VIEW_RECORD, LID_LOCAL)
+                FRM_FACTURAS_DETALLE.Ficha(INT_ACCIONES.MODIFICAR, LID_LOCAL)
 
                 Call LIMPIAR()
                 CMB_CLIENTE.SelectedValue = LID_PRIMER_CLIENTE
@@ -366,7 +366,7 @@ Partial Public Class FRM_PRINCIPAL
         If GUARDAR_PRESUPUESTO() = True Then
 
             'MOSTRAR PRESUPUESTO
-            FRM_PRESUPUESTOS_DETALLE.Ficha(ACTION_VALUES.VIEW_RECORD, LID_LOCAL)
+            FRM_PRESUPUESTOS_DETALLE.Ficha(INT_ACCIONES.MODIFICAR, LID_LOCAL)
 
             Call LIMPIAR()
 

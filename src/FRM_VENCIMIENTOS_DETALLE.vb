@@ -654,7 +654,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
             If e.KeyChar = "." Then
                 e.KeyChar = ","
             End If
-            If Not IsNumeric(e.KeyChar) And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," And e.KeyChar <> "-" And e.KeyChar <> ControlChars.Cancel Then
+            If Not IsNumeric(e.KeyChar) And e.KeyChar <> ControlChars.Back And e.KeyChar <> "," And e.KeyChar <> "-" And e.KeyChar <> Chr(24) Then
                 e.KeyChar = ""
             End If
             '##eliminar multiples comas

@@ -160,7 +160,7 @@ Module MOD_PANTALLAS
     Private Sub ORDENAR_GRID(ByVal NOMBREGRID As DataGridView, ByVal INT_INDICE As Integer)
         ' The first sort of a column is descending. Only a column that currently shows the
         ' descending glyph flips to ascending.
-        If NOMBREGRID.Columns(INT_INDICE).HeaderCell.SortGlyphDirection = SortOrder.Descending Then
+        If NOMBREGRID.Columns(INT_INDICE).HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.Descending Then
             NOMBREGRID.Sort(NOMBREGRID.Columns(INT_INDICE), System.ComponentModel.ListSortDirection.Ascending)
         Else
             NOMBREGRID.Sort(NOMBREGRID.Columns(INT_INDICE), System.ComponentModel.ListSortDirection.Descending)
@@ -454,7 +454,7 @@ Module MOD_PANTALLAS
         Private Shared Function SetWindowText(ByVal hWnd As IntPtr, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef text As String) As Boolean
         End Function
 
-        Public Shared Sub PatchMsgBox(ByVal labels() As String)
+        Public Shared Sub PatchMsgBox(ByVal ParamArray labels() As String)
             'ENCONTRAR EL MODELO DE LA VENTANA DE DIALOGO
             mLabels = labels
             ' GetCurrentThreadId is read now, on the calling thread, so this must run on the UI

@@ -451,7 +451,7 @@ Module MOD_REPORTS
                         LNG_CUENTA_PTO = LNG_SCALAR(STR_SQL, "", "")
 
                         Dim STR_F_COMPRA As String = STR_SCALAR("SELECT FECHA FROM TBL_CLIENTES_PUNTOS WHERE ID_FACTURA = " & LID, "", "")
-                        Dim DAT_F_COMPRA As Date = DateAdd(DateInterval.Day, LNG_VALIDEZ, STR_F_COMPRA).ToShortDateString
+                        Dim DAT_F_COMPRA As Date = DateAdd(DateInterval.Day, LNG_VALIDEZ, CDate(STR_F_COMPRA)).ToShortDateString
                         MIS_COSICAS_I.AnadeLineaAlPie("")
                         MIS_COSICAS_I.AnadeLineaAlPie("TIENE " & LNG_CUENTA_PTO & " PUNTOS ACUMULABLES")
                         MIS_COSICAS_I.AnadeLineaAlPie("VALIDOS HASTA EL " & DAT_F_COMPRA)
@@ -619,7 +619,7 @@ Module MOD_REPORTS
                             LNG_CUENTA_PTO = LNG_SCALAR(STR_SQL, "", "")
 
                             Dim STR_F_COMPRA As String = STR_SCALAR("SELECT FECHA FROM TBL_CLIENTES_PUNTOS WHERE ID_FACTURA = " & LID, "", "")
-                            Dim DAT_F_COMPRA As Date = DateAdd(DateInterval.Day, LNG_VALIDEZ, STR_F_COMPRA).ToShortDateString
+                            Dim DAT_F_COMPRA As Date = DateAdd(DateInterval.Day, LNG_VALIDEZ, CDate(STR_F_COMPRA)).ToShortDateString
                             MIS_COSICAS_I.AnadeLineaAlPie("")
                             MIS_COSICAS_I.AnadeLineaAlPie("TIENE " & LNG_CUENTA_PTO & " PUNTOS ACUMULABLES")
                             MIS_COSICAS_I.AnadeLineaAlPie("VALIDOS HASTA EL " & DAT_F_COMPRA)
@@ -924,7 +924,7 @@ Module MOD_REPORTS
 
                 Dim DBL_IMPORTE As Double = DBL_SCALAR("SELECT ABS(TOTAL) FROM CS_REPORT_FACTURAS_RESUMEN WHERE ID = " & LID & " AND ID_USUARIO = " & LID_LOGIN)
                 Dim STR_F_VALE As String = STR_SCALAR("SELECT FECHA FROM CS_REPORT_FACTURAS_RESUMEN WHERE ID = " & LID & " AND ID_USUARIO = " & LID_LOGIN, "", "")
-                Dim STR_CADUCA As String = DateAdd(DateInterval.Month, 3, STR_F_VALE).ToShortDateString
+                Dim STR_CADUCA As String = DateAdd(DateInterval.Month, 3, CDate(STR_F_VALE)).ToShortDateString
 
                 MIS_COSICAS.AnadeLineaAlPie("VALE POR UN IMPORTE DE " & STR_FORMATO(CStr(DBL_IMPORTE), 2, 2) & " EUROS")
                 MIS_COSICAS.AnadeLineaAlPie("CANJEABLES POR PRODUCTOS EN TIENDA")

@@ -158,5 +158,13 @@ Module MOD_VARIABLES
         BOOLEANO
     End Enum
 
+    'TIPOS DE ENVIO DE SMS, GUARDADOS EN TBL_AUX_SMS.TIPO_ENVIO (INT_TIPO_SMS)
+    Enum TIPO_SMS
+        PUSHBULLET = 0
+        PREMIUM = 1
+        GRATUITO = 2
+        EMAIL = 3
+    End Enum
+
 
 End Module
