@@ -50,7 +50,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_CLIENTES_DETALLE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FRM_CLIENTES_DETALLE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 

@@ -49,9 +49,9 @@ Public Class FRM_EMPRESA
 
             Dim DTR_CONTROL As DataTableReader = DTM_CONTROL.CreateDataReader
             While DTR_CONTROL.Read()
-                TXT_USUARIO.Text = STR_SCALAR("SELECT USUARIO FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, "ERP_SOLDAVIO", "http://erp-servidor.example/WS")
-                TXT_CONTRASEÑA.Text = STR_SCALAR("SELECT CONTRASEÑA FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, "ERP_SOLDAVIO", "http://erp-servidor.example/WS")
-                TXT_CONFIRMAR.Text = STR_SCALAR("SELECT CONTRASEÑA FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, "ERP_SOLDAVIO", "http://erp-servidor.example/WS")
+                TXT_USUARIO.Text = STR_SCALAR("SELECT USUARIO FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
+                TXT_CONTRASEÑA.Text = STR_SCALAR("SELECT CONTRASEÑA FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
+                TXT_CONFIRMAR.Text = STR_SCALAR("SELECT CONTRASEÑA FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
                 TXT_NOMBRE.Text = STR_FORMATO(DTR_CONTROL("NOMBRE").ToString.Trim, 6, 2)
                 TXT_DNI.Text = STR_FORMATO(DTR_CONTROL("NIF").ToString.Trim, 6, 2)
                 CMB_EMPLEADOS.Text = STR_FORMATO(DTR_CONTROL("EMPLEADOS").ToString.Trim, 7, 2)
@@ -283,8 +283,8 @@ Public Class FRM_EMPRESA
             STR_SQL &= " CONTRASEÑA = " & SQL_FORMATO(TXT_CONTRASEÑA.Text, 6, 2)
             STR_SQL &= " WHERE ID = " & LID_LOGIN
 
-            If STR_BD <> "ERP_SOLDAVIO" Then
-                If Not SQL_QUERY(STR_SQL, "ERP_SOLDAVIO", "http://erp-servidor.example/WS") Then
+            If STR_BD <> STR_BD_LOGIN Then
+                If Not SQL_QUERY(STR_SQL, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) Then
                     MsgBox("Error ACTUALIZANDO", MsgBoxStyle.Exclamation)
                     Return False
                 End If
@@ -317,7 +317,7 @@ Public Class FRM_EMPRESA
 
         If LID_LOGIN = 0 Then
             Dim STR_SQL As String = "SELECT ID FROM CS_LOGIN WHERE USUARIO = " & SQL_FORMATO(TXT_USUARIO.Text, 6, 2)
-            If LNG_SCALAR(STR_SQL, "ERP_SOLDAVIO", "http://erp-servidor.example/WS") > 0 Then
+            If LNG_SCALAR(STR_SQL, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) > 0 Then
                 MsgBox("ESTE USUARIO YA ESTA REGISTRADO EN EL SISTEMA. UTILICE OTRO NOMBRE.")
                 TXT_USUARIO.Focus()
                 Return False

@@ -76,7 +76,7 @@ Public Class FRM_EMPRESA_ALTA
         If LID_LOGIN = 0 Then
             Dim STR_SENTENCIA As String
             STR_SENTENCIA = "SELECT ID FROM CS_LOGIN WHERE USUARIO = " & SQL_FORMATO(TXT_USUARIO.Text, 6, 2)
-            If LNG_SCALAR(STR_SENTENCIA, "ERP_SOLDAVIO", "http://erp-services.example/DataWS") > 0 Then
+            If LNG_SCALAR(STR_SENTENCIA, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) > 0 Then
                 MsgBox("ESTE USUARIO YA ESTA REGISTRADO EN EL SISTEMA. UTILICE OTRO NOMBRE.")
                 TXT_USUARIO.Focus()
                 Return False

@@ -28,7 +28,7 @@ Partial Public Class FRM_MAIN
         End If
     End Sub
 
-    Private Sub FRM_MAIN_Load(sender As Object, e As EventArgs)
+    Private Sub FRM_MAIN_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim strVS As String = ""
 
         CheckForIllegalCrossThreadCalls = False
@@ -90,15 +90,15 @@ Partial Public Class FRM_MAIN
         End If
 
         STR_TOKEN = OBTENER_TOKEN()
-        STR_BD = "ERP_SOLDAVIO"
-        STR_SERVIDOR = "http://servidor.example/ServiciosWS"
+        STR_BD = STR_BD_LOGIN
+        STR_SERVIDOR = STR_SERVIDOR_LOGIN
 
         LBL_VERSION.Text = "Version: " & STR_VERSION
 
         HACER_LOGIN()
     End Sub
 
-    Private Sub FRM_MAIN_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub FRM_MAIN_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F11
                 HACER_LOGIN(False)
@@ -116,8 +116,8 @@ Partial Public Class FRM_MAIN
 
         If Not BLN_INICIO Then
             LID_LOGIN = 0
-            STR_BD = "ERP_SOLDAVIO"
-            STR_SERVIDOR = "http://servidor.example/ServiciosWS"
+            STR_BD = STR_BD_LOGIN
+            STR_SERVIDOR = STR_SERVIDOR_LOGIN
         End If
 
         FRM_LOGIN.ShowDialog()
@@ -128,12 +128,12 @@ Partial Public Class FRM_MAIN
         End If
 
         Dim STR_VERSIONDB As String = STR_SCALAR("SELECT VERSION FROM TBL_VERSION WHERE ID = 1", "", "")
-        If STR_VERSIONDB <> STR_VERSION And STR_BD <> "ERP_SOLDAVIO" Then
+        If STR_VERSIONDB <> STR_VERSION And STR_BD <> STR_BD_LOGIN Then
             SQL_ACTUALIZAR_BD()
         End If
 
         Dim fecha1 As String = STR_SCALAR("SELECT CURRENT_TIMESTAMP FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, "", "")
-        Dim fecha2 As String = STR_SCALAR("SELECT FECHA_CADUCIDAD FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, "ERP_SOLDAVIO", "http://servidor.example/ServiciosWS")
+        Dim fecha2 As String = STR_SCALAR("SELECT FECHA_CADUCIDAD FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
 
         If fecha1 = "" Then
             MsgBox("error de conexion con el servidor")

@@ -131,7 +131,7 @@ Partial Public Class FRM_MAIN
         'OBTENEMOS EL NUMERO DE SERIAL DE LA MAQUINA PARA CONTROLAR LA CONEXION A ESTA MAQUINA
         sSql = "SELECT ID FROM TBL_CONEXIONES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
         sSql = sSql & " AND CODIGO = " & SQL_FORMATO(MOD_OPERACIONES.OBTENER_SERIAL(), 6, 2)
-        LID_CONEXION = LNG_SCALAR(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS")
+        LID_CONEXION = LNG_SCALAR(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
         If LID_CONEXION > 0 Then
             sSql = " UPDATE TBL_CONEXIONES SET "
             sSql = sSql & " ULTIMA_CONEXION = CURRENT_TIMESTAMP, "
@@ -145,14 +145,14 @@ Partial Public Class FRM_MAIN
             sSql = sSql & " VALUES (" & LID_LOGIN & ","
             sSql = sSql & SQL_FORMATO(MOD_OPERACIONES.OBTENER_SERIAL(), 6, 2) & ", CURRENT_TIMESTAMP, 1, 1, 0) "
         End If
-        SQL_QUERY(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS")
+        SQL_QUERY(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
         'REVISAR EL NUMERO DE SESIONES ABIERTAS
         Dim lngSesionesActivasAhora As Long
         Dim lngSesionesActivasNum As Long
         sSql = "SELECT COUNT(*) FROM TBL_CONEXIONES WHERE ELIMINADO = 0  AND INICIADO = 1 AND ID_USUARIO = " & LID_LOGIN
-        lngSesionesActivasAhora = LNG_SCALAR(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS")
+        lngSesionesActivasAhora = LNG_SCALAR(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
         sSql = "SELECT CONEXIONES FROM TBL_DATOS_CONTROL WHERE ELIMINADO = 0 AND ID = " & LID_LOGIN
-        lngSesionesActivasNum = LNG_SCALAR(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS")
+        lngSesionesActivasNum = LNG_SCALAR(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
         If lngSesionesActivasAhora > lngSesionesActivasNum Then
             Dim strMensajeSesiones As String = "SE HA SUPERADO EL NUMERO DE CONEXIONES SIMULTANEAS PERMITIDAS: " & lngSesionesActivasNum & " PONGASE EN CONTACTO CON MIROTIX. TELF:600000000"
             Invoke(Sub() MsgBox(strMensajeSesiones, vbExclamation))
@@ -163,11 +163,11 @@ Partial Public Class FRM_MAIN
         'CONTROL DE CONEXIONES
         sSql = "SELECT COUNT(*) FROM TBL_CONEXIONES"
         sSql = sSql & " WHERE ELIMINADO = 0 AND LIMITAR = 1 AND ID_USUARIO = " & LID_LOGIN
-        If LNG_SCALAR(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS") > 0 Then
+        If LNG_SCALAR(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) > 0 Then
             sSql = "SELECT LIMITAR FROM TBL_CONEXIONES"
             sSql = sSql & " WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
             sSql = sSql & " AND CODIGO = " & SQL_FORMATO(MOD_OPERACIONES.OBTENER_SERIAL(), 6, 2)
-            If LNG_SCALAR(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS") = 0 Then
+            If LNG_SCALAR(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) = 0 Then
                 Dim strMensajePermiso As String = "EL USUARIO NO TIENE PERMISO PARA INICIAR EL PROGRAMA DESDE ESTE ORDENADOR: " & MOD_OPERACIONES.OBTENER_SERIAL & " PONGASE EN CONTACTO CON MIROTIX. TELF:600000000"
                 Invoke(Sub() MsgBox(strMensajePermiso, vbExclamation))
                 Invoke(Sub() FRM_ACERCADE.ShowDialog())
@@ -223,7 +223,7 @@ Partial Public Class FRM_MAIN
         Dim sSql As String = ""
         'CONTROL DE CONEXIONES
         sSql = "UPDATE TBL_CONEXIONES SET INICIADO = 0 WHERE ID = " & LID_CONEXION & " AND ID_USUARIO = " & LID_LOGIN
-        SQL_QUERY(sSql, "ERP_SOLDAVIO", "http://servidor.example/SoldavioWS")
+        SQL_QUERY(sSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
         Me.Close()
         Me.Dispose()
         Application.Exit()

@@ -33,6 +33,6 @@ Partial Public Class FRM_MAIN
     ''' Not declared WithEvents, so no Handles clause can bind to it. Its events must be hooked with
     ''' AddHandler and unhooked the same way.
     ''' </summary>
-    Private t As Timer
+    Private t As New Timer
 
 End Class

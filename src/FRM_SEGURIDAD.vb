@@ -41,7 +41,7 @@ Public Class FRM_SEGURIDAD
         ' The grid gets a fixed text instead of the stored password, and ADMIN is always 0.
         strSql = " SELECT ID, USUARIO, 'XXX-XXX' AS CLAVE, 0 AS ADMIN "
         strSql = strSql & " FROM TBL_SEGURIDAD WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
-        lngRegistros = LLENAR_GRID(GRID, strSql, True, "ERP_SOLDAVIO", "http://servidor.example/ServicioWS")
+        lngRegistros = LLENAR_GRID(GRID, strSql, True, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
 
         ' 7 users shows as "07"; 123 stays "123".
         TXT_REGISTROS.Text = "NÚMERO DE USUARIOS : " & lngRegistros.ToString.PadLeft(2, "0")
@@ -55,10 +55,10 @@ Public Class FRM_SEGURIDAD
         Dim lngDato2 As Long = 0
 
         strSql = "SELECT COUNT(*) FROM TBL_SEGURIDAD WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
-        lngDato1 = LNG_SCALAR(strSql, "ERP_SOLDAVIO", "http://servidor.example/ServicioWS")
+        lngDato1 = LNG_SCALAR(strSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
 
         strSql = "SELECT USUARIOS FROM TBL_DATOS_CONTROL WHERE ELIMINADO = 0 AND ID = " & LID_LOGIN
-        lngDato2 = LNG_SCALAR(strSql, "ERP_SOLDAVIO", "http://servidor.example/ServicioWS")
+        lngDato2 = LNG_SCALAR(strSql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
 
         ' Equal counts also refuse: with 5 contracted and 5 active, no sixth user is created.
         If lngDato1 >= lngDato2 Then

@@ -1,7 +1,7 @@
 Partial Public Class FRM_SEGURIDAD_DETALLE
     Inherits System.Windows.Forms.Form
 
-    Private Sub FRM_SEGURIDAD_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FRM_SEGURIDAD_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If BLN_SEG(0) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
@@ -87,8 +87,8 @@ Partial Public Class FRM_SEGURIDAD_DETALLE
         Try
             Dim OBJ_WS As ZALVORIO.SoldaVioWs.Services
             OBJ_WS = New ZALVORIO.SoldaVioWs.Services
-            OBJ_WS.Url = "http://tpv-server.example/SoldavioWS/Services.asmx"
-            Dim OBJ_DT As DataTable = OBJ_WS.DB_DATATABLE(STR_SELECT, STR_TOKEN, "ERP_SOLDAVIO")
+            OBJ_WS.Url = STR_SERVIDOR_LOGIN & "/Services.asmx"
+            Dim OBJ_DT As DataTable = OBJ_WS.DB_DATATABLE(STR_SELECT, STR_TOKEN, STR_BD_LOGIN)
             Dim OBJ_DTREADER As DataTableReader = OBJ_DT.CreateDataReader()
             While OBJ_DTREADER.Read()
                 TXT_USUARIO.Text = STR_FORMATO(OBJ_DTREADER("USUARIO").ToString().Trim(), 6, 2)

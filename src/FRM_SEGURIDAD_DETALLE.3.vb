@@ -17,7 +17,7 @@ Partial Public Class FRM_SEGURIDAD_DETALLE
 
         If TXT_USUARIO.Text.Trim.Length >= 6 And INT_ACCION = 2 Then
             Dim sql As String = "SELECT ID FROM CS_LOGIN WHERE USUARIO = " & SQL_FORMATO(TXT_USUARIO.Text, 6, 2)
-            If LNG_SCALAR(sql, "ERP_SOLDAVIO", "http://pos-server.example/PosWS") > 0 Then
+            If LNG_SCALAR(sql, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) > 0 Then
                 MsgBox("ESTE USUARIO YA ESTA REGISTRADO EN EL SISTEMA. UTILICE OTRO NOMBRE.")
                 TXT_USUARIO.Focus()
                 Return False
@@ -77,7 +77,7 @@ BORRAR:
                     " WHERE ID = " & LID_LOCAL & _
                     " AND ID_USUARIO = " & LID_LOGIN
 
-            If SQL_QUERY(STR_SQL, "ERP_SOLDAVIO", "http://pos-server.example/PosWS") Then
+            If SQL_QUERY(STR_SQL, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) Then
                 Me.Dispose()
             Else
                 MsgBox("ERROR BORRANDO", MsgBoxStyle.Exclamation)
@@ -176,7 +176,7 @@ BORRAR:
                         " AND ID_USUARIO = " & LID_LOGIN
         End Select
 
-        If SQL_QUERY(STR_SQL, "ERP_SOLDAVIO", "http://pos-server.example/PosWS") Then
+        If SQL_QUERY(STR_SQL, STR_BD_LOGIN, STR_SERVIDOR_LOGIN) Then
             INT_ACCION = 1
             Return True
         Else

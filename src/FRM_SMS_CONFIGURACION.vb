@@ -325,7 +325,7 @@ Public Class FRM_SMS_CONFIGURACION
         Try
             Dim MIPROCESO As New System.Diagnostics.Process
 
-            MIPROCESO.StartInfo.FileName = "https://api.pushbullet.com/v2/devices"
+            MIPROCESO.StartInfo.FileName = My.Settings.URL_PUSHBULLET & "devices"
 
             MIPROCESO.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 
@@ -339,7 +339,7 @@ Public Class FRM_SMS_CONFIGURACION
         Try
             Dim MIPROCESO As New System.Diagnostics.Process
 
-            MIPROCESO.StartInfo.FileName = "https://api.pushbullet.com/v2/users/me"
+            MIPROCESO.StartInfo.FileName = My.Settings.URL_PUSHBULLET & "users/me"
 
             MIPROCESO.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 

@@ -21,7 +21,7 @@ Module MOD_ENVIOS
             Dim STR_SEPARACION As String()
             Dim LNG_CREDITO As Long
 
-            STR_ApiUrl = "http://203.0.113.17/APIv2/quotesms.php?username=" & STR_USUARIO_SMS
+            STR_ApiUrl = My.Settings.URL_SMS & "quotesms.php?username=" & STR_USUARIO_SMS
             STR_ApiUrl = STR_ApiUrl & "&password=" & STR_PASSWORD_SMS & "&mensaje=consulta+creditos&destino=34600000000"
 
             objWebRequest = System.Net.WebRequest.Create(STR_ApiUrl)
@@ -29,6 +29,7 @@ Module MOD_ENVIOS
             objWebRespone = objWebRequest.GetResponse
             Sr = New System.IO.StreamReader(objWebRespone.GetResponseStream())
             str = Sr.ReadLine().ToString
+            Sr.Dispose()
             STR_SEPARACION = Split(str, "|")
             LNG_CREDITO = LNG_FILTRO(STR_SEPARACION(3).Replace(".", ","))
 
@@ -81,7 +82,7 @@ Module MOD_ENVIOS
         Dim LNG_ENVIADOS As Long
         Dim LNG_ID_BATCH As Long
 
-        STR_ApiUrl = "http://203.0.113.17/APIv2/sendsms.php?username=" & STR_USUARIO_SMS
+        STR_ApiUrl = My.Settings.URL_SMS & "sendsms.php?username=" & STR_USUARIO_SMS
         STR_ApiUrl = STR_ApiUrl & "&password=" & STR_PASSWORD_SMS & "&remitente=" & STR_REMITENTE_SMS
         STR_ApiUrl = STR_ApiUrl & "&destino=" & TELEFONO & "&mensaje=" & MENSAJE
 
@@ -152,7 +153,7 @@ Module MOD_ENVIOS
         LNG_CODIGO = 0
 
         Try
-            Dim request As System.Net.HttpWebRequest = CType(Net.WebRequest.Create("https://api.pushbullet.com/v2/ephemerals"), Net.HttpWebRequest)
+            Dim request As System.Net.HttpWebRequest = CType(Net.WebRequest.Create(My.Settings.URL_PUSHBULLET & "ephemerals"), Net.HttpWebRequest)
             request.Method = "POST"
             Dim postData As String = "{""push"": {""type"": ""messaging_extension_reply"", ""conversation_iden"": """ & Telefono
             postData &= """, ""message"": """ & Mensaje
@@ -223,7 +224,7 @@ Module MOD_ENVIOS
         Dim STR_CORRECTO As String
         Dim STR_FALLIDO As String
 
-        STR_ApiUrl = "http://203.0.113.17/APIv2/getreport.php?username=" & STR_USUARIO_SMS
+        STR_ApiUrl = My.Settings.URL_SMS & "getreport.php?username=" & STR_USUARIO_SMS
         STR_ApiUrl = STR_ApiUrl & "&password=" & STR_PASSWORD_SMS
         STR_ApiUrl = STR_ApiUrl & "&sms_id=" & LID_BATCH
 
@@ -231,6 +232,7 @@ Module MOD_ENVIOS
         objWebRespone = objWebRequest.GetResponse
         Sr = New System.IO.StreamReader(objWebRespone.GetResponseStream())
         str = Sr.ReadLine().ToString
+        Sr.Dispose()
         STR_SEPARACION = Split(str, "|")
 
         LNG_RESPUESTA_SMS = LNG_FILTRO(STR_SEPARACION(0))
@@ -308,8 +310,8 @@ Module MOD_ENVIOS
         Dim INT_PUERTO As Integer
         Dim BLN_SSL As Boolean
 
-        STR_SMTP = "smtp.gmail.com"
-        INT_PUERTO = 587
+        STR_SMTP = My.Settings.SMTP_SERVIDOR
+        INT_PUERTO = My.Settings.SMTP_PUERTO
         BLN_SSL = True
 
         Application.DoEvents()

@@ -416,15 +416,20 @@ Module MOD_PANTALLAS
                 Dim lastInputInfo As New LASTINPUTINFO()
                 ' The call fails unless cbSize holds the structure size, which is 8 bytes here.
                 lastInputInfo.cbSize = Marshal.SizeOf(lastInputInfo)
-                If GetLastInputInfo(lastInputInfo) Then
-                    ' dwTime and TickCount both count milliseconds since system start. The "/"
-                    ' gives a Double, which is rounded to Integer with banker's rounding: 2500 ms
-                    ' gives 2 s, and 3500 ms gives 4 s.
-                    Return (Environment.TickCount - lastInputInfo.dwTime) / 1000
-                Else
-                    ' A failed call reads as zero seconds idle, the same as input just received.
+                Try
+                    If GetLastInputInfo(lastInputInfo) Then
+                        ' dwTime and TickCount both count milliseconds since system start. The "/"
+                        ' gives a Double, which is rounded to Integer with banker's rounding: 2500 ms
+                        ' gives 2 s, and 3500 ms gives 4 s.
+                        Return (Environment.TickCount - lastInputInfo.dwTime) / 1000
+                    Else
+                        ' A failed call reads as zero seconds idle, the same as input just received.
+                        Return 0
+                    End If
+                Catch ex As TypeLoadException
+                    ' No user32 (Mono) reads as a failed call.
                     Return 0
-                End If
+                End Try
             End Get
         End Property
     End Class
@@ -461,11 +466,23 @@ Module MOD_PANTALLAS
             ' thread just before the message box is shown. BeginInvoke queues FindMsgBox, which
             ' only runs once the message box's modal loop pumps messages, and by then the dialog
             ' window exists. OpenForms(0) throws if no form is open.
-            Application.OpenForms(0).BeginInvoke(New FindWindowDelegate(AddressOf FindMsgBox), GetCurrentThreadId)
+            Application.OpenForms(0).BeginInvoke(New FindWindowDelegate(AddressOf FindMsgBox), AppDomain.GetCurrentThreadId)
         End Sub
 
         Private Shared Sub FindMsgBox(ByVal tid As Integer)
-            EnumThreadWindows(tid, AddressOf EnumWindow, IntPtr.Zero)
+            Try
+                EnumThreadWindows(tid, AddressOf EnumWindow, IntPtr.Zero)
+            Catch ex As TypeLoadException
+                ' No user32 (Mono): the message box is a managed form, whose buttons take the labels in the same order.
+                Dim caja As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                If caja Is Nothing Then Return
+                mLabelIndex = 0
+                For Each boton As Button In caja.Controls.OfType(Of Button)()
+                    If mLabelIndex > UBound(mLabels) Then Exit For
+                    boton.Text = mLabels(mLabelIndex)
+                    mLabelIndex += 1
+                Next
+            End Try
         End Sub
 
         Private Shared Function EnumWindow(ByVal hWnd As IntPtr, ByVal lp As IntPtr) As Boolean

@@ -10,7 +10,7 @@ Module MOD_VARIABLES
 
     'Defincion de Conexiones
     Public Const STR_BD_LOGIN As String = "ERP_SOLDAVIO"
-    Public Const STR_SERVIDOR_LOGIN As String = "http://erp-server.example/SoldavioWS"
+    Public ReadOnly STR_SERVIDOR_LOGIN As String = My.Settings.SERVIDOR_LOGIN
     Public LID_LOGIN As Long = 0
     Public STR_USER As String = ""
     Public STR_TOKEN As String = ""

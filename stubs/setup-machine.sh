@@ -4,4 +4,10 @@
 set -e
 cd "$(dirname "$0")/.."
 # --- printer (issue 8) ---
+# CUPS with a cups-pdf queue "PDF" as the default printer: each job becomes a PDF in ~/PDF.
+pgrep -x cupsd >/dev/null || cupsd
+until lpstat -r >/dev/null 2>&1; do sleep 0.5; done
+lpadmin -p PDF -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
+lpadmin -d PDF
 # --- certificate (issue 9) ---
+bash stubs/certificado.sh

@@ -56,6 +56,15 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://erp-server.example/SoldavioWS")>  _
+        Public ReadOnly Property SERVIDOR_LOGIN() As String
+            Get
+                Return CType(Me("SERVIDOR_LOGIN"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
          Global.System.Configuration.DefaultSettingValueAttribute("Data Source=203.0.113.10\SQLEXPRESS;Initial Catalog=ERP_SOLDAVIO;User ID=sa;Password=<PASSWORD>")>  _
         Public ReadOnly Property ERP_SOLDAVIOConnectionString() As String
@@ -81,6 +90,51 @@ Namespace My
         Public ReadOnly Property ERP_SOLDAVIOConnectionString1() As String
             Get
                 Return CType(Me("ERP_SOLDAVIOConnectionString1"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("impresoras")>  _
+        Public ReadOnly Property IMPRESORAS_RAW() As String
+            Get
+                Return CType(Me("IMPRESORAS_RAW"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://203.0.113.17/APIv2/")>  _
+        Public ReadOnly Property URL_SMS() As String
+            Get
+                Return CType(Me("URL_SMS"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api.pushbullet.com/v2/")>  _
+        Public ReadOnly Property URL_PUSHBULLET() As String
+            Get
+                Return CType(Me("URL_PUSHBULLET"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("smtp.gmail.com")>  _
+        Public ReadOnly Property SMTP_SERVIDOR() As String
+            Get
+                Return CType(Me("SMTP_SERVIDOR"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("587")>  _
+        Public ReadOnly Property SMTP_PUERTO() As Integer
+            Get
+                Return CType(Me("SMTP_PUERTO"),Integer)
             End Get
         End Property
     End Class

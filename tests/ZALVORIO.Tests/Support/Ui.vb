@@ -68,7 +68,9 @@ Public Module Ui
             If Not f.Visible OrElse Seen.Contains(f) Then Continue For
             If f.GetType().FullName.Contains("MessageBox") Then
                 Seen.Add(f)
-                Dim text = String.Join(" ", AllText(f))
+                ' Mono's message box keeps its text in a private field
+                Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim text = If(field Is Nothing, f.Text, CStr(field.GetValue(f)))
                 Messages.Add(text)
                 Dim answer = If(MessageHandler Is Nothing, DialogResult.OK, MessageHandler(text))
                 f.DialogResult = answer
@@ -87,13 +89,4 @@ Public Module Ui
         Next
         Seen.RemoveWhere(Function(f) f.IsDisposed)
     End Sub
-
-    Private Iterator Function AllText(c As Control) As IEnumerable(Of String)
-        If c.Text <> "" Then Yield c.Text
-        For Each child As Control In c.Controls
-            For Each t In AllText(child)
-                Yield t
-            Next
-        Next
-    End Function
 End Module

@@ -1,0 +1,68 @@
+' The login (issue 4): FRM_LOGIN as HACER_LOGIN shows it, against the login database ERP_SOLDAVIO
+' of the stand-in server, whose demo account is user demo, password demo (tenant 1).
+Public Class LoginTests
+    Private Shared ReadOnly Property Forms As Global.ZALVORIO.My.MyProject.MyForms
+        Get
+            Return Global.ZALVORIO.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Shows FRM_LOGIN as HACER_LOGIN does, types user and password and presses Aceptar.</summary>
+    Private Shared Sub Entrar(usuario As String, clave As String)
+        LID_LOGIN = 0
+        STR_TOKEN = OBTENER_TOKEN()
+        Ui.OnShown(Of FRM_LOGIN)(Sub(f)
+                                     f.TXT_USUARIO.Text = usuario
+                                     f.TXT_CONTRASEÑA.Text = clave
+                                     f.CMD_ACEPTAR.PerformClick()
+                                     If Not f.IsDisposed Then f.CMD_SALIR.PerformClick()
+                                 End Sub)
+        Ui.Run(Sub() Forms.FRM_LOGIN.ShowDialog())
+    End Sub
+
+    <Fact>
+    Public Sub ElAdministradorDeLaCuentaEntraConTodosLosPermisos()
+        Entrar("demo", "demo")
+        Assert.Equal(1L, LID_LOGIN)
+        Assert.Equal("demo", STR_USER)
+        Assert.True(BLN_SEG(INT_BLNSEG.ADMIN))
+        Assert.True(BLN_SEG(INT_BLNSEG.ENVIARPROMO))
+        Assert.False(BLN_SEG(INT_BLNSEG.SOLOLECTURA))
+    End Sub
+
+    <Fact>
+    Public Sub UnUsuarioDadoDeAltaPorElAdministradorEntraConSusPermisos()
+        Entrar("demo", "demo")
+        Dim usuario = "u" & Guid.NewGuid().ToString("N").Substring(0, 10)
+        Ui.OnShown(Of FRM_SEGURIDAD_DETALLE)(Sub(f)
+                                                 f.TXT_USUARIO.Text = usuario
+                                                 f.TXT_PASSWORD.Text = "secreta"
+                                                 f.TXT_CONFIRMAR.Text = "secreta"
+                                                 f.CHK_PROVEEDORES1.Checked = False
+                                                 f.CHK_SOLOLECTURA1.Checked = True
+                                                 f.CMD_GUARDAR.PerformClick()
+                                             End Sub)
+        Ui.Run(Sub() Forms.FRM_SEGURIDAD_DETALLE.Ficha(2, 0))
+
+        Entrar(usuario, "secreta")
+        Assert.Equal(1L, LID_LOGIN)
+        Assert.Equal(usuario, STR_USER)
+        Assert.False(BLN_SEG(INT_BLNSEG.ADMIN))
+        Assert.False(BLN_SEG(INT_BLNSEG.PROVEEDORES))
+        Assert.True(BLN_SEG(INT_BLNSEG.CLIENTES))
+        Assert.True(BLN_SEG(INT_BLNSEG.SOLOLECTURA))
+    End Sub
+
+    <Fact>
+    Public Sub UnaContraseñaEquivocadaOUnUsuarioVacioNoEntran()
+        Ui.Messages.Clear()
+        Entrar("demo", "otra")
+        Assert.Equal(0L, LID_LOGIN)
+        Assert.Contains("EL USUARIO O LA CONTRASEÑA NO SON CORRECTOS", Ui.Messages)
+
+        Ui.Messages.Clear()
+        Entrar("", "demo")
+        Assert.Equal(0L, LID_LOGIN)
+        Assert.Contains("EL CAMPO USUARIO NO PUEDE ESTAR VACÍO ... ", Ui.Messages)
+    End Sub
+End Class
