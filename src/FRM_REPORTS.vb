@@ -5,8 +5,9 @@ Public Class FRM_REPORTS
     'LISTADOS E IMPRESOS A4: MUESTRA LAS FILAS DEL INFORME (Y SUS LINEAS) CON LA CABECERA DE LA EMPRESA
     'Y LAS IMPRIME. EL FILTRO LLEGA CON LA SINTAXIS DE SELECCION DE REGISTROS DE LOS INFORMES.
     Private STR_TITULO As String
+    Private STR_SQL_REPORT As String
+    Private STR_SQL_LINEAS As String
     Private INT_FILA As Integer
-    Private BLN_LINEAS As Boolean
 
     Public Sub Ficha(ByVal STR_REPORT As String, ByVal STR_FILTRO As String)
         STR_TITULO = IO.Path.GetFileNameWithoutExtension(STR_REPORT).ToUpper
@@ -31,7 +32,7 @@ Public Class FRM_REPORTS
 
         Dim STR_WHERE As String = " WHERE ID_USUARIO = " & LID_LOGIN
         If STR_FILTRO.Trim <> "" Then STR_WHERE = STR_WHERE & " AND " & FORMULA_SQL(STR_FILTRO)
-        LLENAR_GRID(GRID_REPORT, "SELECT * FROM " & STR_VISTA & STR_WHERE, True, "", "")
+        STR_SQL_REPORT = "SELECT * FROM " & STR_VISTA & STR_WHERE
 
         'LINEAS DE LOS DOCUMENTOS
         Dim STR_SQL As String = ""
@@ -50,9 +51,14 @@ Public Class FRM_REPORTS
             Case "CS_REPORT_FACTURAS"
                 STR_SQL = "SELECT * FROM TMP_FACTURAS_IVA WHERE ID_USUARIO = " & LID_LOGIN
         End Select
-        BLN_LINEAS = STR_SQL <> ""
-        GRID_LINEAS.Visible = BLN_LINEAS
-        If BLN_LINEAS Then LLENAR_GRID(GRID_LINEAS, STR_SQL, True, "", "")
+        STR_SQL_LINEAS = STR_SQL
+        Me.ShowDialog()
+    End Sub
+
+    Private Sub FRM_REPORTS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LLENAR_GRID(GRID_REPORT, STR_SQL_REPORT, True, "", "")
+        GRID_LINEAS.Visible = STR_SQL_LINEAS <> ""
+        If GRID_LINEAS.Visible Then LLENAR_GRID(GRID_LINEAS, STR_SQL_LINEAS, True, "", "")
 
         'CABECERA DE LA EMPRESA
         Dim DRW_EMPRESA As DataRow = DTT_REPORTS().Rows(0)
@@ -61,8 +67,6 @@ Public Class FRM_REPORTS
             "TEL: " & DRW_EMPRESA("TELEFONO").ToString & "  NIF: " & DRW_EMPRESA("NIF").ToString
         PIC_LOGO.Image = Nothing
         If Not IsDBNull(DRW_EMPRESA("IMAGEN")) Then PIC_LOGO.Image = Image.FromStream(New IO.MemoryStream(CType(DRW_EMPRESA("IMAGEN"), Byte())))
-
-        Me.ShowDialog()
     End Sub
 
     Private Function FORMULA_SQL(ByVal STR_FILTRO As String) As String
@@ -97,6 +101,8 @@ Public Class FRM_REPORTS
 
     Private Sub IMPRIMIR_PAGINA(ByVal sender As Object, ByVal e As PrintPageEventArgs)
         'EN CADA PAGINA: CABECERA DE LA EMPRESA Y TITULO; DESPUES LAS FILAS DEL INFORME Y LAS DE LAS LINEAS
+        'MONO DIBUJA LA PAGINA EN PUNTOS Y NO EN CENTESIMAS DE PULGADA
+        If Not IsNothing(Type.GetType("Mono.Runtime")) Then e.Graphics.ScaleTransform(0.72F, 0.72F)
         Dim FUENTE As New Font("Tahoma", 8)
         Dim R As Rectangle = e.MarginBounds
         Dim SNG_Y As Single = R.Top
@@ -109,7 +115,7 @@ Public Class FRM_REPORTS
         For Each FILA As DataGridViewRow In GRID_REPORT.Rows
             FILAS.Add(FILA)
         Next
-        If BLN_LINEAS Then
+        If GRID_LINEAS.Visible Then
             FILAS.Add(Nothing)
             For Each FILA As DataGridViewRow In GRID_LINEAS.Rows
                 FILAS.Add(FILA)
@@ -142,12 +148,14 @@ Public Class FRM_REPORTS
         If COLUMNAS.Count = 0 Then Exit Sub
         Dim SNG_ANCHO As Single = e.MarginBounds.Width / COLUMNAS.Count
         Dim SNG_X As Single = e.MarginBounds.Left
-        Dim FORMATO As New StringFormat(StringFormatFlags.NoWrap)
-        FORMATO.Trimming = StringTrimming.EllipsisCharacter
         For Each COLUMNA As DataGridViewColumn In COLUMNAS
             Dim STR_TEXTO As String = COLUMNA.HeaderText
             If Not IsNothing(FILA) Then STR_TEXTO = CStr(FILA.Cells(COLUMNA.Index).FormattedValue)
-            e.Graphics.DrawString(STR_TEXTO, FUENTE, Brushes.Black, New RectangleF(SNG_X, SNG_Y, SNG_ANCHO - 4, FUENTE.GetHeight(e.Graphics) + 2), FORMATO)
+            'CADA TEXTO SE CORTA AL ANCHO DE SU COLUMNA
+            Do While STR_TEXTO.Length > 0 AndAlso e.Graphics.MeasureString(STR_TEXTO, FUENTE).Width > SNG_ANCHO - 4
+                STR_TEXTO = STR_TEXTO.Substring(0, STR_TEXTO.Length - 1)
+            Loop
+            e.Graphics.DrawString(STR_TEXTO, FUENTE, Brushes.Black, SNG_X, SNG_Y)
             SNG_X += SNG_ANCHO
         Next
     End Sub

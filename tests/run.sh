@@ -8,4 +8,4 @@ dotnet build -v q -nologo tests/ZALVORIO.Tests/ZALVORIO.Tests.vbproj
 bash stubs/start.sh
 export MONO_IOMAP=all LANG=es_ES.UTF-8
 RUNNER=$(ls ${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
-mono "$RUNNER" tests/ZALVORIO.Tests/bin/Debug/net48/ZALVORIO.Tests.dll -noappdomain -parallel none "$@"
+mono "$RUNNER" tests/ZALVORIO.Tests/bin/Debug/net48/ZALVORIO.Tests.dll -parallel none "$@"

@@ -20,6 +20,9 @@ Module BASE_DATOS
         C = New SqliteConnection("Data Source=" & RUTA)
         C.Open()
         CONEXIONES(BD) = C
+        Using CMD As New SqliteCommand("PRAGMA journal_mode = WAL; PRAGMA synchronous = OFF", C)
+            CMD.ExecuteNonQuery()
+        End Using
         If NUEVA AndAlso BD.ToUpperInvariant = "ERP_SOLDAVIO" Then
             EJECUTAR_FICHERO(C, "QueriesSQL.sql")
             EJECUTAR_FICHERO(C, "seed.sql")

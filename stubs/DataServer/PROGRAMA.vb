@@ -29,6 +29,7 @@ Module PROGRAMA
     End Sub
 
     Private Sub ATENDER(ByVal CTX As HttpListenerContext)
+        SIN_ESPERA(CTX)
         Dim ESTADO As Integer = 200
         Dim RESPUESTA As Byte()
         Try
@@ -59,6 +60,16 @@ Module PROGRAMA
             CTX.Response.Close()
         Catch ex As Exception
             Console.Error.WriteLine(ex.Message)
+        End Try
+    End Sub
+
+    'EL CLIENTE SOAP PIDE "100-continue" Y ESPERA SU ACK: SIN NAGLE EN EL SOCKET DE HttpListener (MONO) CADA
+    'RESPUESTA SALE AL MOMENTO EN VEZ DE ESPERAR ~40 MS
+    Private Sub SIN_ESPERA(ByVal CTX As HttpListenerContext)
+        Try
+            Dim CONEXION As Object = CTX.GetType.GetProperty("Connection", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(CTX)
+            CType(CONEXION.GetType.GetField("sock", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(CONEXION), Sockets.Socket).NoDelay = True
+        Catch ex As Exception
         End Try
     End Sub
 

@@ -37,9 +37,10 @@ Public Class AnalisisTests
         Guardar("INSERT INTO TBL_DIETARIO_EMPLEADOS (ID_USUARIO, CODIGO, NOMBRE) VALUES (" & LID_LOGIN & ",1,'ANA')")
         Guardar("INSERT INTO TBL_DIETARIO_EMPLEADOS (ID_USUARIO, CODIGO, NOMBRE) VALUES (" & LID_LOGIN & ",2,'LUIS')")
         ' March: ANA two appointments (and a deleted one), LUIS one; April: ANA one.
-        For Each cita In {New Integer() {3, 1, 0}, {3, 1, 0}, {3, 1, 1}, {3, 2, 0}, {4, 1, 0}}
+        Dim citas = New Integer(,) {{3, 1, 0}, {3, 1, 0}, {3, 1, 1}, {3, 2, 0}, {4, 1, 0}}
+        For i = 0 To citas.GetLength(0) - 1
             Guardar("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
-                    LID_LOGIN & "," & Fecha(cita(0), 6) & ",'10:00',30,'CITA'," & cita(1) & ",0,0,0,0," & cita(2) & ")")
+                    LID_LOGIN & "," & Fecha(citas(i, 0), 6) & ",'10:00',30,'CITA'," & citas(i, 1) & ",0,0,0,0," & citas(i, 2) & ")")
         Next
         GuardarFactura(2, 3, 80, lineas:={{1, 50}, {2, 30}})
         GuardarFactura(2, 4, 40, lineas:={{1, 40}})
@@ -79,9 +80,10 @@ Public Class AnalisisTests
         GuardarFactura(1, 3, 80, idTicket:=ticket)
         GuardarFactura(2, 4, 40)
         ' Expenses 20 in March and 5 in April; the income entry is not an expense.
-        For Each gasto In {New Object() {3, 2, 20}, {3, 1, 100}, {4, 2, 5}}
+        Dim gastos = New Integer(,) {{3, 2, 20}, {3, 1, 100}, {4, 2, 5}}
+        For i = 0 To gastos.GetLength(0) - 1
             Guardar("INSERT INTO TBL_GASTOS (ID_USUARIO, FECHA, TIPO, FPAGO, IMPORTE, DESCRIPCION, IMPAGO, ELIMINADO) VALUES (" &
-                    LID_LOGIN & "," & Fecha(gasto(0), 15) & "," & gasto(1) & ",1," & gasto(2) & ",'GASTO',0,0)")
+                    LID_LOGIN & "," & Fecha(gastos(i, 0), 15) & "," & gastos(i, 1) & ",1," & gastos(i, 2) & ",'GASTO',0,0)")
         Next
         ' A supplier invoice of March, due in two instalments of 15 in April and May.
         Dim vencimiento = LNG_SCALAR("SELECT MAX(ID) FROM TBL_VENCIMIENTOS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)

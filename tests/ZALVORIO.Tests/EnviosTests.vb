@@ -6,17 +6,6 @@ Public Class EnviosTests
 
     Private Shared ReadOnly DATOS As String = If(Environment.GetEnvironmentVariable("ZALVORIO_STUBS_DATA"), "/tmp/zalvorio-stubs")
 
-    Shared Sub New()
-        ' xunit.console -noappdomain leaves the runner's own .config in force: the program's settings are taken from
-        ' this assembly's copy of src/app.config, so the program talks to the stand-ins on this machine.
-        Dim config = Configuration.ConfigurationManager.OpenExeConfiguration(GetType(EnviosTests).Assembly.Location)
-        Dim seccion = CType(config.GetSection("applicationSettings/ZALVORIO.My.MySettings"), Configuration.ClientSettingsSection)
-        For Each s As Configuration.SettingElement In seccion.Settings
-            Dim tipo = ZALVORIO.My.MySettings.Default.Properties(s.Name).PropertyType
-            ZALVORIO.My.MySettings.Default(s.Name) = Convert.ChangeType(s.Value.ValueXml.InnerText, tipo)
-        Next
-    End Sub
-
     Private Shared Function CUENTA(fichero As String) As String()
         Return File.ReadAllLines(Path.Combine(DATOS, fichero))(0).Split("|"c)
     End Function

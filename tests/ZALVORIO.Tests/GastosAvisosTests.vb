@@ -53,7 +53,7 @@ Public Class GastosAvisosTests
                                               f.CMD_GUARDAR.PerformClick()
                                           End Sub)
         ' As the debt screen's "recibo" button opens it.
-        Ui.Run(Sub() FRM_GASTOS_DETALLE.Ficha(INT_ACCIONES.AÑADIR, idDeuda, 0, False))
+        Ui.Run(Sub() ZALVORIO.My.MyProject.Forms.FRM_GASTOS_DETALLE.Ficha(INT_ACCIONES.AÑADIR, idDeuda, 0, False))
 
         Assert.StartsWith("IMPORTE A CUENTA: ANA", descripcion)
         ' The debt screen's payments query (FRM_IMPAGADOS_DETALLE.LLENAR_GRID_COBROS).
@@ -73,7 +73,7 @@ Public Class GastosAvisosTests
                                               Assert.False(f.IsDisposed)
                                               f.CMD_SALIR.PerformClick()
                                           End Sub)
-        Ui.Run(Sub() FRM_GASTOS_DETALLE.Ficha(INT_ACCIONES.AÑADIR, 0, 0, False))
+        Ui.Run(Sub() ZALVORIO.My.MyProject.Forms.FRM_GASTOS_DETALLE.Ficha(INT_ACCIONES.AÑADIR, 0, 0, False))
 
         Assert.Equal({"DEBE INTRODUCIR EL IMPORTE ANTES DE CONTINUAR", "DEBE INTRODUCIR LA DESCRIPCION ANTES DE CONTINUAR"}, Ui.Messages.Skip(antes).ToArray())
         Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM TBL_GASTOS WHERE ID_USUARIO = " & LID_LOGIN))
@@ -105,7 +105,7 @@ Public Class GastosAvisosTests
                                            End Sub)
         Ui.Run(Sub()
                    LNG_CREDITO = CONSULTAR_CREDITO()
-                   FRM_DIETARIO_AVISOS.ShowDialog()
+                   ZALVORIO.My.MyProject.Forms.FRM_DIETARIO_AVISOS.ShowDialog()
                End Sub)
 
         Assert.Equal(1, citas)
@@ -125,7 +125,7 @@ Public Class GastosAvisosTests
                                                Assert.False(f.IsDisposed)
                                                f.CMD_SALIR.PerformClick()
                                            End Sub)
-        Ui.Run(Sub() FRM_DIETARIO_AVISOS.ShowDialog())
+        Ui.Run(Sub() ZALVORIO.My.MyProject.Forms.FRM_DIETARIO_AVISOS.ShowDialog())
 
         Assert.Contains("EL CAMPO MENSAJE NO PUEDE ESTAR VACÍO", Ui.Messages.Skip(antes).Single())
         Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM TBL_AUX_SMS WHERE ID_USUARIO = " & LID_LOGIN))

@@ -55,10 +55,14 @@ Public Class PrintingTests
                 tamanos.TryGetValue(fichero, anterior)
                 tamanos(fichero) = tamano
                 If tamano = 0 OrElse tamano <> anterior Then Continue For
-                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & fichero & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                ' 6 pt is the width of a character of the ticket's 8 pt fixed-pitch font on the page
+                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-fixed 6 """ & fichero & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim texto = p.StandardOutput.ReadToEnd()
                 p.WaitForExit()
-                If texto.Contains(marca) Then Return texto.Replace(ChrW(12), "").Split(ControlChars.Lf).Where(Function(l) l.Trim <> "").ToArray()
+                If Not texto.Contains(marca) Then Continue For
+                Dim lineas = texto.Replace(ChrW(12), "").Split(ControlChars.Lf).Where(Function(l) l.Trim <> "").ToArray()
+                Dim margen = lineas.Min(Function(l) l.Length - l.TrimStart().Length)
+                Return lineas.Select(Function(l) l.Substring(margen).TrimEnd()).ToArray()
             Next
         Next
         Throw New Exception("No PDF was printed with " & marca)

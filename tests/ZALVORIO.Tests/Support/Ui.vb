@@ -17,7 +17,7 @@ Public Module Ui
     ''' <summary>Runs the action on the UI thread and waits for it, rethrowing what it throws.</summary>
     Public Sub Run(action As Action)
         If UiThread Is Nothing Then
-            UiThread = New Thread(AddressOf Loop)
+            UiThread = New Thread(AddressOf UiLoop)
             UiThread.SetApartmentState(ApartmentState.STA)
             UiThread.IsBackground = True
             UiThread.Start()
@@ -50,7 +50,7 @@ Public Module Ui
         MessageHandler = handler
     End Sub
 
-    Private Sub Loop()
+    Private Sub UiLoop()
         Poll = New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler Poll.Tick, AddressOf Tick
         Poll.Start()
