@@ -259,6 +259,7 @@ Partial Class FRM_CLIENTES_SESIONES
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.GRID_LINEAS.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
         Me.GRID_LINEAS.RowHeadersWidth = 25
+        Me.GRID_LINEAS.RowTemplate.Height = 26
         Me.GRID_LINEAS.Size = New System.Drawing.Size(760, 161)
         Me.GRID_LINEAS.TabIndex = 2
         '

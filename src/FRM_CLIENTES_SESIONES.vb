@@ -310,7 +310,7 @@ Public Class FRM_CLIENTES_SESIONES
         If lid_buscado > 0 Then PONER_REFERENCIA(GRID_LINEAS.CurrentRow.Index, lid_buscado)
     End Sub
 
-    Private Sub GRID_LINEAS_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles GRID_LINEAS.RowsRemoved
+    Private Sub GRID_LINEAS_UserDeletedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles GRID_LINEAS.UserDeletedRow
         CALCULAR_TOTALES()
     End Sub
 

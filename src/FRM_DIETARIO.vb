@@ -47,7 +47,7 @@ Public Class FRM_DIETARIO
 
     Private Sub FRM_DIETARIO_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If SHW_DLG = False Then
-            Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+            If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         End If
     End Sub
 

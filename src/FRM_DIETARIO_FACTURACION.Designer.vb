@@ -186,7 +186,7 @@ Partial Class FRM_DIETARIO_FACTURACION
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.GRID_EMPLEADOS)
         Me.Controls.Add(Me.TST_BOTONERA)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.Name = "FRM_DIETARIO_FACTURACION"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -10,10 +10,6 @@ Public Class FRM_DIETARIO_FACTURACION
     ''' </summary>
     Private BOOL_CARGADO As Boolean = False
 
-    Private Sub FRM_DIETARIO_FACTURACION_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-    End Sub
-
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
@@ -67,6 +63,9 @@ Public Class FRM_DIETARIO_FACTURACION
         STR_QUERY &= " WHERE A.ID_USUARIO = " & LID_LOGIN
         STR_QUERY &= " ORDER BY A.CODIGO"
         LLENAR_GRID(GRID_EMPLEADOS, STR_QUERY, True, "", "")
+        ' The name column fits its text rather than filling the grid, so the figures beside it
+        ' stay in view.
+        If GRID_EMPLEADOS.Columns.Contains("EMPLEADO") Then GRID_EMPLEADOS.Columns("EMPLEADO").AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
         '*************************************************************************
         ' SUMAMOS LO FACTURADO POR TODOS LOS EMPLEADOS

@@ -21,7 +21,7 @@ Public Class FRM_GASTOS
     Dim tmrTimeNew As New Timer
 
     Private Sub FRM_GASTOS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
 

@@ -229,7 +229,7 @@ Partial Class FRM_GASTOS_DETALLE
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(158, Byte), Integer), CType(CType(196, Byte), Integer), CType(CType(243, Byte), Integer))
-        Me.ClientSize = New System.Drawing.Size(640, 214)
+        Me.ClientSize = New System.Drawing.Size(640, 230)
         Me.ControlBox = False
         Me.Controls.Add(Me.TXT_DESCRIPCION)
         Me.Controls.Add(Me.Label4)

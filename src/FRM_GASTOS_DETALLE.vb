@@ -93,7 +93,7 @@ Public Class FRM_GASTOS_DETALLE
                 LID_LOCAL = LID
                 If ODR("FECHA") IsNot DBNull.Value Then DTP_FECHA.Text = STR_FORMATO(ODR("FECHA").ToString, 1, 2)
                 If LNG_FILTRO(ODR("TIPO").ToString) = 2 Then RB_GASTO.Checked = True Else RB_INGRESO.Checked = True
-                CMB_FPAGO.SelectedValue = LNG_FILTRO(ODR("FPAGO").ToString)
+                CMB_FPAGO.SelectedValue = CInt(LNG_FILTRO(ODR("FPAGO").ToString))
                 TXT_IMPORTE.Text = STR_FORMATO(ODR("IMPORTE").ToString, 3, 2)
                 TXT_DESCRIPCION.Text = STR_FORMATO(ODR("DESCRIPCION").ToString, 6, 2)
                 LID_IMPAGO = LNG_FILTRO(ODR("IMPAGO").ToString)

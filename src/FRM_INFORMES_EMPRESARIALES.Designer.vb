@@ -186,7 +186,7 @@ Partial Class FRM_INFORMES_EMPRESARIALES
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.GRID_INFORMES)
         Me.Controls.Add(Me.TST_BOTONERA)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.MaximizeBox = False
         Me.Name = "FRM_INFORMES_EMPRESARIALES"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -10,10 +10,6 @@ Public Class FRM_INFORMES_EMPRESARIALES
     ''' </summary>
     Private BOOL_CARGADO As Boolean = False
 
-    Private Sub FRM_INFORMES_EMPRESARIALES_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-    End Sub
-
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
@@ -74,6 +70,9 @@ Public Class FRM_INFORMES_EMPRESARIALES
         If COMBO_FORMATO(CMB_MES) > 0 Then STR_QUERY &= " WHERE M.ID = " & COMBO_FORMATO(CMB_MES)
         STR_QUERY &= " ORDER BY M.ID"
         LLENAR_GRID(GRID_INFORMES, STR_QUERY, False, "", "")
+        ' The name column fits its text rather than filling the grid, so the figures beside it
+        ' stay in view.
+        If GRID_INFORMES.Columns.Contains("MES") Then GRID_INFORMES.Columns("MES").AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
         '*************************************************************************
         ' SUMAMOS LA DIFERENCIA DE LOS MESES MOSTRADOS

@@ -31,7 +31,7 @@ Partial Public Class FRM_PRINCIPAL
     End Sub
 
     Private Sub FRM_PRINCIPAL_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class FRM_PROVEEDORES
         '***********************************************************************************************************
         'PROCEDIMIENTO PARA QUITAR EL BORDE DEL FORMULARIO AL CAMBIAR DE TAMAÑO
         '***********************************************************************************************************
-        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
     Private Sub CMD_SALIR_Click(sender As Object, e As EventArgs) Handles CMD_SALIR.Click

@@ -88,6 +88,9 @@ Module BASE_DATOS
                     Dim DT As New DataTable("Table")
                     For I As Integer = 0 To N - 1
                         If TIPOS(I) Is Nothing Then TIPOS(I) = TIPO_DE_VALORES(FILAS, I)
+                        'LOS ENTEROS QUE NO SON BIGINT (INT, IDENTITY, 0 AS ID, COUNT) SON Int32 COMO EN SQL SERVER
+                        Dim J As Integer = I
+                        If TIPOS(I) Is GetType(Long) AndAlso R.GetDataTypeName(I).ToUpper <> "BIGINT" AndAlso FILAS.TrueForAll(Function(F) TypeOf F(J) Is DBNull OrElse Math.Abs(Convert.ToDouble(F(J))) <= Integer.MaxValue) Then TIPOS(I) = GetType(Integer)
                         Dim NOMBRE As String = R.GetName(I), K As Integer = 0
                         Do While DT.Columns.Contains(If(K = 0, NOMBRE, NOMBRE & K))
                             K += 1

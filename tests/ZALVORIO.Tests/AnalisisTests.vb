@@ -27,6 +27,25 @@ Public Class AnalisisTests
         Return id
     End Function
 
+    ''' <summary>
+    ''' The main window as the login leaves it, behind which the menus open their screens. Its Load
+    ''' is the login itself, which the test session has stood in for, so it is not run. Each test
+    ''' disposes it on the UI thread, which Mono's finalizers cannot do at exit.
+    ''' </summary>
+    Private Shared Function Principal() As FRM_MAIN
+        Dim main = ZALVORIO.My.MyProject.Forms.FRM_MAIN
+        If Not main.Visible Then
+            RemoveHandler main.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), main, "FRM_MAIN_Load"), EventHandler)
+            main.Show()
+        End If
+        Return main
+    End Function
+
+    Private Shared Sub Elegir(combo As ComboBox, texto As String)
+        combo.SelectedIndex = combo.FindStringExact(texto)
+        Assert.Equal(texto, combo.Text)
+    End Sub
+
     Private Shared Function Fila(grid As DataGridView, columna As String, valor As String) As DataGridViewRow
         Return grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) r.Cells(columna).Value.ToString = valor)
     End Function
@@ -46,12 +65,12 @@ Public Class AnalisisTests
         GuardarFactura(2, 4, 40, lineas:={{1, 40}})
 
         Ui.Run(Sub()
-                   ZALVORIO.My.MyProject.Forms.FRM_MAIN.RendimientoDeLosEmpleadosToolStripMenuItem.PerformClick()
+                   Dim main = Principal()
+                   main.RendimientoDeLosEmpleadosToolStripMenuItem.PerformClick()
                    Dim f = ZALVORIO.My.MyProject.Forms.FRM_DIETARIO_FACTURACION
-                   Assert.True(f.Visible)
-                   Assert.Same(ZALVORIO.My.MyProject.Forms.FRM_MAIN, f.MdiParent)
-                   f.CMB_AÑO.SelectedValue = AÑO
-                   f.CMB_MES.SelectedValue = 3
+                   Assert.Same(main, f.MdiParent)
+                   Elegir(f.CMB_AÑO, AÑO.ToString)
+                   Elegir(f.CMB_MES, "MARZO")
                    Dim ana = Fila(f.GRID_EMPLEADOS, "EMPLEADO", "ANA")
                    Dim luis = Fila(f.GRID_EMPLEADOS, "EMPLEADO", "LUIS")
                    Assert.Equal(2, CInt(ana.Cells("CITAS").Value))
@@ -60,7 +79,7 @@ Public Class AnalisisTests
                    Assert.Equal(30.0, CDbl(luis.Cells("TOTAL").Value))
                    Assert.Equal(80.0, DBL_FILTRO(f.TXT_IMPORTE.Text))
 
-                   f.CMB_MES.SelectedValue = 4
+                   Elegir(f.CMB_MES, "ABRIL")
                    ana = Fila(f.GRID_EMPLEADOS, "EMPLEADO", "ANA")
                    luis = Fila(f.GRID_EMPLEADOS, "EMPLEADO", "LUIS")
                    Assert.Equal(1, CInt(ana.Cells("CITAS").Value))
@@ -68,6 +87,7 @@ Public Class AnalisisTests
                    Assert.Equal(0, CInt(luis.Cells("CITAS").Value))
                    Assert.Equal(0.0, CDbl(luis.Cells("TOTAL").Value))
                    f.CMD_SALIR.PerformClick()
+                   main.Dispose()
                End Sub)
     End Sub
 
@@ -86,6 +106,8 @@ Public Class AnalisisTests
                     LID_LOGIN & "," & Fecha(gastos(i, 0), 15) & "," & gastos(i, 1) & ",1," & gastos(i, 2) & ",'GASTO',0,0)")
         Next
         ' A supplier invoice of March, due in two instalments of 15 in April and May.
+        Guardar("INSERT INTO TBL_VENCIMIENTOS_CABECERAS (ID_USUARIO, NUMERO, FECHA, HORA, PROVEEDOR, PAGADO, ELIMINADO) VALUES (" &
+                LID_LOGIN & ",'1'," & Fecha(3, 20) & "," & SQL_FORMATO("10:00", 5, 2) & ",0,0,0)")
         Dim vencimiento = LNG_SCALAR("SELECT MAX(ID) FROM TBL_VENCIMIENTOS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)
         For Each mes In {4, 5}
             Guardar("INSERT INTO TBL_VENCIMIENTOS_VTO (ID_USUARIO, ID_VENCIMIENTO, FECHA, IMPORTE, PAGADO, ELIMINADO) VALUES (" &
@@ -93,10 +115,11 @@ Public Class AnalisisTests
         Next
 
         Ui.Run(Sub()
-                   ZALVORIO.My.MyProject.Forms.FRM_MAIN.AnalisisDeNegocioToolStripMenuItem.PerformClick()
+                   Dim main = Principal()
+                   main.AnalisisDeNegocioToolStripMenuItem.PerformClick()
                    Dim f = ZALVORIO.My.MyProject.Forms.FRM_INFORMES_EMPRESARIALES
-                   Assert.True(f.Visible)
-                   f.CMB_AÑO.SelectedValue = AÑO
+                   Assert.Same(main, f.MdiParent)
+                   Elegir(f.CMB_AÑO, AÑO.ToString)
                    Assert.Equal(12, f.GRID_INFORMES.RowCount)
                    Dim esperado = New Double(,) {{3, 80, 20, 0, 60}, {4, 40, 5, 15, 20}, {5, 0, 0, 15, -15}, {6, 0, 0, 0, 0}}
                    For i = 0 To esperado.GetLength(0) - 1
@@ -106,6 +129,7 @@ Public Class AnalisisTests
                    Next
                    Assert.Equal(65.0, DBL_FILTRO(f.TXT_IMPORTE.Text))
                    f.CMD_SALIR.PerformClick()
+                   main.Dispose()
                End Sub)
     End Sub
 End Class

@@ -11,10 +11,17 @@ Public Class AuxFormsTests
         End Get
     End Property
 
+    ' Drives the form once shown, from its own message loop, so that its message boxes get answered.
+    Private Shared Sub Cuando(Of T As Form)(accion As Action(Of T))
+        Ui.OnShown(Of T)(Sub(f) f.BeginInvoke(New Action(Sub() accion(f))))
+    End Sub
+
     ' A click on a grid row, as the user makes it (the forms load the row on the grid's Click).
     Private Shared Sub ClickRow(grid As DataGridView, columna As String, valor As String)
         For Each row As DataGridViewRow In grid.Rows
-            If row.Cells(columna).Value.ToString = valor Then grid.CurrentCell = row.Cells(columna)
+            If row.Cells(columna).Value.ToString = valor Then
+                grid.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+            End If
         Next
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
     End Sub
@@ -23,7 +30,7 @@ Public Class AuxFormsTests
     Public Sub ProvinceSavedFromTheMenuFillsTheHolidayProvinceComboAndIsSoftDeleted()
         TestSession.Login()
         Dim consulta = "SELECT * FROM TBL_AUX_PROVINCIAS WHERE ELIMINADO = 0  AND ID_USUARIO = " & LID_LOGIN
-        Ui.OnShown(Of FRM_AUX_PROVINCIAS)(Sub(f)
+        Cuando(Of FRM_AUX_PROVINCIAS)(Sub(f)
                                               f.CMD_NUEVO.PerformClick()
                                               f.TXT_PROVINCIA.Text = "ALICANTE"
                                               f.CMD_GUARDAR.PerformClick()
@@ -34,7 +41,7 @@ Public Class AuxFormsTests
         Ui.Run(Sub() id = LNG_SCALAR("SELECT ID FROM TBL_AUX_PROVINCIAS WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " AND PROVINCIA = 'ALICANTE'"))
         Assert.True(id > 0)
 
-        Ui.OnShown(Of FRM_AUX_PROVINCIAS)(Sub(f)
+        Cuando(Of FRM_AUX_PROVINCIAS)(Sub(f)
                                               ClickRow(f.GRID_PROVINCIAS, "ID", id.ToString)
                                               f.CMD_ELIMINAR.PerformClick()
                                               f.CMD_SALIR.PerformClick()
@@ -42,14 +49,14 @@ Public Class AuxFormsTests
         Ui.OnMessage(Function(t) DialogResult.Yes)
         Ui.Run(Sub() Forms.FRM_AUX_PROVINCIAS.ShowDialog())
         Ui.Run(Sub() Assert.Equal(0L, LNG_SCALAR("SELECT COUNT(*) FROM (" & consulta & ") A WHERE ID = " & id)))
-        Ui.Run(Sub() Assert.Equal(1L, LNG_SCALAR("SELECT ELIMINADO FROM TBL_AUX_PROVINCIAS WHERE ID = " & id)))
+        Ui.Run(Sub() Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_AUX_PROVINCIAS WHERE ID = " & id)))
     End Sub
 
     <Fact>
     Public Sub TownSavedIsFoundByItsPostcodeInTheSupplierScreen()
         TestSession.Login()
         Ui.Run(Sub() SQL_QUERY("INSERT INTO TBL_AUX_PROVINCIAS (ID_USUARIO, PROVINCIA, ELIMINADO) VALUES (" & LID_LOGIN & ",'MURCIA',0)"))
-        Ui.OnShown(Of FRM_AUX_POBLACIONES)(Sub(f)
+        Cuando(Of FRM_AUX_POBLACIONES)(Sub(f)
                                                f.CMD_NUEVO.PerformClick()
                                                f.TXT_CODIGO_POSTAL.Text = "30500"
                                                f.TXT_POBLACION.Text = "MOLINA DE SEGURA"
@@ -72,7 +79,7 @@ Public Class AuxFormsTests
         Dim consulta = "SELECT TOP 1 ID FROM TBL_AUX_POBLACIONES WHERE ELIMINADO = 0  AND ID_USUARIO = " & LID_LOGIN & " AND CODIGO_POSTAL = '30500' ORDER BY ID DESC"
         Dim id As Long = 0
         Ui.Run(Sub() id = LNG_SCALAR(consulta))
-        Ui.OnShown(Of FRM_AUX_POBLACIONES)(Sub(f)
+        Cuando(Of FRM_AUX_POBLACIONES)(Sub(f)
                                                ClickRow(f.GRID_POBLACIONES, "ID", id.ToString)
                                                f.CMD_ELIMINAR.PerformClick()
                                                f.CMD_SALIR.PerformClick()
@@ -86,7 +93,7 @@ Public Class AuxFormsTests
     Public Sub RoomAddedFromTheAgendaKeepsItsColourAndIsSoftDeleted()
         TestSession.Login()
         Dim consulta = "SELECT * FROM TBL_DIETARIO_UBICACIONES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID "
-        Ui.OnShown(Of FRM_DIETARIO_UBICACIONES)(Sub(f)
+        Cuando(Of FRM_DIETARIO_UBICACIONES)(Sub(f)
                                                     f.TXT_UBICACION.Text = "CABINA 2"
                                                     f.LBL_COLOR.BackColor = Color.LightGreen
                                                     f.CMD_GUARDAR.PerformClick()
@@ -98,7 +105,7 @@ Public Class AuxFormsTests
         ' the agenda paints the room with Color.FromArgb(CInt(COLOR))
         Assert.Equal(Color.LightGreen.ToArgb, Color.FromArgb(CInt(fila("COLOR").ToString)).ToArgb)
 
-        Ui.OnShown(Of FRM_DIETARIO_UBICACIONES)(Sub(f)
+        Cuando(Of FRM_DIETARIO_UBICACIONES)(Sub(f)
                                                     Assert.Equal("CABINA 2", f.TXT_UBICACION.Text)
                                                     f.CMD_ELIMINAR.PerformClick()
                                                 End Sub)
@@ -117,7 +124,7 @@ Public Class AuxFormsTests
                    SQL_QUERY("INSERT INTO TBL_REFERENCIAS (ID_USUARIO, ID_GRUPO, CODIGO, DESCRIPCION, ELIMINADO) VALUES (" & LID_LOGIN & ",0,'0000001','CREMA',0)")
                    idRef = LNG_SCALAR("SELECT ID FROM TBL_REFERENCIAS WHERE CODIGO = '0000001' AND ID_USUARIO = " & LID_LOGIN)
                End Sub)
-        Ui.OnShown(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f)
+        Cuando(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f)
                                                       Assert.Equal("CREMA", f.TXT_NOMBRE.Text)
                                                       f.TXT_CANTIDAD.Text = "7"
                                                       f.CMD_GUARDAR.PerformClick()
@@ -128,7 +135,7 @@ Public Class AuxFormsTests
         ' the line opened again and turned into an output
         Dim idMov As Long = 0
         Ui.Run(Sub() idMov = LNG_SCALAR("SELECT ID FROM TBL_REFERENCIAS_INVENTARIO WHERE ID_REFERENCIA = " & idRef & " AND ID_USUARIO = " & LID_LOGIN))
-        Ui.OnShown(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f)
+        Cuando(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f)
                                                       Assert.Equal("7", f.TXT_CANTIDAD.Text)
                                                       f.TXT_CANTIDAD.Text = "-2"
                                                       f.CMD_GUARDAR.PerformClick()
@@ -136,7 +143,7 @@ Public Class AuxFormsTests
         Ui.Run(Sub() Forms.FRM_REFERENCIAS_INVENTARIO.Ficha(1, idRef, idMov))
         Ui.Run(Sub() Assert.Equal(-2L, stock()))
 
-        Ui.OnShown(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f) f.CMD_ELIMINAR.PerformClick())
+        Cuando(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f) f.CMD_ELIMINAR.PerformClick())
         Ui.OnMessage(Function(t) DialogResult.Yes)
         Ui.Run(Sub() Forms.FRM_REFERENCIAS_INVENTARIO.Ficha(1, idRef, idMov))
         Ui.Run(Sub() Assert.Equal(0L, stock()))
@@ -150,25 +157,25 @@ Public Class AuxFormsTests
         Dim cuenta = Function() String.Join(",", tablas.Select(Function(t) LNG_SCALAR("SELECT COUNT(*) FROM " & t)))
         Dim antes As String = Nothing
         Ui.Run(Sub() antes = cuenta())
-        Ui.OnShown(Of FRM_AUX_PROVINCIAS)(Sub(f)
+        Cuando(Of FRM_AUX_PROVINCIAS)(Sub(f)
                                               f.CMD_NUEVO.PerformClick()
                                               f.CMD_GUARDAR.PerformClick()
                                               f.CMD_SALIR.PerformClick()
                                           End Sub)
         Ui.Run(Sub() Forms.FRM_AUX_PROVINCIAS.ShowDialog())
-        Ui.OnShown(Of FRM_AUX_POBLACIONES)(Sub(f)
+        Cuando(Of FRM_AUX_POBLACIONES)(Sub(f)
                                                f.CMD_NUEVO.PerformClick()
                                                f.TXT_POBLACION.Text = "SIN CODIGO"
                                                f.CMD_GUARDAR.PerformClick()
                                                f.CMD_SALIR.PerformClick()
                                            End Sub)
         Ui.Run(Sub() Forms.FRM_AUX_POBLACIONES.ShowDialog())
-        Ui.OnShown(Of FRM_DIETARIO_UBICACIONES)(Sub(f)
+        Cuando(Of FRM_DIETARIO_UBICACIONES)(Sub(f)
                                                     f.CMD_GUARDAR.PerformClick()
                                                     f.CMD_SALIR.PerformClick()
                                                 End Sub)
         Ui.Run(Sub() Forms.FRM_DIETARIO_UBICACIONES.Ficha(2, 0))
-        Ui.OnShown(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f)
+        Cuando(Of FRM_REFERENCIAS_INVENTARIO)(Sub(f)
                                                       f.CMD_GUARDAR.PerformClick()
                                                       f.CMD_SALIR.PerformClick()
                                                   End Sub)

@@ -64,17 +64,20 @@ Public Class GastosAvisosTests
     Public Sub UnMovimientoSinImporteOSinDescripcionNoSeGuarda()
         TestSession.Login()
         Dim antes = Ui.Messages.Count
-        Ui.OnShown(Of FRM_GASTOS_DETALLE)(Sub(f)
-                                              f.TXT_DESCRIPCION.Text = "COMPRA"
-                                              f.CMD_GUARDAR.PerformClick()
-                                              f.TXT_IMPORTE.Text = "5"
-                                              f.TXT_DESCRIPCION.Text = ""
-                                              f.CMD_GUARDAR.PerformClick()
-                                              Assert.False(f.IsDisposed)
-                                              f.CMD_SALIR.PerformClick()
-                                          End Sub)
+        Dim abierto As Boolean
+        ' The clicks run after the handler returns, so that their message boxes can be answered.
+        Ui.OnShown(Of FRM_GASTOS_DETALLE)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                              f.TXT_DESCRIPCION.Text = "COMPRA"
+                                                                              f.CMD_GUARDAR.PerformClick()
+                                                                              f.TXT_IMPORTE.Text = "5"
+                                                                              f.TXT_DESCRIPCION.Text = ""
+                                                                              f.CMD_GUARDAR.PerformClick()
+                                                                              abierto = Not f.IsDisposed
+                                                                              f.CMD_SALIR.PerformClick()
+                                                                          End Sub)))
         Ui.Run(Sub() ZALVORIO.My.MyProject.Forms.FRM_GASTOS_DETALLE.Ficha(INT_ACCIONES.AÑADIR, 0, 0, False))
 
+        Assert.True(abierto)
         Assert.Equal({"DEBE INTRODUCIR EL IMPORTE ANTES DE CONTINUAR", "DEBE INTRODUCIR LA DESCRIPCION ANTES DE CONTINUAR"}, Ui.Messages.Skip(antes).ToArray())
         Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM TBL_GASTOS WHERE ID_USUARIO = " & LID_LOGIN))
     End Sub
@@ -96,19 +99,19 @@ Public Class GastosAvisosTests
         Dim pendientes = "SELECT COUNT(*) FROM CS_DIETARIO_ENVIO WHERE ID_USUARIO = " & LID_LOGIN & " AND FECHA_ENVIO = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)
         Assert.Equal(1, LNG_SCALAR(pendientes))
 
-        Dim citas As Integer = -1
-        Ui.OnShown(Of FRM_DIETARIO_AVISOS)(Sub(f)
-                                               citas = f.GRID_CITAS.RowCount
-                                               f.CMD_ENVIAR.PerformClick()
-                                               Assert.Equal(0, f.GRID_CITAS.RowCount)
-                                               f.CMD_SALIR.PerformClick()
-                                           End Sub)
+        Dim citas As Integer = -1, quedan As Integer = -1
+        Ui.OnShown(Of FRM_DIETARIO_AVISOS)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                               citas = f.GRID_CITAS.RowCount
+                                                                               f.CMD_ENVIAR.PerformClick()
+                                                                               quedan = f.GRID_CITAS.RowCount
+                                                                               f.CMD_SALIR.PerformClick()
+                                                                           End Sub)))
         Ui.Run(Sub()
                    LNG_CREDITO = CONSULTAR_CREDITO()
                    ZALVORIO.My.MyProject.Forms.FRM_DIETARIO_AVISOS.ShowDialog()
                End Sub)
 
-        Assert.Equal(1, citas)
+        Assert.Equal({1, 0}, {citas, quedan})
         Assert.Equal(0, LNG_SCALAR(pendientes))
         Assert.Equal(1, LNG_SCALAR("SELECT CAST(AVISO_ENVIADO AS BIGINT) FROM TBL_DIETARIO WHERE ID = " & idCita))
         Dim dia = CType(Weekday(mañana, FirstDayOfWeek.Monday), DIA_SEMANA).ToString
@@ -119,13 +122,16 @@ Public Class GastosAvisosTests
     Public Sub ElMensajeDeAvisoVacioNoSeGuarda()
         TestSession.Login()
         Dim antes = Ui.Messages.Count
-        Ui.OnShown(Of FRM_DIETARIO_AVISOS)(Sub(f)
-                                               f.TXT_MENSAJE.Text = ""
-                                               f.CMD_GUARDAR.PerformClick()
-                                               Assert.False(f.IsDisposed)
-                                               f.CMD_SALIR.PerformClick()
-                                           End Sub)
+        Dim abierto As Boolean
+        Ui.OnShown(Of FRM_DIETARIO_AVISOS)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                                               f.TXT_MENSAJE.Text = ""
+                                                                               f.CMD_GUARDAR.PerformClick()
+                                                                               abierto = Not f.IsDisposed
+                                                                               f.CMD_SALIR.PerformClick()
+                                                                           End Sub)))
         Ui.Run(Sub() ZALVORIO.My.MyProject.Forms.FRM_DIETARIO_AVISOS.ShowDialog())
+
+        Assert.True(abierto)
 
         Assert.Contains("EL CAMPO MENSAJE NO PUEDE ESTAR VACÍO", Ui.Messages.Skip(antes).Single())
         Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM TBL_AUX_SMS WHERE ID_USUARIO = " & LID_LOGIN))

@@ -9,14 +9,17 @@ Public Class LoginTests
 
     ''' <summary>Shows FRM_LOGIN as HACER_LOGIN does, types user and password and presses Aceptar.</summary>
     Private Shared Sub Entrar(usuario As String, clave As String)
+        ' The login server comes from the program's settings (src/app.config): never the vendor's host.
+        Assert.StartsWith("http://127.0.0.1:", STR_SERVIDOR_LOGIN)
         LID_LOGIN = 0
         STR_TOKEN = OBTENER_TOKEN()
-        Ui.OnShown(Of FRM_LOGIN)(Sub(f)
-                                     f.TXT_USUARIO.Text = usuario
-                                     f.TXT_CONTRASEÑA.Text = clave
-                                     f.CMD_ACEPTAR.PerformClick()
-                                     If Not f.IsDisposed Then f.CMD_SALIR.PerformClick()
-                                 End Sub)
+        ' The click runs after the handler returns, so the poll that answers its message box is free.
+        Ui.OnShown(Of FRM_LOGIN)(Sub(f) f.BeginInvoke(Sub()
+                                                          f.TXT_USUARIO.Text = usuario
+                                                          f.TXT_CONTRASEÑA.Text = clave
+                                                          f.CMD_ACEPTAR.PerformClick()
+                                                          If Not f.IsDisposed Then f.CMD_SALIR.PerformClick()
+                                                      End Sub))
         Ui.Run(Sub() Forms.FRM_LOGIN.ShowDialog())
     End Sub
 

@@ -84,7 +84,9 @@ Public Module Ui
             End SyncLock
             If handler IsNot Nothing Then
                 Seen.Add(f)
-                handler(f)
+                ' Run from the form's own message loop, not inside this tick: Mono fires no tick
+                ' while a tick runs, so a message box the handler opens is answered only this way.
+                f.BeginInvoke(Sub() handler(f))
             End If
         Next
         Seen.RemoveWhere(Function(f) f.IsDisposed)
