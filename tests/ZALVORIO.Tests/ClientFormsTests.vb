@@ -91,12 +91,12 @@ Public Class ClientFormsTests
     Public Sub SessionAddedFromTheBonoCountsAsAVisitAndKeepsTheBonoProducts()
         TestSession.Login()
         Ui.Messages.Clear()
-        Dim tipo, referencia As Long
+        Dim referencia As Long
         Ui.Run(Sub()
                    SQL_QUERY("INSERT INTO TBL_REFERENCIAS (ID_USUARIO, CODIGO, DESCRIPCION, PVP, ELIMINADO) VALUES (" & LID_LOGIN & ",'CH01','CHAMPU KERATINA',12,0)")
                    referencia = LNG_SCALAR("SELECT ID FROM TBL_REFERENCIAS WHERE CODIGO = 'CH01' AND ID_USUARIO = " & LID_LOGIN)
                    SQL_QUERY("INSERT INTO TBL_AUX_BONOS (ID_USUARIO, NOMBRE, OBSERVACIONES, VISITAS, IMPORTE, ELIMINADO) VALUES (" & LID_LOGIN & ",'BONO 5 LAVADOS','',5,60,0)")
-                   tipo = LNG_SCALAR("SELECT ID FROM TBL_AUX_BONOS WHERE NOMBRE = 'BONO 5 LAVADOS' AND ID_USUARIO = " & LID_LOGIN)
+                   Dim tipo As Long = LNG_SCALAR("SELECT ID FROM TBL_AUX_BONOS WHERE NOMBRE = 'BONO 5 LAVADOS' AND ID_USUARIO = " & LID_LOGIN)
                    SQL_QUERY("INSERT INTO TBL_AUX_BONOS_REF (ID_USUARIO, ID_BONO, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, ELIMINADO) VALUES (" & LID_LOGIN & "," & tipo & "," & referencia & ",'CH01','CHAMPU KERATINA',1,0)")
                End Sub)
 
@@ -104,7 +104,7 @@ Public Class ClientFormsTests
         Dim pendientes As String = ""
         Dim propuestas As String = ""
         Ui.OnShown(Of FRM_CLIENTES_BONOS)(Sub(f)
-                                              f.CMB_BONO.SelectedValue = tipo
+                                              f.CMB_BONO.SelectedIndex = f.CMB_BONO.FindStringExact("BONO 5 LAVADOS")
                                               f.CMD_AÑADIR.PerformClick()
                                               visitas = f.GRID_VISITAS.Rows.Count
                                               pendientes = f.TXT_PENDIENTES.Text
