@@ -56,6 +56,7 @@ Public Class FRM_REPORTS
     End Sub
 
     Private Sub FRM_REPORTS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ASIGNAR_COLOR_FORM(Me)
         LLENAR_GRID(GRID_REPORT, STR_SQL_REPORT, True, "", "")
         GRID_LINEAS.Visible = STR_SQL_LINEAS <> ""
         If GRID_LINEAS.Visible Then LLENAR_GRID(GRID_LINEAS, STR_SQL_LINEAS, True, "", "")

@@ -353,6 +353,17 @@ Module MOD_PANTALLAS
 
         Next
 
+        'LAS FICHAS SE CIERRAN CON DISPOSE: MONO DEJA ENTONCES DESACTIVADAS LAS VENTANAS QUE DESACTIVO AL MOSTRARLAS
+        AddHandler FORMULARIO.Disposed, AddressOf REACTIVAR_VENTANAS
+    End Sub
+
+    Private Sub REACTIVAR_VENTANAS(ByVal sender As Object, ByVal e As EventArgs)
+        Dim FICHA As Form = CType(sender, Form)
+        If Not FICHA.Modal Then Exit Sub
+        Dim MODAL As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F IsNot FICHA AndAlso F.Modal AndAlso Not F.IsDisposed)
+        For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
+            If F IsNot FICHA AndAlso (MODAL Is Nothing OrElse F Is MODAL) Then F.Enabled = True
+        Next
     End Sub
 
     Public Sub CARGAR_PANTALLA(ByVal FRM As Form, Optional ByVal TOP_MOST As Boolean = False, Optional ByVal HIDE As Boolean = False)

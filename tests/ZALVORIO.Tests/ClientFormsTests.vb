@@ -103,9 +103,12 @@ Public Class ClientFormsTests
         Dim visitas As Integer = -1
         Dim pendientes As String = ""
         Dim propuestas As String = ""
+        Dim activa As Boolean = False
         Ui.OnShown(Of FRM_CLIENTES_BONOS)(Sub(f)
                                               f.CMB_BONO.SelectedIndex = f.CMB_BONO.FindStringExact("BONO 5 LAVADOS")
                                               f.CMD_AÑADIR.PerformClick()
+                                              ' the session closes with Dispose: the bono screen is usable again
+                                              activa = f.Enabled
                                               visitas = f.GRID_VISITAS.Rows.Count
                                               pendientes = f.TXT_PENDIENTES.Text
                                               f.CMD_SALIR.PerformClick()
@@ -120,6 +123,7 @@ Public Class ClientFormsTests
 
         Assert.Contains(Ui.Messages, Function(m) m.Contains("EL CAMPO OBSERVACIONES NO PUEDE ESTAR VACÍO"))
         Assert.Equal("CH01|" & STR_FORMATO("12", 3, 2), propuestas)
+        Assert.True(activa)
         Assert.Equal(1, visitas)
         Assert.Equal("4", pendientes)
         Dim linea = Filas("SELECT A.ID_VISITA, A.CANTIDAD, B.ID_BONO FROM TBL_REFERENCIAS_SESIONES A INNER JOIN TBL_CLIENTES_BONOS_VISITAS B ON A.ID_VISITA = B.ID WHERE A.ELIMINADO = 0 AND B.ELIMINADO = 0 AND A.ID_REFERENCIA = " & referencia & " AND A.ID_USUARIO = " & LID_LOGIN)
