@@ -1,12 +1,15 @@
 #!/usr/bin/env bash
 # Sets up what the stand-ins need on this machine (run as root by .ci/run and before the start):
-# the Spanish locale, the stand-in printer queue and the certificate of the SMTP stand-in.
+# the Spanish locale, the forms' font, the stand-in printer queue and the certificate of the SMTP stand-in.
 set -e
 cd "$(dirname "$0")/.."
 # --- the Spanish locale (LANG=es_ES.UTF-8: Mono reads the program's UTF-8 schema with it) ---
 if ! locale -a 2>/dev/null | grep -qi '^es_ES.utf8$'; then
   sed -i '/es_ES.UTF-8/s/^# //' /etc/locale.gen && locale-gen >/dev/null
 fi
+# --- the forms' fonts: Wine's Tahoma (fonts-wine), which the forms name, in fontconfig's path ---
+mkdir -p /usr/local/share/fonts
+if [ ! -e /usr/local/share/fonts/wine ]; then ln -s /usr/share/wine/fonts /usr/local/share/fonts/wine && fc-cache -f >/dev/null; fi
 # --- printer (issue 8) ---
 # CUPS with a cups-pdf queue "PDF" as the default printer: each job becomes a PDF in ~/PDF.
 pgrep -x cupsd >/dev/null || cupsd
