@@ -23,12 +23,8 @@ Module MOD_OPERACIONES
             strNombreSistemaFichero = Space(200)
             ' The first three characters of the system directory, such as "C:\", are the root of
             ' the system volume.
-            Try
-                PATH = Environment.SystemDirectory.Substring(0, 3)
-                lngResultado = GetVolumeInformation(PATH, strNombreVolumen, 200, lNumeroSerieVolumen, lngLongitudMaximaComponentes, LngFlagSistemaFichero, strNombreSistemaFichero, 200)
-            Catch ex As Exception When TypeOf ex Is ArgumentOutOfRangeException OrElse TypeOf ex Is TypeLoadException
-                ' Off Windows (Mono) there is no system drive and no kernel32: the volume serial stays 0.
-            End Try
+            PATH = Environment.SystemDirectory.Substring(0, 3)
+            lngResultado = GetVolumeInformation(PATH, strNombreVolumen, 200, lNumeroSerieVolumen, lngLongitudMaximaComponentes, LngFlagSistemaFichero, strNombreSistemaFichero, 200)
             ' Both parts become Long and are added, not joined. A volume serial of 1234567890 plus
             ' MAC digits "001122334455" (read as 1122334455) gives 2356902345, and Right keeps at
             ' most the last 15 digits.
