@@ -27,20 +27,6 @@ Public Class AnalisisTests
         Return id
     End Function
 
-    ''' <summary>
-    ''' The main window as the login leaves it, behind which the menus open their screens. Its Load
-    ''' is the login itself, which the test session has stood in for, so it is not run. Each test
-    ''' disposes it on the UI thread, which Mono's finalizers cannot do at exit.
-    ''' </summary>
-    Private Shared Function Principal() As FRM_MAIN
-        Dim main = ZALVORIO.My.MyProject.Forms.FRM_MAIN
-        If Not main.Visible Then
-            RemoveHandler main.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), main, "FRM_MAIN_Load"), EventHandler)
-            main.Show()
-        End If
-        Return main
-    End Function
-
     Private Shared Sub Elegir(combo As ComboBox, texto As String)
         combo.SelectedIndex = combo.FindStringExact(texto)
         Assert.Equal(texto, combo.Text)

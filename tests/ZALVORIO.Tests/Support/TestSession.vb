@@ -17,4 +17,18 @@ Public Module TestSession
         SQL_ACTUALIZAR_BD()
         Return tenant
     End Function
+
+    ''' <summary>
+    ''' The main window as the login leaves it, behind which the menus open their screens. Its Load
+    ''' is the login itself, which the test session has stood in for, so it is not run. Each test
+    ''' disposes it on the UI thread, which Mono's finalizers cannot do at exit.
+    ''' </summary>
+    Public Function Principal() As FRM_MAIN
+        Dim main = ZALVORIO.My.MyProject.Forms.FRM_MAIN
+        If Not main.Visible Then
+            RemoveHandler main.Load, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), main, "FRM_MAIN_Load"), EventHandler)
+            main.Show()
+        End If
+        Return main
+    End Function
 End Module
