@@ -40,7 +40,7 @@ Partial Class FRM_AUX_BONOS
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TXT_IMPORTE = New System.Windows.Forms.TextBox()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView()
+        Me.GRID_LINEAS = New DataGridViewMono()
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -425,7 +425,7 @@ Partial Class FRM_AUX_BONOS
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TXT_IMPORTE As System.Windows.Forms.TextBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents TXT_NOMBRE As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TXT_VISITAS As System.Windows.Forms.TextBox

@@ -150,9 +150,9 @@ Public Class FRM_CLIENTES
 
                         LNGID = LNG_FILTRO(DR("ID").ToString)
 
-                        STR_SQL = " UPDATE TBL_CLIENTES AS A SET A.CODIGO = "
+                        STR_SQL = " UPDATE TBL_CLIENTES SET CODIGO = "
                         STR_SQL &= SQL_FORMATO(LNG_RECORD.ToString.PadLeft(5, "0"c), 6, 2)
-                        STR_SQL &= " WHERE A.ID = " & LNGID & " AND ID_USUARIO = " & LID_LOGIN
+                        STR_SQL &= " WHERE ID = " & LNGID & " AND ID_USUARIO = " & LID_LOGIN
 
 
                         If Not SQL_QUERY(STR_SQL, "", "") Then

@@ -134,7 +134,7 @@ Public Class FRM_CLIENTES_CUMPLEAÑOS
 
     Private Sub GUARDAR()
         Dim STR_SQL As String = ""
-        LID_LOCAL = CInt(LNG_SCALAR("SELECT COUNT(ID) AS CUENTA FROM TBL_AUX_SMS WHERE ID_USUARIO = " & LID_LOGIN, "", ""))
+        LID_LOCAL = CInt(LNG_SCALAR("SELECT TOP 1 ID FROM TBL_AUX_SMS WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY ID ASC", "", ""))
 
         Select Case LID_LOCAL
             Case 0

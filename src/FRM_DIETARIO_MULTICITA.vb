@@ -116,7 +116,7 @@ Public Class FRM_DIETARIO_MULTICITA
             ' lng_Repeticiones caps the total number of appointments, not the number per weekday.
             ' For example, 3 repetitions with two days checked give 3 appointments, and the rest
             ' of the window is skipped.
-            If lng_contador < lng_Repeticiones And (CHK_LUNES.Checked And Weekday(DTM_Temporal) = 1 Or CHK_MARTES.Checked And Weekday(DTM_Temporal) = 2 Or CHK_MIERCOLES.Checked And Weekday(DTM_Temporal) = 3 Or CHK_JUEVES.Checked And Weekday(DTM_Temporal) = 4 Or CHK_VIERNES.Checked And Weekday(DTM_Temporal) = 5 Or CHK_SABADO.Checked And Weekday(DTM_Temporal) = 6 Or CHK_DOMINGO.Checked And Weekday(DTM_Temporal) = 7) Then
+            If lng_contador < lng_Repeticiones And (CHK_LUNES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 1 Or CHK_MARTES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 2 Or CHK_MIERCOLES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 3 Or CHK_JUEVES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 4 Or CHK_VIERNES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 5 Or CHK_SABADO.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 6 Or CHK_DOMINGO.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 7) Then
 
                 lng_contador += 1
                 Str_SQL = "INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, UBICACION, AVISO, ELIMINADO)"
@@ -210,7 +210,7 @@ Public Class FRM_DIETARIO_MULTICITA
 
             Dim DTM_Temporal As Date = DateAdd(DateInterval.Day, intValor, DTM_Inicio)
 
-            If lng_contador < lng_Repeticiones And (CHK_LUNES.Checked And Weekday(DTM_Temporal) = 1 Or CHK_MARTES.Checked And Weekday(DTM_Temporal) = 2 Or CHK_MIERCOLES.Checked And Weekday(DTM_Temporal) = 3 Or CHK_JUEVES.Checked And Weekday(DTM_Temporal) = 4 Or CHK_VIERNES.Checked And Weekday(DTM_Temporal) = 5 Or CHK_SABADO.Checked And Weekday(DTM_Temporal) = 6 Or CHK_DOMINGO.Checked And Weekday(DTM_Temporal) = 7) Then
+            If lng_contador < lng_Repeticiones And (CHK_LUNES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 1 Or CHK_MARTES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 2 Or CHK_MIERCOLES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 3 Or CHK_JUEVES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 4 Or CHK_VIERNES.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 5 Or CHK_SABADO.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 6 Or CHK_DOMINGO.Checked And Weekday(DTM_Temporal, FirstDayOfWeek.Monday) = 7) Then
                 lng_contador += 1
                 ' Durations in CMB_TIEMPO are multiples of 15, so a clash is any booking that
                 ' starts between the chosen hour and the last quarter-hour the appointment covers.

@@ -56,7 +56,7 @@ Partial Class FRM_FACTURAS_DETALLE
         Me.TXT_TOTAL = New System.Windows.Forms.TextBox
         Me.TXT_IVA = New System.Windows.Forms.TextBox
         Me.TXT_BASE_IMP = New System.Windows.Forms.TextBox
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView
+        Me.GRID_LINEAS = New DataGridViewMono
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -909,7 +909,7 @@ Partial Class FRM_FACTURAS_DETALLE
     Friend WithEvents TXT_TOTAL As System.Windows.Forms.TextBox
     Friend WithEvents TXT_IVA As System.Windows.Forms.TextBox
     Friend WithEvents TXT_BASE_IMP As System.Windows.Forms.TextBox
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents CMD_SALIR As System.Windows.Forms.ToolStripButton
     Friend WithEvents CMD_PERSONALIZAR As System.Windows.Forms.ToolStripButton
     Friend WithEvents CMD_CLIENTE_DEPASO As System.Windows.Forms.Button

@@ -4,7 +4,7 @@ Public Class FRM_IMPAGADOS
     'FILTROS PARA LOS DESPLEGABLES
     Dim BOOL_CARGADO As Boolean = False 'ESTA VARIABLE SE USA PARA CONTROLAR QUE NO SE DISPARE EL EVENTO DE CARGAR COSAS EN EL GRID CUANDO SE ESTAN HACIENDO FILTRADOS
     Private Sub FRM_GASTOS_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
-        FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        If FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()

@@ -6,7 +6,7 @@ Public Class FRM_PEDIDOS
     Dim tmrTimeNew As New Timer
     Dim BOOL_CARGADO As Boolean = False
     Private Sub FRM_GASTOS_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        If Me.FormBorderStyle <> System.Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
     End Sub
 
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click

@@ -2,7 +2,7 @@ Partial Class FRM_PRINCIPAL
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents PNL_DTO As System.Windows.Forms.Panel
     Friend WithEvents CMD_AD As System.Windows.Forms.Button
     Friend WithEvents Label15 As System.Windows.Forms.Label

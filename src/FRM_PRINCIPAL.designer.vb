@@ -33,7 +33,7 @@ Partial Class FRM_PRINCIPAL
         Me.Label20 = New System.Windows.Forms.Label
         Me.TXT_CANJEAR = New System.Windows.Forms.TextBox
         Me.TXT_BUSCAR = New System.Windows.Forms.TextBox
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView
+        Me.GRID_LINEAS = New DataGridViewMono
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn

@@ -52,7 +52,7 @@ Public Class FRM_SMS
     End Sub
 
     Private Sub FRM_FACTURAS_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
-        FormBorderStyle = FormBorderStyle.None
+        If FormBorderStyle <> FormBorderStyle.None Then FormBorderStyle = FormBorderStyle.None
     End Sub
 
     Private Sub CMD_BUSCAR_Click(sender As Object, e As EventArgs) Handles CMD_BUSCAR.Click

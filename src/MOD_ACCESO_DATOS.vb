@@ -129,6 +129,9 @@ Module MOD_ACCESO_DATOS
     Public Function LLENAR_GRID(ByRef GRID As DataGridView, ByVal DT As DataTable, Optional ByVal BLN_ORDENABLE As Boolean = True) As Long
 
         Try
+            ' Mono sizes the columns left while it removes the old ones, formatting cells whose
+            ' row has lost a column a CellFormatting handler reads; unsized columns are not formatted.
+            For Each COLUMNA As DataGridViewColumn In GRID.Columns : COLUMNA.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : Next
             GRID.DataSource = Nothing
             GRID.DataSource = DT
             GRID.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None

@@ -5,7 +5,7 @@ Partial Class TP_PRINCIPAL
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TXT_BUSCAR As System.Windows.Forms.TextBox
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents id As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Id_referencia As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Referencia As System.Windows.Forms.DataGridViewTextBoxColumn

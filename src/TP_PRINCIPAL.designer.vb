@@ -17,7 +17,7 @@ Partial Class TP_PRINCIPAL
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.TXT_BUSCAR = New System.Windows.Forms.TextBox
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView
+        Me.GRID_LINEAS = New DataGridViewMono
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
