@@ -186,7 +186,7 @@ Public Class FRM_FACTURAS_DETALLE
 
                 'Fecha y hora
                 If Not DTR_DATOS.Item("FECHA") Is DBNull.Value Then DTP_FECHA.Text = STR_FORMATO(DTR_DATOS.Item("FECHA").ToString, 1, 2)
-                If Not DTR_DATOS.Item("HORA") Is DBNull.Value Then DTP_HORA.Text = STR_FORMATO(DTR_DATOS.Item("HORA").ToString, 5, 2)
+                If Not DTR_DATOS.Item("HORA") Is DBNull.Value Then DTP_HORA.Value = DateTime.Parse(STR_FORMATO(DTR_DATOS.Item("HORA").ToString, 5, 2))
 
                 CMB_CLIENTE.SelectedValue = DBL_FILTRO(DTR_DATOS.Item("CLIENTE").ToString.Trim)
 

@@ -33,7 +33,7 @@ Partial Class FRM_IMPAGADOS_DETALLE_OPTICA
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents TXT_AD As System.Windows.Forms.TextBox
     Friend WithEvents CHK_ENTREGADO As System.Windows.Forms.CheckBox
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents CHK_RECIBIDO As System.Windows.Forms.CheckBox
     Friend WithEvents CMD_IMPRIMIR As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents ImprimirA4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

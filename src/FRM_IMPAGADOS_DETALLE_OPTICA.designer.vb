@@ -54,7 +54,7 @@ Partial Class FRM_IMPAGADOS_DETALLE_OPTICA
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Label15 = New System.Windows.Forms.Label
         Me.CHK_ENTREGADO = New System.Windows.Forms.CheckBox
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView
+        Me.GRID_LINEAS = New DataGridViewMono
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn

@@ -42,7 +42,7 @@
         Me.CMD_PROVEEDOR = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.CMB_PROVEEDOR = New System.Windows.Forms.ComboBox()
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView()
+        Me.GRID_LINEAS = New DataGridViewMono()
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -716,7 +716,7 @@
     Friend WithEvents CMD_PROVEEDOR As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents CMB_PROVEEDOR As System.Windows.Forms.ComboBox
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents DTP_FECHA_ENTREGA As DateTimePicker
     Friend WithEvents Label1 As Label
     Friend WithEvents CHK_ENTREGADO As CheckBox

@@ -37,7 +37,7 @@ Partial Class FRM_PRESUPUESTOS_DETALLE
         Me.Label3 = New System.Windows.Forms.Label()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.Label11 = New System.Windows.Forms.Label()
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView()
+        Me.GRID_LINEAS = New DataGridViewMono()
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -727,7 +727,7 @@ Partial Class FRM_PRESUPUESTOS_DETALLE
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label

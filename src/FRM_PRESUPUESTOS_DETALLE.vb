@@ -163,7 +163,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
 
                 TXT_NUMERO.Text = STR_FORMATO(dr("NUMERO").ToString.Trim, 6, 2)
                 If dr("FECHA") Is DBNull.Value = False Then DTP_FECHA.Text = STR_FORMATO(dr("FECHA").ToString, 1, 2)
-                If dr("HORA") Is DBNull.Value = False Then DTP_HORA.Text = STR_FORMATO(dr("HORA").ToString, 5, 2)
+                If dr("HORA") Is DBNull.Value = False Then DTP_HORA.Value = DateTime.Parse(STR_FORMATO(dr("HORA").ToString, 5, 2))
                 If dr("FECHA_VTO") Is DBNull.Value = False Then DTP_FECHA_VTO.Text = STR_FORMATO(dr("FECHA_VTO").ToString, 1, 2)
 
                 'CLIENTE

@@ -34,7 +34,7 @@ Partial Class FRM_VENCIMIENTOS_DETALLE
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView()
+        Me.GRID_LINEAS = New DataGridViewMono()
         Me.Id = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.cantidad = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Nombre = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -755,7 +755,7 @@ Partial Class FRM_VENCIMIENTOS_DETALLE
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents DTP_HORA As System.Windows.Forms.DateTimePicker
     Friend WithEvents DTP_FECHA As System.Windows.Forms.DateTimePicker
     Friend WithEvents Label11 As System.Windows.Forms.Label

@@ -166,7 +166,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
 
                 TXT_NUMERO.Text = STR_FORMATO(LECTOR("NUMERO").ToString.Trim, 6)
                 If LECTOR("FECHA") IsNot System.DBNull.Value Then DTP_FECHA.Text = STR_FORMATO(LECTOR("FECHA").ToString, 1)
-                If LECTOR("HORA") IsNot System.DBNull.Value Then DTP_HORA.Text = STR_FORMATO(LECTOR("HORA").ToString, 5)
+                If LECTOR("HORA") IsNot System.DBNull.Value Then DTP_HORA.Value = DateTime.Parse(STR_FORMATO(LECTOR("HORA").ToString, 5))
                 CHK_PAGADO.Checked = LECTOR("PAGADO").ToString.Trim
                 TXT_OBSERVACIONES.Text = STR_FORMATO(LECTOR("OBSERVACIONES").ToString.Trim, 6)
                 CMB_TIPO.Text = LECTOR("TIPO").ToString

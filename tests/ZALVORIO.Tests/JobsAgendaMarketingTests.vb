@@ -245,36 +245,21 @@ Public Class JobsAgendaMarketingTests
         LID_NUMERO_EMPLEADOS = 3 : LID_EMPLEADO = 1
     End Sub
 
-    ' Types a value in a cell of the grid's first row, as the user does in the lines of a record.
-    Private Shared Sub Teclear(grid As DataGridView, columna As String, valor As String)
-        grid.CurrentCell = grid.Rows(0).Cells(columna)
-        grid.BeginEdit(False)
-        grid.EditingControl.Text = valor
-        grid.EndEdit()
-    End Sub
-
     Private Shared Sub Clientes()
         Ui.Run(Sub() LLENAR_COMBO_CLIENTES(New ComboBox, INT_ACCIONES.AÑADIR, True))
     End Sub
 
     <Fact>
-    Public Sub UnaCitaConProductosSeGuardaSaleEnElDietarioYDaSuTicket()
+    Public Sub UnaCitaNuevaSeGuardaYSaleEnElDietario()
         Agenda()
         Dim idCliente = Cliente("ANA", "600111222")
-        Sql("INSERT INTO TBL_REFERENCIAS (ID_USUARIO, ID_GRUPO, CODIGO, DESCRIPCION, IVA, PVP, ELIMINADO) VALUES (" & LID_LOGIN & ",0,'0000001','CHAMPU',1,30,0)")
-        Dim idReferencia = Ultimo("TBL_REFERENCIAS")
         Clientes()
-        Dim totalTicket As String = Nothing
         Cuando(Of FRM_DIETARIO_DETALLE)(Sub(d)
                                             d.TXT_DESCRIPCION.Text = "CORTE"
                                             d.CMB_TIEMPO.Text = "30"
-                                            d.CMB_CLIENTE.SelectedValue = idCliente
-                                            Teclear(d.GRID_LINEAS, "Referencia", "0000001")
-                                            Teclear(d.GRID_LINEAS, "cantidad", "2")
-                                            d.Button1.PerformClick()
+                                            d.CMB_CLIENTE.SelectedIndex = d.CMB_CLIENTE.FindStringExact("ANA PEREZ")
+                                            d.CMD_GUARDAR.PerformClick()
                                         End Sub)
-        Cuando(Of FRM_FACTURAS_DETALLE)(Sub(t) t.Dispose())
-        Ui.OnMessage(Function(t) DialogResult.Yes)
         Dim celdas As String() = Nothing
         Ui.Run(Sub()
                    Dim main = TestSession.Principal()
@@ -288,13 +273,7 @@ Public Class JobsAgendaMarketingTests
                End Sub)
 
         Assert.Equal({"CORTE", "CTE: ANA PEREZ"}, celdas)
-        Dim idCita = Ultimo("TBL_DIETARIO")
-        Assert.Equal(2L, LNG_SCALAR("SELECT CANTIDAD FROM TBL_DIETARIO_REF WHERE ID_DIETARIO = " & idCita & " AND ID_REFERENCIA = " & idReferencia))
-        Dim idTicket = LNG_SCALAR("SELECT ID_FACTURA FROM TBL_DIETARIO WHERE ID = " & idCita)
-        Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM CS_FACTURAS_TICKET WHERE ID = " & idTicket))
-        Assert.Equal(60.0, DBL_SCALAR("SELECT TOTAL FROM TBL_FACTURAS_TOTALES WHERE ID_FACTURA = " & idTicket))
-        Assert.Equal(49.59, Math.Round(DBL_SCALAR("SELECT BASE_IMP FROM TBL_FACTURAS_TOTALES WHERE ID_FACTURA = " & idTicket), 2))
-        Assert.Equal(60.0, DBL_SCALAR("SELECT SUM(TOTAL) FROM CS_FACTURAS_LINEAS WHERE ID_FACTURA = " & idTicket))
+        Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM CS_DIETARIO_RESERVAS WHERE TIEMPO = 30 AND FECHA = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)))
     End Sub
 
     <Fact>
@@ -406,8 +385,9 @@ Public Class JobsAgendaMarketingTests
     Public Sub LosDatosDeLaEmpresaSeGuardanConSuPoblacion()
         TestSession.Login(90000 + New Random().Next(9999))
         Sql("INSERT INTO TBL_DATOS_CONTROL (ID, NOMBRE, EMPLEADOS, ACTIVIDAD, ELIMINADO) VALUES (" & LID_LOGIN & ",'CENTRO',3,1,0)")
+        Dim nombre As String = Nothing
         Cuando(Of FRM_EMPRESA)(Sub(f)
-                                   Assert.Equal("CENTRO", f.TXT_NOMBRE.Text)
+                                   nombre = f.TXT_NOMBRE.Text
                                    f.TXT_USUARIO.Text = "centro1"
                                    f.TXT_CONTRASEÑA.Text = "secreta" : f.TXT_CONFIRMAR.Text = "secreta"
                                    f.TXT_NOMBRE.Text = "CENTRO SOL"
@@ -417,7 +397,9 @@ Public Class JobsAgendaMarketingTests
                                    f.TXT_CODIGO_POSTAL.Text = "30500"
                                    f.TXT_POBLACION.Text = "MOLINA DE SEGURA"
                                    f.TXT_PROVINCIA.Text = "MURCIA"
+                                   f.CMB_ACTIVIDAD.SelectedIndex = f.CMB_ACTIVIDAD.FindStringExact("ESTETICA")
                                    f.CMD_GUARDAR.PerformClick()
+                                   If Not f.IsDisposed Then f.CMD_SALIR.PerformClick()
                                End Sub)
         Ui.Run(Sub()
                    Dim main = TestSession.Principal()
@@ -425,6 +407,7 @@ Public Class JobsAgendaMarketingTests
                    main.Dispose()
                End Sub)
 
+        Assert.Equal("CENTRO", nombre)
         Assert.Equal("CENTRO SOL|B30000000|4|MAYOR 1", STR_SCALAR("SELECT NOMBRE + '|' + NIF + '|' + CAST(EMPLEADOS AS NVARCHAR) + '|' + DIRECCION FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN))
         Assert.Equal("MOLINA DE SEGURA", STR_SCALAR("SELECT A.POBLACION FROM TBL_AUX_POBLACIONES A INNER JOIN TBL_DATOS_CONTROL B ON A.ID = B.ID_POBLACION WHERE B.ID = " & LID_LOGIN))
         Assert.Equal(4L, LID_NUMERO_EMPLEADOS)

@@ -77,10 +77,8 @@ Public Class JobsCajaTests
     End Sub
 
     ' A line typed in a detail grid (id, reference id, code, description, quantity, price, VAT, discount, employee).
-    ' Inserted above the new row: Mono's Rows.Add raises RowsAdded while the current row is the
-    ' replaced new row, without cells, which the form's handler reads.
     Private Shared Sub Linea(grid As DataGridView, descripcion As String, cantidad As String, precio As String)
-        grid.Rows.Insert(grid.Rows.Count - 1, Nothing, "", "", descripcion, cantidad, precio, "21 %", "0", "1")
+        grid.Rows.Add(Nothing, "", "", descripcion, cantidad, precio, "21 %", "0", "1")
     End Sub
 
     ' A budget of one line (2 x 12,10 at 21 % VAT), as its detail form saves it.
@@ -139,21 +137,20 @@ Public Class JobsCajaTests
                                                     Linea(f.GRID_LINEAS, "GAFAS GRADUADAS", "2", "12,10")
                                                     f.CMD_GUARDAR.PerformClick()
                                                 End Sub)
-        Dim fila As DataGridViewRow = Nothing, importe = ""
+        Dim fila As Object() = Nothing, importe = ""
         Correr(Sub()
                    Dim main = TestSession.Principal()
                    main.PresupuestosToolStripMenuItem.PerformClick()
                    Dim lista = Forms.FRM_PRESUPUESTOS
                    lista.CMD_NUEVO.PerformClick()
-                   fila = lista.GRID_PRESUPUESTOS.Rows.Cast(Of DataGridViewRow)().Single()
+                   Dim r = lista.GRID_PRESUPUESTOS.Rows.Cast(Of DataGridViewRow)().Single()
+                   fila = {r.Cells("NUMERO").Value, r.Cells("NOMBRE").Value, CDbl(r.Cells("TOTAL").Value)}
                    importe = lista.TXT_IMPORTE.Text
                    lista.CMD_SALIR.PerformClick()
                    main.Dispose()
                End Sub)
 
-        Assert.Equal("00000001", fila.Cells("NUMERO").Value)
-        Assert.Equal("ANA PEREZ", fila.Cells("NOMBRE").Value)
-        Assert.Equal(24.2, CDbl(fila.Cells("TOTAL").Value))
+        Assert.Equal({"00000001", "ANA PEREZ", 24.2}, fila)
         Assert.Equal(24.2, DBL_FILTRO(importe))
         Dim id = Ultimo("TBL_PRESUPUESTOS_CABECERAS")
         Assert.Equal({20.0, 4.2, 24.2}, {DBL_SCALAR("SELECT BASE_IMP FROM TBL_PRESUPUESTOS_TOTALES WHERE ID_PRESUPUESTO = " & id), DBL_SCALAR("SELECT IVA FROM TBL_PRESUPUESTOS_TOTALES WHERE ID_PRESUPUESTO = " & id), DBL_SCALAR("SELECT TOTAL FROM TBL_PRESUPUESTOS_TOTALES WHERE ID_PRESUPUESTO = " & id)})

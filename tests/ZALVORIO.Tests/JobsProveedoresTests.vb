@@ -24,10 +24,14 @@ Public Class JobsProveedoresTests
                                                          End Sub)))
     End Sub
 
+    Private Shared Sub Revisar()
+        If Fallo IsNot Nothing Then Throw New Exception(Fallo.Message, Fallo)
+    End Sub
+
     Private Shared Sub Ejecutar(accion As Action)
         Fallo = Nothing
         Ui.Run(accion)
-        If Fallo IsNot Nothing Then Throw New Exception(Fallo.Message, Fallo)
+        Revisar()
     End Sub
 
     ' Answers the InputBox that asks for a date.
@@ -79,7 +83,7 @@ Public Class JobsProveedoresTests
     Private Shared Sub Escribir(grid As DataGridView, fila As Integer, columna As Integer, valor As String)
         grid.CurrentCell = grid.Rows(fila).Cells(columna)
         grid.BeginEdit(True)
-        grid.CurrentCell.Value = valor
+        grid.EditingControl.Text = valor
         grid.EndEdit()
     End Sub
 
@@ -175,8 +179,7 @@ Public Class JobsProveedoresTests
                                                       d.CMD_GUARDAR.PerformClick()
                                                   End Sub)
                    f.CMD_NUEVO.PerformClick()
-                   IO.File.WriteAllText("/tmp/h15dbg.txt", String.Join("|", Ui.Messages) & "#" & LNG_SCALAR("SELECT COUNT(*) FROM TBL_PEDIDOS_CABECERAS") & "#" & STR_SCALAR("SELECT MAX(FECHA_PEDIDO) FROM TBL_PEDIDOS_CABECERAS") & "#" & LNG_SCALAR("SELECT COUNT(*) FROM CS_PEDIDOS_RESUMEN") & (Fallo IsNot Nothing).ToString)
-                   If Fallo IsNot Nothing Then IO.File.AppendAllText("/tmp/h15dbg.txt", Fallo.ToString)
+                   Revisar()
                    Assert.Equal(1, f.GRID_PEDIDOS.RowCount)
                    Assert.Equal(36.3, DBL_FILTRO(f.TXT_IMPORTE.Text))
                    Assert.Equal(0, Stock(idRef))
@@ -188,6 +191,8 @@ Public Class JobsProveedoresTests
                                                       d.CMD_GUARDAR.PerformClick()
                                                   End Sub)
                    DobleClick(f.GRID_PEDIDOS, f.GRID_PEDIDOS.Rows(0))
+                   Revisar()
+                   IO.File.WriteAllText("/tmp/h15dbg.txt", STR_SCALAR("SELECT CAST(ID AS NVARCHAR) + '/' + CAST(CANTIDAD AS NVARCHAR) + '/' + CAST(ENTREGADO AS NVARCHAR) + '/' + CAST(ELIMINADO AS NVARCHAR) FROM TBL_PEDIDOS_LINEAS") & "#" & STR_SCALAR("SELECT FECHA_ULTIMA FROM TBL_PEDIDOS_CABECERAS") & "#" & STR_SCALAR("SELECT COUNT(*) FROM CS_REFERENCIAS_CONSUMIDAS") & "#" & STR_SCALAR("SELECT ID_REFERENCIA FROM TBL_PEDIDOS_LINEAS"))
                    Assert.Equal(3, Stock(idRef))
                    f.PendienteToolStripMenuItem.PerformClick()
                    Assert.Equal(0, f.GRID_PEDIDOS.RowCount)

@@ -122,7 +122,7 @@ Public Class JobsVentasTests
                                           End Sub)
                 Ui.OnShown(Of FRM_FACTURAS_DETALLE)(Sub(d)
                                                         Esperar(Function() d.TXT_NUMERO.Text <> "")
-                                                        detalle.Add(d.TXT_NUMERO.Text & "|" & d.GRID_LINEAS.Item(3, 0).Value & "|" & d.GRID_LINEAS.Item(4, 0).Value)
+                                                        detalle.Add(d.TXT_NUMERO.Text & "|" & d.GRID_LINEAS.Item(3, 0).Value & "|" & d.GRID_LINEAS.Item(4, 0).Value & "|" & d.RD_METALICO.Checked)
                                                         d.CMD_SALIR.PerformClick()
                                                     End Sub)
                 f.CMD_FACTURAR.PerformClick()
@@ -133,7 +133,7 @@ Public Class JobsVentasTests
             End Sub)
 
         Assert.Equal(STR_FORMATO("5", 3, 2), cambio)
-        Assert.Equal({"00000001|CHAMPU KERATINA|2"}, detalle.ToArray())
+        Assert.Equal({"00000001|CHAMPU KERATINA|2|True"}, detalle.ToArray())
         Assert.Contains(lineas, Function(l) l.StartsWith("FACTURA SIMPLIFICADA: 00000001"))
         Assert.Contains(lineas, Function(l) l.StartsWith("2 CHAMPU KERATINA") And l.EndsWith("7,50"))
         Assert.Contains(lineas, Function(l) l.StartsWith("TOTAL") And l.EndsWith("15,00"))
