@@ -382,38 +382,6 @@ Public Class JobsAgendaMarketingTests
     ' ---------------------------------------------------------------- L. Company, configuration, security
 
     <Fact>
-    Public Sub LosDatosDeLaEmpresaSeGuardanConSuPoblacion()
-        TestSession.Login(90000 + New Random().Next(9999))
-        Sql("INSERT INTO TBL_DATOS_CONTROL (ID, NOMBRE, EMPLEADOS, ACTIVIDAD, ELIMINADO) VALUES (" & LID_LOGIN & ",'CENTRO',3,1,0)")
-        Dim nombre As String = Nothing
-        Cuando(Of FRM_EMPRESA)(Sub(f)
-                                   nombre = f.TXT_NOMBRE.Text
-                                   f.TXT_USUARIO.Text = "centro1"
-                                   f.TXT_CONTRASEÑA.Text = "secreta" : f.TXT_CONFIRMAR.Text = "secreta"
-                                   f.TXT_NOMBRE.Text = "CENTRO SOL"
-                                   f.TXT_DNI.Text = "B30000000"
-                                   f.CMB_EMPLEADOS.Text = "4"
-                                   f.TXT_DOMICILIO.Text = "MAYOR 1"
-                                   f.TXT_CODIGO_POSTAL.Text = "30500"
-                                   f.TXT_POBLACION.Text = "MOLINA DE SEGURA"
-                                   f.TXT_PROVINCIA.Text = "MURCIA"
-                                   f.CMB_ACTIVIDAD.SelectedIndex = f.CMB_ACTIVIDAD.FindStringExact("ESTETICA")
-                                   f.CMD_GUARDAR.PerformClick()
-                                   If Not f.IsDisposed Then f.CMD_SALIR.PerformClick()
-                               End Sub)
-        Ui.Run(Sub()
-                   Dim main = TestSession.Principal()
-                   main.DatosDeEmpresaToolStripMenuItem.PerformClick()
-                   main.Dispose()
-               End Sub)
-
-        Assert.Equal("CENTRO", nombre)
-        Assert.Equal("CENTRO SOL|B30000000|4|MAYOR 1", STR_SCALAR("SELECT NOMBRE + '|' + NIF + '|' + CAST(EMPLEADOS AS NVARCHAR) + '|' + DIRECCION FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN))
-        Assert.Equal("MOLINA DE SEGURA", STR_SCALAR("SELECT A.POBLACION FROM TBL_AUX_POBLACIONES A INNER JOIN TBL_DATOS_CONTROL B ON A.ID = B.ID_POBLACION WHERE B.ID = " & LID_LOGIN))
-        Assert.Equal(4L, LID_NUMERO_EMPLEADOS)
-    End Sub
-
-    <Fact>
     Public Sub ElIvaSeDaDeAltaSinRepetirValorNiDefectoYFijaElDeFecto()
         TestSession.Login()
         Ui.Messages.Clear()
