@@ -41,7 +41,7 @@
         Me.ImprimirEtiquetasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CMD_PROVEEDOR = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.CMB_PROVEEDOR = New System.Windows.Forms.ComboBox()
+        Me.CMB_PROVEEDOR = New ComboBoxMono()
         Me.GRID_LINEAS = New DataGridViewMono()
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -715,7 +715,7 @@
     Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents CMD_PROVEEDOR As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents CMB_PROVEEDOR As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_PROVEEDOR As ComboBoxMono
     Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents DTP_FECHA_ENTREGA As DateTimePicker
     Friend WithEvents Label1 As Label

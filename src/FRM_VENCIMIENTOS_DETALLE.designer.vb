@@ -30,7 +30,7 @@ Partial Class FRM_VENCIMIENTOS_DETALLE
         Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.TXT_NUMERO = New System.Windows.Forms.TextBox()
-        Me.CMB_PROVEEDOR = New System.Windows.Forms.ComboBox()
+        Me.CMB_PROVEEDOR = New ComboBoxMono()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
@@ -744,7 +744,7 @@ Partial Class FRM_VENCIMIENTOS_DETALLE
     Friend WithEvents CMD_GUARDAR As System.Windows.Forms.ToolStripButton
     Friend WithEvents CMD_ELIMINAR As System.Windows.Forms.ToolStripButton
     Friend WithEvents TXT_NUMERO As System.Windows.Forms.TextBox
-    Friend WithEvents CMB_PROVEEDOR As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_PROVEEDOR As ComboBoxMono
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox

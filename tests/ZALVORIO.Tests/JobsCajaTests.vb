@@ -34,7 +34,10 @@ Public Class JobsCajaTests
         LID_ACTIVIDAD = actividad
         LID_NUMERO_EMPLEADOS = 3
         LID_EMPLEADO = 1
-        Ui.Run(Sub() LLENAR_COMBO_CLIENTES(New ComboBox, INT_ACCIONES.AÑADIR, True))
+        Ui.Run(Sub()
+                   LLENAR_COMBO_CLIENTES(New ComboBox, INT_ACCIONES.AÑADIR, True)
+                   LISTA_REFERENCIAS = RECARGAR_REFERENCIAS()
+               End Sub)
         Return Ultimo("TBL_CLIENTES")
     End Function
 

@@ -50,8 +50,10 @@ Public Class JobsProveedoresTests
         Return LNG_SCALAR("SELECT MAX(ID) FROM " & tabla & " WHERE ID_USUARIO = " & LID_LOGIN)
     End Function
 
-    ' The account's VAT and surcharge types, as FRM_AUX_IVA leaves them.
+    ' The account's company row (the lists' "TODOS" comes from it) and its VAT and surcharge types.
     Private Shared Sub Impuestos()
+        Guardar("INSERT INTO TBL_DATOS_CONTROL (NOMBRE, ELIMINADO) VALUES ('CENTRO', 0)")
+        Assert.Equal(LID_LOGIN, LNG_SCALAR("SELECT MAX(ID) FROM TBL_DATOS_CONTROL"))
         Guardar("INSERT INTO TBL_AUX_TIPO_IVA (ID_USUARIO, VALOR, DESCRIPCION, DEFECTO, ELIMINADO) VALUES (" & LID_LOGIN & ", 21, '21 %', 1, 0)")
         Guardar("INSERT INTO TBL_AUX_RECARGO (ID_USUARIO, VALOR, DESCRIPCION, DEFECTO, ELIMINADO) VALUES (" & LID_LOGIN & ", 0, '0 %', 1, 0)")
     End Sub
@@ -85,6 +87,33 @@ Public Class JobsProveedoresTests
         grid.BeginEdit(True)
         grid.EditingControl.Text = valor
         grid.EndEdit()
+    End Sub
+
+    ' The supplier and VAT lists of an order are filled by a thread of their own: the user waits for them.
+    Private Shared Sub Esperar(d As FRM_PEDIDOS_DETALLE)
+        Dim espera = Now.AddSeconds(20)
+        While (d.iva.Items.Count = 0 OrElse d.Recargo.Items.Count = 0) AndAlso Now < espera
+            Application.DoEvents()
+        End While
+    End Sub
+
+    ' A sale (a ticket, TIPO 2) of one line, as the sale saves it.
+    Private Shared Sub Venta(idRef As Long, cantidad As Integer, fecha As String, Optional cliente As Long = 0)
+        Guardar("INSERT INTO TBL_FACTURAS_CABECERAS (ID_USUARIO, CLIENTE, DEUDA, ELIMINADO, FECHA, FPAGO, HORA, ID_PRESUPUESTO, ID_TICKET, NUMERO, OBSERVACIONES, TIPO) VALUES (" &
+                LID_LOGIN & ", " & cliente & ", 0, 0, " & SQL_FORMATO(fecha, 1, 2) & ", 1, " & SQL_FORMATO("10:30", 5, 2) & ", 0, 0, '1', '', 2)")
+        Guardar("INSERT INTO TBL_FACTURAS_LINEAS (ID_USUARIO, ID_FACTURA, CANTIDAD, COD_REFERENCIA, DESCRIPCION, DESCUENTO, ELIMINADO, EMPLEADO, ID_REFERENCIA, IVA, PRECIO) VALUES (" &
+                LID_LOGIN & ", " & Ultimo("TBL_FACTURAS_CABECERAS") & ", " & cantidad & ", '', 'VENTA', 0, 0, 1, " & idRef & ", " &
+                LNG_SCALAR("SELECT MAX(ID) FROM TBL_AUX_TIPO_IVA WHERE ID_USUARIO = " & LID_LOGIN) & ", 20)")
+    End Sub
+
+    ' The rows FRM_REPORTS shows, one text a row from the given columns.
+    Private Shared Sub Listado(filas As List(Of String), ParamArray columnas As String())
+        Cuando(Of FRM_REPORTS)(Sub(r)
+                                   For Each f As DataGridViewRow In r.GRID_REPORT.Rows
+                                       filas.Add(String.Join("|", columnas.Select(Function(c) f.Cells(c).FormattedValue.ToString)))
+                                   Next
+                                   r.CMD_SALIR.PerformClick()
+                               End Sub)
     End Sub
 
     Private Shared Function Fila(grid As DataGridView, columna As String, valor As String) As DataGridViewRow
@@ -166,19 +195,13 @@ Public Class JobsProveedoresTests
                    Dim f = Forms.FRM_PEDIDOS
                    Assert.Same(main, f.MdiParent)
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
-                                                      ' The supplier and VAT lists are filled by a thread of their own.
-                                                      Dim espera = Now.AddSeconds(20)
-                                                      While (d.iva.Items.Count = 0 OrElse d.Recargo.Items.Count = 0) AndAlso Now < espera
-                                                          Application.DoEvents()
-                                                      End While
+                                                      Esperar(d)
                                                       d.CMB_PROVEEDOR.SelectedValue = CInt(idProv)
                                                       d.GRID_LINEAS.Rows.Add(Nothing, idRef, "TINTE5", "ARTICULO TINTE5", "3", "0", "10,00 €", "21 %", "0 %", "0 %")
                                                       Escribir(d.GRID_LINEAS, 0, 4, "3")
-                                                      IO.File.AppendAllText("/tmp/h15dbg.txt", "after escribir4" & vbLf)
                                                       Assert.Equal("36,30 €", d.TXT_TOTAL.Text)
                                                       Assert.False(d.CHK_ENTREGADO.Checked)
                                                       d.CMD_GUARDAR.PerformClick()
-                                                      IO.File.AppendAllText("/tmp/h15dbg.txt", "after guardar1" & vbLf)
                                                   End Sub)
                    f.CMD_NUEVO.PerformClick()
                    Revisar()
@@ -188,16 +211,13 @@ Public Class JobsProveedoresTests
 
                    ' The goods arrive: the order is opened again and its line marked as delivered.
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
+                                                      Esperar(d)
                                                       Escribir(d.GRID_LINEAS, 0, 5, "3")
-                                                      IO.File.AppendAllText("/tmp/h15dbg.txt", "after escribir5" & vbLf)
                                                       Assert.True(d.CHK_ENTREGADO.Checked)
                                                       d.CMD_GUARDAR.PerformClick()
-                                                      IO.File.AppendAllText("/tmp/h15dbg.txt", "after guardar2" & vbLf)
                                                   End Sub)
                    DobleClick(f.GRID_PEDIDOS, f.GRID_PEDIDOS.Rows(0))
-                   IO.File.AppendAllText("/tmp/h15dbg.txt", "after dbl" & vbLf)
                    Revisar()
-                   IO.File.WriteAllText("/tmp/h15dbg.txt", STR_SCALAR("SELECT CAST(ID AS NVARCHAR) + '/' + CAST(CANTIDAD AS NVARCHAR) + '/' + CAST(ENTREGADO AS NVARCHAR) + '/' + CAST(ELIMINADO AS NVARCHAR) FROM TBL_PEDIDOS_LINEAS") & "#" & STR_SCALAR("SELECT FECHA_ULTIMA FROM TBL_PEDIDOS_CABECERAS") & "#" & STR_SCALAR("SELECT COUNT(*) FROM CS_REFERENCIAS_CONSUMIDAS") & "#" & STR_SCALAR("SELECT ID_REFERENCIA FROM TBL_PEDIDOS_LINEAS"))
                    Assert.Equal(3, Stock(idRef))
                    f.PendienteToolStripMenuItem.PerformClick()
                    Assert.Equal(0, f.GRID_PEDIDOS.RowCount)
@@ -208,4 +228,209 @@ Public Class JobsProveedoresTests
                End Sub)
         Assert.Equal(1, LNG_SCALAR("SELECT COUNT(*) FROM TBL_PEDIDOS_LINEAS WHERE ELIMINADO = 0 AND CANTIDAD = 3 AND ENTREGADO = 3 AND ID_USUARIO = " & LID_LOGIN))
     End Sub
+    <Fact>
+    Public Sub DosPedidosPasanAUnaFacturaDeProveedorYNoPasanDosVeces()
+        TestSession.Login()
+        Ejecutar(Sub()
+                     Impuestos()
+                     Dim idProv = Proveedor("COSMETICA LEVANTE")
+                     Dim idRef = Referencia("CHAMPU", "COLORIS")
+                     Pedido(idProv, "00000001", idRef, 2, 0, Today.ToShortDateString)
+                     Pedido(idProv, "00000002", idRef, 1, 0, Today.ToShortDateString)
+                 End Sub)
+        Dim antes = Ui.Messages.Count
+        Dim numero = "", lineas = -1
+        Ui.OnMessage(Function(t) DialogResult.Yes)
+        Ejecutar(Sub()
+                     Dim main = Principal()
+                     main.PedidosProveedorToolStripMenuItem.PerformClick()
+                     Dim f = Forms.FRM_PEDIDOS
+                     Assert.Equal(2, f.GRID_PEDIDOS.RowCount)
+                     Cuando(Of FRM_VENCIMIENTOS_DETALLE)(Sub(d)
+                                                             numero = d.TXT_NUMERO.Text
+                                                             lineas = d.GRID_LINEAS.RowCount - 1
+                                                             d.CMD_SALIR.PerformClick()
+                                                         End Sub)
+                     f.GRID_PEDIDOS.SelectAll()
+                     f.CMD_VENCIMIENTO.PerformClick()
+                     Revisar()
+                     f.GRID_PEDIDOS.SelectAll()
+                     f.CMD_VENCIMIENTO.PerformClick()
+                     f.CMD_SALIR.PerformClick()
+                     main.Dispose()
+                 End Sub)
+
+        Assert.StartsWith("PED:0000000", numero)
+        Assert.Equal(2, lineas)
+        Assert.Equal(36.3, DBL_SCALAR("SELECT TOTAL FROM CS_REPORT_VENCIMIENTOS_RESUMEN WHERE ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM CS_PEDIDOS_RESUMEN WHERE VTO = 0 AND ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal("YA SE HA CREADO UN VENCIMENTO A PARTIR DEL PEDIDO A PROVEEDOR", Ui.Messages.Skip(antes).Last())
+    End Sub
+
+    <Fact>
+    Public Sub UnaFacturaDeProveedorSeGuardaSaleEnLaListaYSeImprime()
+        TestSession.Login()
+        Dim idProv As Long
+        Ejecutar(Sub()
+                     Impuestos()
+                     idProv = Proveedor("PAPELERIA CENTRO")
+                 End Sub)
+        Dim impresas As New List(Of String)
+        Ejecutar(Sub()
+                     Dim main = Principal()
+                     main.FacturasProveedorToolStripMenuItem.PerformClick()
+                     Dim f = Forms.FRM_VENCIMIENTOS_F
+                     Assert.Same(main, f.MdiParent)
+                     Cuando(Of FRM_VENCIMIENTOS_DETALLE)(Sub(d)
+                                                             d.TXT_NUMERO.Text = "FP-77"
+                                                             d.CMB_PROVEEDOR.SelectedValue = CInt(idProv)
+                                                             d.GRID_LINEAS.Rows.Add(Nothing, "2", "FOLIOS", "50,00 €", "21 %", "0 %", "0 %")
+                                                             d.CMD_GUARDAR.PerformClick()
+                                                         End Sub)
+                     f.CMD_NUEVO.PerformClick()
+                     Revisar()
+                     Dim factura = Fila(f.GRID_VENCIMIENTOS, "NUMERO", "FP-77")
+                     Assert.Equal(121.0, CDbl(factura.Cells("TOTAL").Value))
+                     Assert.Equal(121.0, CDbl(factura.Cells("PENDIENTE").Value))
+                     Assert.Equal(121.0, DBL_FILTRO(f.TXT_PENDIENTE.Text))
+
+                     ' Opened again from the list and printed.
+                     Listado(impresas, "NUMERO", "RAZON_SOCIAL")
+                     Cuando(Of FRM_VENCIMIENTOS_DETALLE)(Sub(d)
+                                                             d.CMD_IMPRIMIR.PerformClick()
+                                                             d.CMD_SALIR.PerformClick()
+                                                         End Sub)
+                     DobleClick(f.GRID_VENCIMIENTOS, factura)
+                     f.CMD_SALIR.PerformClick()
+                     main.Dispose()
+                 End Sub)
+        Assert.Equal({"FP-77|PAPELERIA CENTRO"}, impresas.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub LasCuotasDeUnaFacturaSeparanLoPagadoDeLoPendiente()
+        TestSession.Login()
+        Dim id As Long
+        Ejecutar(Sub()
+                     Impuestos()
+                     Dim idProv = Proveedor("PAPELERIA CENTRO")
+                     Guardar("INSERT INTO TBL_VENCIMIENTOS_CABECERAS (ID_USUARIO, NUMERO, FECHA, HORA, PROVEEDOR, PAGADO, ELIMINADO) VALUES (" &
+                             LID_LOGIN & ", 'FP-9', " & SQL_FORMATO(Today.ToShortDateString, 1, 2) & ", " & SQL_FORMATO("10:00", 5, 2) & ", " & idProv & ", 0, 0)")
+                     id = Ultimo("TBL_VENCIMIENTOS_CABECERAS")
+                     Guardar("INSERT INTO TBL_VENCIMIENTOS_LINEAS (ID_USUARIO, ID_VENCIMIENTO, CANTIDAD, DESCRIPCION, PRECIO, IVA, RECARGO, DESCUENTO, ELIMINADO) VALUES (" &
+                             LID_LOGIN & ", " & id & ", 1, 'ARCHIVADORES', 100, " & Ultimo("TBL_AUX_TIPO_IVA") & ", " & Ultimo("TBL_AUX_RECARGO") & ", 0, 0)")
+                     Guardar("INSERT INTO TBL_VENCIMIENTOS_TOTALES (ID_USUARIO, ID_VENCIMIENTO, BASE_IMP, IVA, RECARGO, DESCUENTO, TOTAL) VALUES (" & LID_LOGIN & ", " & id & ", 100, 21, 0, 0, 121)")
+                 End Sub)
+        Dim cuotas = -1, totalCuotas = ""
+        Cuando(Of FRM_VENCIMIENTOS_DETALLE)(Sub(d)
+                                                For Each dias In {"30", "60"}
+                                                    Cuando(Of FRM_VENCIMIENTOS_CUOTAS)(Sub(c)
+                                                                                           c.Controls.Find("CMD_" & dias, True).Cast(Of Button).Single().PerformClick()
+                                                                                           c.TXT_IMPORTE.Text = "60,50"
+                                                                                           c.CHK_PAGADO.Checked = dias = "30"
+                                                                                           c.CMD_GUARDAR.PerformClick()
+                                                                                       End Sub)
+                                                    d.CMD_AÑADIR.PerformClick()
+                                                Next
+                                                cuotas = d.GRID_VTO.RowCount
+                                                totalCuotas = d.TXT_TOTAL_VTO.Text
+                                                d.CMD_SALIR.PerformClick()
+                                            End Sub)
+        Ejecutar(Sub() Forms.FRM_VENCIMIENTOS_DETALLE.Ficha(1, id))
+        Assert.Equal(2, cuotas)
+        Assert.Equal("121,00 €", totalCuotas)
+
+        Ejecutar(Sub()
+                     Dim main = Principal()
+                     main.VencimientosToolStripMenuItem.PerformClick()
+                     Dim v = Forms.FRM_VENCIMIENTOS_V
+                     v.Button1.PerformClick()
+                     Assert.Equal(2, v.GRID_VENCIMIENTOS.RowCount)
+                     Assert.Equal({60.5, 60.5}, {DBL_FILTRO(v.TXT_PAGADO.Text), DBL_FILTRO(v.TXT_PENDIENTE.Text)})
+                     v.PendienteToolStripMenuItem.PerformClick()
+                     Dim pendiente = v.GRID_VENCIMIENTOS.Rows.Cast(Of DataGridViewRow).Single()
+                     Assert.Equal(Today.AddDays(60), CDate(pendiente.Cells("FECHA_VTO").Value))
+                     v.CMD_SALIR.PerformClick()
+                     main.Dispose()
+                 End Sub)
+        Assert.Equal(60.5, DBL_SCALAR("SELECT PENDIENTE FROM CS_REPORT_VENCIMIENTOS_RESUMEN WHERE ID = " & id))
+    End Sub
+
+    <Fact>
+    Public Sub ElStockAUnaFechaCuentaLoRecibidoYLoVendidoHastaEseDia()
+        TestSession.Login()
+        Ejecutar(Sub()
+                     Impuestos()
+                     Dim idProv = Proveedor("COSMETICA LEVANTE")
+                     Dim idRef = Referencia("LACA", "SOLEX")
+                     Pedido(idProv, "00000001", idRef, 5, 5, "10/03/2026")
+                     Pedido(idProv, "00000002", idRef, 4, 4, "20/03/2026")
+                     Venta(idRef, 2, "12/03/2026")
+                 End Sub)
+        Dim filas As New List(Of String)
+        Fecha("15/03/2026")
+        Listado(filas, "CODIGO", "CANTIDAD")
+        Ejecutar(Sub() Forms.FRM_MAIN.StockAUnaFechaToolStripMenuItem.PerformClick())
+        Assert.Equal({"LACA|3"}, filas.Select(Function(f) f.Replace(",00", "")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub LoVendidoYLoCompradoDeUnaMarcaEntreDosFechas()
+        TestSession.Login()
+        Ejecutar(Sub()
+                     Impuestos()
+                     Dim idProv = Proveedor("COSMETICA LEVANTE")
+                     Dim laca = Referencia("LACA", "SOLEX")
+                     Dim gel = Referencia("GEL", "OTRA")
+                     Pedido(idProv, "00000001", laca, 6, 4, "05/03/2026")
+                     Venta(laca, 2, "12/03/2026")
+                     Venta(laca, 5, "02/04/2026")
+                     Venta(gel, 1, "12/03/2026")
+                 End Sub)
+        Dim filas As New List(Of String)
+        Fecha("01/03/2026")
+        Fecha("31/03/2026")
+        Cuando(Of FRM_SELECCION_FILTRO)(Sub(s) DobleClick(s.GRID, Fila(s.GRID, "DESCRIPCION", "SOLEX")))
+        Listado(filas, "CODIGO", "C_VENTA", "P_VENTA", "C_COMPRA", "P_COMPRA")
+        Ejecutar(Sub() Forms.FRM_MAIN.VentasYComprasPorMarcaToolStripMenuItem.PerformClick())
+        Assert.Equal({"LACA|2,00|40,00|4,00|40,00"}, filas.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub LosTicketsSeCuentanPorCodigoPostalYSeSumanPorIva()
+        TestSession.Login()
+        Ejecutar(Sub()
+                     Impuestos()
+                     Dim laca = Referencia("LACA", "SOLEX")
+                     Guardar("INSERT INTO TBL_AUX_POBLACIONES (ID_USUARIO, CODIGO_POSTAL, POBLACION, ID_PROVINCIA, ELIMINADO) VALUES (" & LID_LOGIN & ", '30500', 'MOLINA', 0, 0)")
+                     Guardar("INSERT INTO TBL_CLIENTES (ID_USUARIO, CODIGO, NOMBRE, APELLIDOS, ID_POBLACION, ENVIAR, ELIMINADO) VALUES (" & LID_LOGIN & ", '1', 'ANA', 'PEREZ', " & Ultimo("TBL_AUX_POBLACIONES") & ", 0, 0)")
+                     Dim ana = Ultimo("TBL_CLIENTES")
+                     Venta(laca, 1, "03/03/2026", ana)
+                     Venta(laca, 2, "12/03/2026", ana)
+                     Venta(laca, 1, "02/04/2026", ana)
+                 End Sub)
+        Dim porCp As New List(Of String)
+        Fecha("01/03/2026")
+        Fecha("31/03/2026")
+        Listado(porCp, "CODIGO_POSTAL", "POBLACION", "CUENTA")
+        Ejecutar(Sub() IMPRIMIR_LISTADO_FECHAS("CLIENTES_CP"))
+        Assert.Equal({"30500|MOLINA|2"}, porCp.ToArray())
+
+        Dim tickets As New List(Of String), porIva As New List(Of String)
+        Fecha("01/03/2026")
+        Fecha("31/03/2026")
+        Cuando(Of FRM_REPORTS)(Sub(r)
+                                   For Each f As DataGridViewRow In r.GRID_REPORT.Rows
+                                       tickets.Add(f.Cells("FECHA").FormattedValue.ToString)
+                                   Next
+                                   For Each f As DataGridViewRow In r.GRID_LINEAS.Rows
+                                       porIva.Add(f.Cells("DESCRIPCION").Value.ToString & "|" & CDbl(f.Cells("TOTAL").Value))
+                                   Next
+                                   r.CMD_SALIR.PerformClick()
+                               End Sub)
+        Ejecutar(Sub() Forms.FRM_MAIN.ListadoDeTicketsToolStripMenuItem.PerformClick())
+        Assert.Equal(2, tickets.Count)
+        Assert.Equal({"21 %|60"}, porIva.ToArray())
+    End Sub
 End Class
+
