@@ -67,7 +67,7 @@ Partial Class FRM_IMPAGADOS_DETALLE
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.Label15 = New System.Windows.Forms.Label
         Me.CHK_ENTREGADO = New System.Windows.Forms.CheckBox
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView
+        Me.GRID_LINEAS = New DataGridViewMono
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -739,7 +739,7 @@ Partial Class FRM_IMPAGADOS_DETALLE
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents TXT_AD As System.Windows.Forms.TextBox
     Friend WithEvents CHK_ENTREGADO As System.Windows.Forms.CheckBox
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents CHK_RECIBIDO As System.Windows.Forms.CheckBox
     Friend WithEvents CMD_IMPRIMIR As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents ImprimirA4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
