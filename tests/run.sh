@@ -12,4 +12,25 @@ export MONO_IOMAP=all LANG=es_ES.UTF-8
 RUNNER=$(mktemp -d)
 cp -r ${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/. "$RUNNER"
 cp src/app.config "$RUNNER/xunit.console.exe.config"
-mono "$RUNNER/xunit.console.exe" tests/ZALVORIO.Tests/bin/Debug/net48/ZALVORIO.Tests.dll -noappdomain -parallel none "$@"
+# The results come from the runner's XML: Mono may abort a thread, or hang, at exit after the
+# summary, so the runner's exit code is not the verdict, and a runner still there 20 s after its
+# results are written is ended.
+XML="$RUNNER/results.xml"
+mono "$RUNNER/xunit.console.exe" tests/ZALVORIO.Tests/bin/Debug/net48/ZALVORIO.Tests.dll -noappdomain -parallel none -xml "$XML" "$@" &
+PID=$!
+for i in $(seq 1800); do
+  kill -0 $PID 2>/dev/null || break
+  if grep -qs '</assemblies>' "$XML"; then sleep 20; kill -9 $PID 2>/dev/null; break; fi
+  sleep 2
+done
+wait $PID 2>/dev/null || true
+python3 - "$XML" <<'PY'
+import sys, xml.etree.ElementTree as ET
+try:
+    a = ET.parse(sys.argv[1]).getroot().find('assembly')
+    passed, failed = int(a.get('passed')), int(a.get('failed')) + int(a.get('errors'))
+except Exception:
+    passed, failed = 0, 1
+print('%d passed, %d failed' % (passed, failed))
+sys.exit(1 if failed or not passed else 0)
+PY
