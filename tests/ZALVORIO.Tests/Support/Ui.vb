@@ -33,7 +33,14 @@ Public Module Ui
                           done.Set()
                       End Try
                   End Sub)
-        If Not done.Wait(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("UI action timed out")
+        If Not done.Wait(TimeSpan.FromSeconds(120)) Then
+            ' A form left open blocks the UI thread: close every form so the next test can run
+            Abandon = True
+            done.Wait(TimeSpan.FromSeconds(20))
+            Abandon = False
+            Handlers.Clear() : MessageHandler = Nothing
+            Throw New TimeoutException("UI action timed out")
+        End If
         Handlers.Clear() : MessageHandler = Nothing
         If failure IsNot Nothing Then Throw New Exception("UI action failed: " & failure.Message, failure)
     End Sub
@@ -63,7 +70,15 @@ Public Module Ui
         End While
     End Sub
 
+    Private Abandon As Boolean
+
     Private Sub Tick(sender As Object, e As EventArgs)
+        If Abandon Then
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                f.Dispose()
+            Next
+            Return
+        End If
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Seen.Contains(f) Then Continue For
             If f.GetType().FullName.Contains("MessageBox") Then
