@@ -107,7 +107,12 @@ Public Class JobsReferenciasTests
     ' Waits, painting, for what a screen loads on another thread.
     Private Shared Sub Esperar(hecho As Func(Of Boolean))
         Dim limite = Now.AddSeconds(20)
-        While Not hecho() AndAlso Now < limite
+        While Now < limite
+            Try
+                If hecho() Then Exit While
+            Catch ex As Exception
+                ' a list filled from another thread, caught half filled
+            End Try
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While

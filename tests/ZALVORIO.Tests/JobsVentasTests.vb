@@ -41,12 +41,20 @@ Public Class JobsVentasTests
 
     ' Waits, painting, for what a screen loads on another thread.
     Private Shared Sub Esperar(hecho As Func(Of Boolean))
+        ' the screen fills its lists from other threads: a list caught half filled reads as not yet
+        Dim listo As Func(Of Boolean) = Function()
+                                            Try
+                                                Return hecho()
+                                            Catch ex As Exception
+                                                Return False
+                                            End Try
+                                        End Function
         Dim limite = Now.AddSeconds(20)
-        While Not hecho() AndAlso Now < limite
+        While Not listo() AndAlso Now < limite
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While
-        Assert.True(hecho(), "the screen did not finish loading")
+        Assert.True(listo(), "the screen did not finish loading")
     End Sub
 
     ' The sales screen as the login opens it, once its clients, VAT rates and products are loaded.
