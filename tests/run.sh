@@ -20,7 +20,7 @@ mono "$RUNNER/xunit.console.exe" tests/ZALVORIO.Tests/bin/Debug/net48/ZALVORIO.T
 PID=$!
 for i in $(seq 1800); do
   kill -0 $PID 2>/dev/null || break
-  if grep -qs '</assemblies>' "$XML"; then sleep 20; kill -9 $PID 2>/dev/null; break; fi
+  if grep -qs '</assemblies>' "$XML"; then sleep 20; kill -9 $PID 2>/dev/null || true; break; fi
   sleep 2
 done
 wait $PID 2>/dev/null || true
