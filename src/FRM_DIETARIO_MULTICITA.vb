@@ -228,8 +228,8 @@ Public Class FRM_DIETARIO_MULTICITA
                     ' minute. The hour text must contain a colon, or vec_string(1) does not exist.
                     Dim vec_string() As String = Split(CMB_HORA.Text, ":", , vbBinaryCompare)
                     Str_SQL = " SELECT ID FROM CS_DIETARIO_RESERVAS WHERE FECHA = " & SQL_FORMATO(DTM_Temporal, INT_FORMATOS.FECHA_CORTA, 2)
-                    Str_SQL = Str_SQL & " AND HOUR(HORA) = " & SQL_FORMATO(vec_string(0), INT_FORMATOS.ENTERO, 2)
-                    Str_SQL = Str_SQL & " AND MINUTE(HORA) = " & SQL_FORMATO(vec_string(1), INT_FORMATOS.ENTERO, 2)
+                    Str_SQL = Str_SQL & " AND DATEPART(HOUR,HORA) = " & SQL_FORMATO(vec_string(0), INT_FORMATOS.ENTERO, 2)
+                    Str_SQL = Str_SQL & " AND DATEPART(MINUTE,HORA) = " & SQL_FORMATO(vec_string(1), INT_FORMATOS.ENTERO, 2)
                     Str_SQL = Str_SQL & " AND EMPLEADO = " & CMB_EMPLEADO.Text
                     Str_SQL = Str_SQL & " AND ID_USUARIO = " & LID_LOGIN
                 End If

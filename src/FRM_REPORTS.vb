@@ -60,6 +60,10 @@ Public Class FRM_REPORTS
         LLENAR_GRID(GRID_REPORT, STR_SQL_REPORT, True, "", "")
         GRID_LINEAS.Visible = STR_SQL_LINEAS <> ""
         If GRID_LINEAS.Visible Then LLENAR_GRID(GRID_LINEAS, STR_SQL_LINEAS, True, "", "")
+        'LAS HORAS (GUARDADAS CON FECHA 01/01/1900) SE MUESTRAN COMO HORAS
+        For Each COLUMNA As DataGridViewColumn In GRID_REPORT.Columns.Cast(Of DataGridViewColumn).Concat(GRID_LINEAS.Columns.Cast(Of DataGridViewColumn))
+            If COLUMNA.Name.ToUpper.StartsWith("HORA") Then COLUMNA.DefaultCellStyle.Format = "t"
+        Next
 
         'CABECERA DE LA EMPRESA
         Dim DRW_EMPRESA As DataRow = DTT_REPORTS().Rows(0)

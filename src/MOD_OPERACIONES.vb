@@ -256,7 +256,7 @@ Module MOD_OPERACIONES
                 ' reformatted without grouping to "1234,50" and then to "1234.50". Text with no
                 ' comma passes as written.
                 If STR_TEXTO.Contains(",") Then
-                    STR_TEXTO = FormatNumber(STR_TEXTO, CType(INT_DECIMALES, Integer), False, False, False)
+                    STR_TEXTO = FormatNumber(STR_TEXTO, CType(INT_DECIMALES, Integer), True, False, False)
                     STR_TEXTO = STR_TEXTO.Replace(",", ".").Trim
                 End If
                 If STR_TEXTO = "" Then STR_TEXTO = "0"
@@ -270,7 +270,7 @@ Module MOD_OPERACIONES
                 STR_TEXTO = STR_TEXTO.Replace("Pts", "").Trim
                 If Left(STR_TEXTO, 1) = "." Then STR_TEXTO = STR_TEXTO.PadLeft(STR_TEXTO.Length + 1, "0")
                 If STR_TEXTO.Contains(",") Then
-                    STR_TEXTO = FormatNumber(STR_TEXTO, CType(INT_DECIMALES, Integer), False, False, False)
+                    STR_TEXTO = FormatNumber(STR_TEXTO, CType(INT_DECIMALES, Integer), True, False, False)
                     STR_TEXTO = STR_TEXTO.Replace(",", ".").Trim
                 End If
                 If STR_TEXTO = "" Then STR_TEXTO = "0"

@@ -379,6 +379,38 @@ Public Class JobsAgendaMarketingTests
         Assert.Equal(3L, LNG_SCALAR("SELECT COUNT(*) FROM CS_DIETARIO WHERE EMPLEADO = 2 AND DESCRIPCION = 'REHABILITACION' AND NOM = 'LUIS PEREZ'"))
     End Sub
 
+    <Fact>
+    Public Sub UnaMulticitaSobreUnaHoraReservadaSeRechaza()
+        Agenda()
+        Dim idCliente = Cliente("LUIS", "600333444")
+        Dim ocupado = Today.AddDays((8 - Weekday(Today, FirstDayOfWeek.Monday)) Mod 7 + 7)
+        Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
+            LID_LOGIN & "," & SQL_FORMATO(ocupado.ToShortDateString, 1, 2) & ",'10:00',15,'TINTE',2,0,0,0,0,0)")
+        Clientes()
+        Ui.Messages.Clear()
+        Cuando(Of FRM_DIETARIO_MULTICITA)(Sub(m)
+                                              m.CMB_HORA.Text = "10:00"
+                                              m.CMB_TIEMPO.Text = "15"
+                                              m.CMB_CLIENTE.SelectedValue = idCliente
+                                              m.TXT_DESCRIPCION.Text = "REHABILITACION"
+                                              m.CMB_EMPLEADO.Text = "2"
+                                              m.TXT_REPETICIONES.Text = "3"
+                                              m.CHK_LUNES.Checked = True
+                                              m.CMD_GUARDAR.PerformClick()
+                                              m.CMD_SALIR.PerformClick()
+                                          End Sub)
+        Ui.Run(Sub()
+                   Dim main = TestSession.Principal()
+                   main.CMD_DIETARIO.PerformClick()
+                   Forms.FRM_DIETARIO.MulticitaToolStripMenuItem.PerformClick()
+                   Forms.FRM_DIETARIO.CMD_SALIR.PerformClick()
+                   main.Dispose()
+               End Sub)
+
+        Assert.Equal({"HORA RESERVADA EL DIA: " & ocupado.ToShortDateString & " A LAS: 10:00"}, Ui.Messages.ToArray())
+        Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO WHERE ID_USUARIO = " & LID_LOGIN))
+    End Sub
+
     ' ---------------------------------------------------------------- L. Company, configuration, security
 
     <Fact>
