@@ -84,7 +84,7 @@ Partial Class FRM_CLIENTES_DETALLE
         Me.GRID_LASER = New System.Windows.Forms.DataGridView()
         Me.TP_DOCUMENTOS = New System.Windows.Forms.TabPage()
         Me.CMD_ABRIR_CARPETA = New System.Windows.Forms.Button()
-        Me.GRID_DOCUMENTOS = New System.Windows.Forms.DataGridView()
+        Me.GRID_DOCUMENTOS = New DataGridViewMono()
         Me.IMAGEN = New System.Windows.Forms.DataGridViewImageColumn()
         Me.NOMBRE = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.RUTA = New System.Windows.Forms.DataGridViewTextBoxColumn()

@@ -40,7 +40,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
     Friend WithEvents ELIMINAR As System.Windows.Forms.DataGridViewButtonColumn
     Friend WithEvents CMD_PERSONALIZAR As System.Windows.Forms.ToolStripButton
     Friend WithEvents CMD_ABRIR_CARPETA As System.Windows.Forms.Button
-    Friend WithEvents GRID_DOCUMENTOS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_DOCUMENTOS As DataGridViewMono
     Friend WithEvents IMAGEN As System.Windows.Forms.DataGridViewImageColumn
     Friend WithEvents NOMBRE As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents RUTA As System.Windows.Forms.DataGridViewTextBoxColumn

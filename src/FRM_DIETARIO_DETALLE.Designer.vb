@@ -48,7 +48,7 @@ Partial Class FRM_DIETARIO_DETALLE
         Me.Label7 = New System.Windows.Forms.Label
         Me.CMD_CLIENTE = New System.Windows.Forms.Button
         Me.Label8 = New System.Windows.Forms.Label
-        Me.GRID_LINEAS = New System.Windows.Forms.DataGridView
+        Me.GRID_LINEAS = New DataGridViewMono
         Me.id = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Id_referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Referencia = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -569,7 +569,7 @@ Partial Class FRM_DIETARIO_DETALLE
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents CMD_CLIENTE As System.Windows.Forms.Button
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents GRID_LINEAS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_LINEAS As DataGridViewMono
     Friend WithEvents TXT_PRECIO_VALORADO As System.Windows.Forms.TextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button

@@ -16,9 +16,14 @@ if [ ! -f "$DATA/smtp.crt" ]; then
     -inkey "$DATA/smtp.key" -in "$DATA/smtp.crt" -out "$DATA/smtp.pfx"
 fi
 if [ "$(id -u)" = 0 ]; then
-  cmp -s "$DATA/smtp.crt" /usr/local/share/ca-certificates/zalvorio-smtp.crt && exit 0
-  cp "$DATA/smtp.crt" /usr/local/share/ca-certificates/zalvorio-smtp.crt
-  update-ca-certificates >/dev/null 2>&1
+  TRUST=/usr/local/share/ca-certificates/zalvorio-smtp.crt
+  cmp -s "$DATA/smtp.crt" $TRUST && exit 0
+  # Mono's store keeps one certificate a subject: the one trusted before leaves it first (certmgr
+  # names a certificate by the SHA-256 of its signed part)
+  [ -f $TRUST ] && certmgr -del -c -m Trust "$(openssl x509 -in $TRUST -outform der |
+    openssl asn1parse -inform der -strparse 4 -noout -out /dev/stdout | sha256sum | cut -c1-64)" >/dev/null
+  cp "$DATA/smtp.crt" $TRUST
+  update-ca-certificates >/dev/null 2>&1 && cert-sync --quiet /etc/ssl/certs/ca-certificates.crt
 else
   cert-sync --quiet --user "$DATA/smtp.crt"
 fi

@@ -304,7 +304,7 @@ Public Class JobsCajaTests
     End Sub
 
     ' G2: "Realizar cobro" on a debt records the payment and updates what is paid and pending.
-    <Fact(Skip:="Under Mono the debt grid raises RowsRemoved when shown; the recount finds no lines, marks the debt complete and disables Realizar cobro")>
+    <Fact>
     Public Sub UnCobroDesdeLaDeudaActualizaPagadoYPendiente()
         Dim cliente = Cuenta()
         Dim id = Deuda(cliente, "LENTILLAS", 100, 0)

@@ -225,6 +225,30 @@ Public Class JobsClientesTests
     End Sub
 
     <Fact>
+    Public Sub DocumentsTabListsTheFilesOfTheClientsFolder()
+        TestSession.Login()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "documentos-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllText(Path.Combine(carpeta, "analitica.pdf"), "%PDF-1.4")
+        File.WriteAllText(Path.Combine(carpeta, "consentimiento.txt"), "FIRMADO")
+        Dim cliente As Long
+        Ui.Run(Sub()
+                   cliente = JobsClientesTests.Cliente("00001", "ANA")
+                   SQL_QUERY("UPDATE TBL_CLIENTES SET DOCUMENTOS = " & SQL_FORMATO(carpeta, 6, 2) & " WHERE ID = " & cliente)
+               End Sub)
+        Dim ficheros = ""
+        Cuando(Of FRM_CLIENTES_DETALLE)(Sub(d)
+                                            d.TAB_FICHAS.SelectedTab = d.TP_DOCUMENTOS
+                                            Esperar(Function() d.GRID_DOCUMENTOS.Rows.Count = 2)
+                                            d.GRID_DOCUMENTOS.Refresh()
+                                            ficheros = String.Join("|", d.GRID_DOCUMENTOS.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(n) n))
+                                            d.CMD_SALIR.PerformClick()
+                                        End Sub)
+        Ui.Run(Sub() Forms.FRM_CLIENTES_DETALLE.Ficha(1, cliente))
+        Assert.Equal("analitica.pdf|consentimiento.txt", ficheros)
+    End Sub
+
+    <Fact>
     Public Sub SkinMeasuresAndLaserSheetsFromTheCardAreListedInTheirTabs()
         TestSession.Login()
         Ui.Messages.Clear()

@@ -188,6 +188,7 @@ Public Class JobsProveedoresTests
                    Impuestos()
                    idProv = Proveedor("COSMETICA LEVANTE")
                    idRef = Referencia("TINTE5", "COLORIS")
+                   Referencia("TINTE6", "COLORIS")
                End Sub)
         Ejecutar(Sub()
                    Dim main = Principal()
@@ -197,21 +198,25 @@ Public Class JobsProveedoresTests
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
                                                       Esperar(d)
                                                       d.CMB_PROVEEDOR.SelectedValue = CInt(idProv)
-                                                      d.GRID_LINEAS.Rows.Add(Nothing, idRef, "TINTE5", "ARTICULO TINTE5", "3", "0", "10,00 €", "21 %", "0 %", "0 %")
+                                                      ' two codes typed into the new row, the first line then for 3 units
+                                                      Escribir(d.GRID_LINEAS, d.GRID_LINEAS.NewRowIndex, 2, "TINTE5")
+                                                      Escribir(d.GRID_LINEAS, d.GRID_LINEAS.NewRowIndex, 2, "TINTE6")
                                                       Escribir(d.GRID_LINEAS, 0, 4, "3")
-                                                      Assert.Equal("36,30 €", d.TXT_TOTAL.Text)
+                                                      Assert.Equal("40,00 €", d.TXT_TOTAL.Text)
                                                       Assert.False(d.CHK_ENTREGADO.Checked)
                                                       d.CMD_GUARDAR.PerformClick()
                                                   End Sub)
                    f.CMD_NUEVO.PerformClick()
                    Revisar()
                    Assert.Equal(1, f.GRID_PEDIDOS.RowCount)
-                   Assert.Equal(36.3, DBL_FILTRO(f.TXT_IMPORTE.Text))
+                   Assert.Equal(40.0, DBL_FILTRO(f.TXT_IMPORTE.Text))
                    Assert.Equal(0, Stock(idRef))
 
-                   ' The goods arrive: the order is opened again and its line marked as delivered.
+                   ' The goods arrive: the order is opened again, with its total, and its lines marked as delivered.
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
                                                       Esperar(d)
+                                                      Assert.Equal("40,00 €", d.TXT_TOTAL.Text)
+                                                      Escribir(d.GRID_LINEAS, 1, 5, "1")
                                                       Escribir(d.GRID_LINEAS, 0, 5, "3")
                                                       Assert.True(d.CHK_ENTREGADO.Checked)
                                                       d.CMD_GUARDAR.PerformClick()
@@ -226,7 +231,8 @@ Public Class JobsProveedoresTests
                    f.CMD_SALIR.PerformClick()
                    main.Dispose()
                End Sub)
-        Assert.Equal(1, LNG_SCALAR("SELECT COUNT(*) FROM TBL_PEDIDOS_LINEAS WHERE ELIMINADO = 0 AND CANTIDAD = 3 AND ENTREGADO = 3 AND ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal(2, LNG_SCALAR("SELECT COUNT(*) FROM TBL_PEDIDOS_LINEAS WHERE ELIMINADO = 0 AND CANTIDAD = ENTREGADO AND ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal(40.0, DBL_SCALAR("SELECT TOTAL FROM TBL_PEDIDOS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN))
     End Sub
     <Fact>
     Public Sub DosPedidosPasanAUnaFacturaDeProveedorYNoPasanDosVeces()

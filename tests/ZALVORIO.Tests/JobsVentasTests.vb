@@ -21,6 +21,10 @@ Public Class JobsVentasTests
         SQL_QUERY("INSERT INTO TBL_CLIENTES (ID_USUARIO, CODIGO, NOMBRE, APELLIDOS, PUNTOS, ELIMINADO) VALUES (" & LID_LOGIN & ", '00001', 'CLIENTE DE PASO', '', 0, 0)")
         SQL_QUERY("INSERT INTO TBL_REFERENCIAS (ID_USUARIO, ID_GRUPO, CODIGO, DESCRIPCION, MARCA, PVP, PVC, IVA, PRODUCTO, PRINCIPAL, ELIMINADO) VALUES (" &
                   LID_LOGIN & ", 0, 'CH01', 'CHAMPU KERATINA', 'KERA', 7.5, 3, " & LID_IVA_DEFECTO & ", 1, 1, 0)")
+        For Each otra In {"'AC02', 'ACONDICIONADOR', 'KERA', 1.5", "'MS03', 'MASCARILLA', 'KERA', 3"}
+            SQL_QUERY("INSERT INTO TBL_REFERENCIAS (ID_USUARIO, ID_GRUPO, CODIGO, DESCRIPCION, MARCA, PVP, PVC, IVA, PRODUCTO, PRINCIPAL, ELIMINADO) VALUES (" &
+                      LID_LOGIN & ", 0, " & otra & ", 1, " & LID_IVA_DEFECTO & ", 1, 0, 0)")
+        Next
         Dim idRef = LNG_SCALAR("SELECT ID FROM TBL_REFERENCIAS WHERE CODIGO = 'CH01' AND ID_USUARIO = " & LID_LOGIN)
         SQL_QUERY("INSERT INTO TBL_REFERENCIAS_INVENTARIO (ID_USUARIO, FECHA, ID_REFERENCIA, CANTIDAD, DESCRIPCION, ELIMINADO) VALUES (" &
                   LID_LOGIN & ", " & SQL_FORMATO(Today.AddDays(-1).ToShortDateString, 1) & ", " & idRef & ", 10, 'RECUENTO', 0)")
@@ -123,6 +127,11 @@ Public Class JobsVentasTests
                 Teclear(f.GRID_LINEAS, 4, "2", 0)
                 Assert.Equal("CHAMPU KERATINA", f.GRID_LINEAS.Item(3, 0).Value)
                 Assert.Equal(STR_FORMATO("15", 3, 2), f.TXT_TOTAL.Text)
+                ' two codes typed into the new row, each a line of one unit at its price
+                Teclear(f.GRID_LINEAS, 2, "AC02")
+                Teclear(f.GRID_LINEAS, 2, "MS03")
+                Assert.Equal({"ACONDICIONADOR|1", "MASCARILLA|1", "|"}, f.GRID_LINEAS.Rows.Cast(Of DataGridViewRow).Skip(1).Select(Function(r) r.Cells(3).Value & "|" & r.Cells(4).Value).ToArray())
+                Assert.Equal(STR_FORMATO("19,5", 3, 2), f.TXT_TOTAL.Text)
                 Ui.OnShown(Of FRM_COBROS)(Sub(c)
                                               Importe(c.TXT_METALICO, "20")
                                               cambio = c.TXT_CAMBIO.Text
@@ -140,23 +149,25 @@ Public Class JobsVentasTests
                 ticket = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)
             End Sub)
 
-        Assert.Equal(STR_FORMATO("5", 3, 2), cambio)
+        Assert.Equal(STR_FORMATO("0,5", 3, 2), cambio)
         Assert.Equal({"00000001|CHAMPU KERATINA|2|True"}, detalle.ToArray())
         Assert.Contains(lineas, Function(l) l.StartsWith("FACTURA SIMPLIFICADA: 00000001"))
         Assert.Contains(lineas, Function(l) l.StartsWith("2 CHAMPU KERATINA") And l.EndsWith("7,50"))
-        Assert.Contains(lineas, Function(l) l.StartsWith("TOTAL") And l.EndsWith("15,00"))
-        Assert.Contains(lineas, Function(l) l.StartsWith("CAMBIO") And l.EndsWith("5,00"))
+        Assert.Contains(lineas, Function(l) l.StartsWith("1 MASCARILLA") And l.EndsWith("3,00"))
+        Assert.Contains(lineas, Function(l) l.StartsWith("TOTAL") And l.EndsWith("19,50"))
+        Assert.Contains(lineas, Function(l) l.StartsWith("CAMBIO") And l.EndsWith("0,50"))
 
         Ui.Run(Sub()
                    Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_FACTURAS_LINEAS WHERE CANTIDAD = 2 AND ID_REFERENCIA = " & idRef & " AND ID_FACTURA = " & ticket))
                    Assert.Equal(20.0, DBL_SCALAR("SELECT COBRADO FROM TBL_COBROS WHERE FPAGO = 1 AND ID_FACTURA = " & ticket))
+                   Assert.Equal(0.5, DBL_SCALAR("SELECT CAMBIO FROM TBL_COBROS WHERE FPAGO = 1 AND ID_FACTURA = " & ticket))
                    Assert.Equal(8L, Stock(idRef))
 
                    Dim main = Principal()
                    main.TicketsToolStripMenuItem.PerformClick()
                    Dim t = Forms.FRM_FACTURAS_T
                    Assert.Equal({"T00000001"}, t.GRID_FACTURAS.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("CODIGO").Value.ToString).ToArray())
-                   Assert.Equal(STR_FORMATO("15", 3, 2), t.TXT_IMPORTE.Text)
+                   Assert.Equal(STR_FORMATO("19,5", 3, 2), t.TXT_IMPORTE.Text)
                    t.CMD_SALIR.PerformClick()
 
                    Dim caja As String = ""
@@ -166,7 +177,7 @@ Public Class JobsVentasTests
                                                      c.CMD_SALIR.PerformClick()
                                                  End Sub)
                    main.CMD_TOTAL_CAJA.PerformClick()
-                   Assert.Equal("1|" & STR_FORMATO("15", 3, 2) & "|" & STR_FORMATO("15", 3, 2), caja)
+                   Assert.Equal("1|" & STR_FORMATO("19,5", 3, 2) & "|" & STR_FORMATO("19,5", 3, 2), caja)
                    Forms.FRM_PRINCIPAL.Dispose()
                    main.Dispose()
                End Sub)
