@@ -1,7 +1,8 @@
 ''' <summary>
-''' A list whose SelectedValue finds its row whatever the number type of the value, as .NET's
-''' ComboBox does: Mono's compares with Equals, so an id read as Long or Double never matches the
-''' Int32 ids of the rows the data server returns, and the list is left with nothing chosen.
+''' A list whose SelectedValue finds its row whatever the type of the value, as .NET's ComboBox
+''' does: Mono's compares with Equals, so an id set as Long, Double or numeric String never matches
+''' the Int32 ids of the rows the data server returns (or the other way), and nothing is chosen.
+''' The value is converted to the type of the list's values first.
 ''' </summary>
 Public Class ComboBoxMono
     Inherits ComboBox
@@ -11,9 +12,11 @@ Public Class ComboBoxMono
             Return MyBase.SelectedValue
         End Get
         Set(ByVal value As Object)
-            Dim DT As DataTable = TryCast(DataSource, DataTable)
-            If DT IsNot Nothing AndAlso TypeOf value Is ValueType AndAlso DT.Columns.Contains(ValueMember) Then
-                value = Convert.ChangeType(value, DT.Columns(ValueMember).DataType)
+            If Items.Count > 0 AndAlso TypeOf value Is IConvertible Then
+                Try
+                    value = Convert.ChangeType(value, FilterItemOnProperty(Items(0), ValueMember).GetType)
+                Catch ex As Exception
+                End Try
             End If
             MyBase.SelectedValue = value
         End Set

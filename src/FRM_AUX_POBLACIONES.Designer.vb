@@ -28,7 +28,7 @@ Partial Class FRM_AUX_POBLACIONES
         Me.GRID_POBLACIONES = New System.Windows.Forms.DataGridView()
         Me.TXT_CODIGO_POSTAL = New System.Windows.Forms.TextBox()
         Me.TXT_POBLACION = New System.Windows.Forms.TextBox()
-        Me.CMB_ID_PROVINCIA = New System.Windows.Forms.ComboBox()
+        Me.CMB_ID_PROVINCIA = New ComboBoxMono()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -241,7 +241,7 @@ Partial Class FRM_AUX_POBLACIONES
     Friend WithEvents GRID_POBLACIONES As System.Windows.Forms.DataGridView
     Friend WithEvents TXT_CODIGO_POSTAL As System.Windows.Forms.TextBox
     Friend WithEvents TXT_POBLACION As System.Windows.Forms.TextBox
-    Friend WithEvents CMB_ID_PROVINCIA As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_ID_PROVINCIA As ComboBoxMono
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents TST_BOTONERA As System.Windows.Forms.ToolStrip

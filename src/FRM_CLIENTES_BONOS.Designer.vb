@@ -28,7 +28,7 @@ Partial Class FRM_CLIENTES_BONOS
         Dim DataGridViewCellStyle15 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim DataGridViewCellStyle25 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Me.TXT_OBSERVACIONES = New System.Windows.Forms.TextBox
-        Me.CMB_BONO = New System.Windows.Forms.ComboBox
+        Me.CMB_BONO = New ComboBoxMono
         Me.Label18 = New System.Windows.Forms.Label
         Me.Label20 = New System.Windows.Forms.Label
         Me.TextBox2 = New System.Windows.Forms.TextBox
@@ -609,7 +609,7 @@ Partial Class FRM_CLIENTES_BONOS
 
     End Sub
     Friend WithEvents TXT_OBSERVACIONES As System.Windows.Forms.TextBox
-    Friend WithEvents CMB_BONO As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_BONO As ComboBoxMono
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents TST_BOTONERA As System.Windows.Forms.ToolStrip

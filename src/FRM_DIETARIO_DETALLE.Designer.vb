@@ -37,14 +37,14 @@ Partial Class FRM_DIETARIO_DETALLE
         Me.Label5 = New System.Windows.Forms.Label
         Me.CMB_HORA = New System.Windows.Forms.ComboBox
         Me.CHK_AVISO = New System.Windows.Forms.CheckBox
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox
+        Me.CMB_CLIENTE = New ComboBoxMono
         Me.Label6 = New System.Windows.Forms.Label
         Me.TST_BOTONERA = New System.Windows.Forms.ToolStrip
         Me.CMD_SALIR = New System.Windows.Forms.ToolStripButton
         Me.CMD_GUARDAR = New System.Windows.Forms.ToolStripButton
         Me.CMD_ELIMINAR = New System.Windows.Forms.ToolStripButton
         Me.ToolStripLabel4 = New System.Windows.Forms.ToolStripLabel
-        Me.CMB_UBICACION = New System.Windows.Forms.ComboBox
+        Me.CMB_UBICACION = New ComboBoxMono
         Me.Label7 = New System.Windows.Forms.Label
         Me.CMD_CLIENTE = New System.Windows.Forms.Button
         Me.Label8 = New System.Windows.Forms.Label
@@ -563,9 +563,9 @@ Partial Class FRM_DIETARIO_DETALLE
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents CMB_HORA As System.Windows.Forms.ComboBox
     Friend WithEvents CHK_AVISO As System.Windows.Forms.CheckBox
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents CMB_UBICACION As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_UBICACION As ComboBoxMono
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents CMD_CLIENTE As System.Windows.Forms.Button
     Friend WithEvents Label8 As System.Windows.Forms.Label

@@ -29,7 +29,7 @@ Partial Class FRM_DIETARIO_MULTICITA
         Me.Label5 = New System.Windows.Forms.Label
         Me.CMB_HORA = New System.Windows.Forms.ComboBox
         Me.CHK_AVISO = New System.Windows.Forms.CheckBox
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox
+        Me.CMB_CLIENTE = New ComboBoxMono
         Me.Label6 = New System.Windows.Forms.Label
         Me.TST_BOTONERA = New System.Windows.Forms.ToolStrip
         Me.CMD_SALIR = New System.Windows.Forms.ToolStripButton
@@ -451,7 +451,7 @@ Partial Class FRM_DIETARIO_MULTICITA
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents CMB_HORA As System.Windows.Forms.ComboBox
     Friend WithEvents CHK_AVISO As System.Windows.Forms.CheckBox
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents CMB_UBICACION As System.Windows.Forms.ComboBox
     Friend WithEvents Label7 As System.Windows.Forms.Label

@@ -23,7 +23,7 @@ Partial Class FRM_EMPRESA
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.TXT_GERENTE = New System.Windows.Forms.TextBox()
-        Me.CMB_ACTIVIDAD = New System.Windows.Forms.ComboBox()
+        Me.CMB_ACTIVIDAD = New ComboBoxMono()
         Me.TXT_DNI = New System.Windows.Forms.TextBox()
         Me.TXT_CODIGO_POSTAL = New System.Windows.Forms.TextBox()
         Me.TXT_DOMICILIO = New System.Windows.Forms.TextBox()
@@ -602,7 +602,7 @@ Partial Class FRM_EMPRESA
     Friend WithEvents CMD_GUARDAR As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents TXT_GERENTE As System.Windows.Forms.TextBox
-    Friend WithEvents CMB_ACTIVIDAD As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_ACTIVIDAD As ComboBoxMono
     Friend WithEvents TXT_DNI As System.Windows.Forms.TextBox
     Friend WithEvents TXT_CODIGO_POSTAL As System.Windows.Forms.TextBox
     Friend WithEvents TXT_DOMICILIO As System.Windows.Forms.TextBox

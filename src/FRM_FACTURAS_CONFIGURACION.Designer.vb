@@ -44,7 +44,7 @@ Partial Class FRM_FACTURAS_CONFIGURACION
         Me.CHK_CAJON = New System.Windows.Forms.CheckBox()
         Me.CHK_TICKET = New System.Windows.Forms.CheckBox()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.CMB_ETIQUETAS = New System.Windows.Forms.ComboBox()
+        Me.CMB_ETIQUETAS = New ComboBoxMono()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.CHK_CORTAR = New System.Windows.Forms.CheckBox()
         Me.TXT_PIE1 = New System.Windows.Forms.TextBox()
@@ -535,7 +535,7 @@ Partial Class FRM_FACTURAS_CONFIGURACION
     Friend WithEvents TXT_PIE2 As System.Windows.Forms.TextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents CMB_ETIQUETAS As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_ETIQUETAS As ComboBoxMono
     Friend WithEvents CHK_MOSTRAR As System.Windows.Forms.CheckBox
     Friend WithEvents TXT_PIE3 As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label

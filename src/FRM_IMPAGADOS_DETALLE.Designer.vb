@@ -45,7 +45,7 @@ Partial Class FRM_IMPAGADOS_DETALLE
         Me.ImprimirA4ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ImprimirTicketToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Label3 = New System.Windows.Forms.Label
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox
+        Me.CMB_CLIENTE = New ComboBoxMono
         Me.CMD_CLIENTE_NUEVO = New System.Windows.Forms.Button
         Me.TXT_CONCEPTO = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
@@ -717,7 +717,7 @@ Partial Class FRM_IMPAGADOS_DETALLE
     Friend WithEvents DTP_FECHA As System.Windows.Forms.DateTimePicker
     Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents CMD_CLIENTE_NUEVO As System.Windows.Forms.Button
     Friend WithEvents TXT_CONCEPTO As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label

@@ -188,7 +188,7 @@ Public Class FRM_IMPAGADOS_DETALLE
                 CHK_RECIBIDO.Checked = CBool(ODR("RECIBIDO").ToString.Trim)
                 CHK_ENTREGADO.Checked = CBool(ODR("ENTREGADO").ToString.Trim)
 
-                CMB_CLIENTE.SelectedValue = LNG_FILTRO(ODR("ID_CLIENTE").ToString.Trim)
+                CMB_CLIENTE.SelectedValue = DBL_FILTRO(ODR("ID_CLIENTE").ToString.Trim)
 
                 LID_TIPO = CLng(ODR("DEUDA").ToString)
                 Select Case LID_TIPO

@@ -11,7 +11,7 @@ Partial Class FRM_IMPAGADOS_DETALLE_OPTICA
     Friend WithEvents DTP_FECHA As System.Windows.Forms.DateTimePicker
     Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents CMD_CLIENTE_NUEVO As System.Windows.Forms.Button
     Friend WithEvents TXT_CONCEPTO As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label

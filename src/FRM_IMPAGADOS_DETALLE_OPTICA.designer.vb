@@ -32,7 +32,7 @@ Partial Class FRM_IMPAGADOS_DETALLE_OPTICA
         Me.ImprimirA5LentillasToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ImprimirA6ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Label3 = New System.Windows.Forms.Label
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox
+        Me.CMB_CLIENTE = New ComboBoxMono
         Me.CMD_CLIENTE_NUEVO = New System.Windows.Forms.Button
         Me.TXT_CONCEPTO = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label

@@ -31,7 +31,7 @@ Partial Class FRM_PRESUPUESTOS_DETALLE
         Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle7 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.TXT_NUMERO = New System.Windows.Forms.TextBox()
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox()
+        Me.CMB_CLIENTE = New ComboBoxMono()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -714,7 +714,7 @@ Partial Class FRM_PRESUPUESTOS_DETALLE
     Friend WithEvents CMD_ELIMINAR As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents TXT_NUMERO As System.Windows.Forms.TextBox
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label

@@ -167,7 +167,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
                 If dr("FECHA_VTO") Is DBNull.Value = False Then DTP_FECHA_VTO.Text = STR_FORMATO(dr("FECHA_VTO").ToString, 1, 2)
 
                 'CLIENTE
-                CMB_CLIENTE.SelectedValue = LNG_FILTRO(dr("CLIENTE").ToString.Trim)
+                CMB_CLIENTE.SelectedValue = DBL_FILTRO(dr("CLIENTE").ToString.Trim)
 
             End While
 

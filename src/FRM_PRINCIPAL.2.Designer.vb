@@ -10,7 +10,7 @@ Partial Class FRM_PRINCIPAL
     Friend WithEvents CMD_LIMPIAR As System.Windows.Forms.Button
     Friend WithEvents CMB_CLIENTE_NUEVO As System.Windows.Forms.Button
     Friend WithEvents CMD_CLIENTE As System.Windows.Forms.Button
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents LW_FAMILIAS As System.Windows.Forms.ListView
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label

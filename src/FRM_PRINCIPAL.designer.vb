@@ -59,7 +59,7 @@ Partial Class FRM_PRINCIPAL
         Me.BTN_ACCESO_9 = New System.Windows.Forms.Button
         Me.Label14 = New System.Windows.Forms.Label
         Me.BTN_ACCESO_10 = New System.Windows.Forms.Button
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox
+        Me.CMB_CLIENTE = New ComboBoxMono
         Me.BTN_ACCESO_15 = New System.Windows.Forms.Button
         Me.LW_FAMILIAS = New System.Windows.Forms.ListView
         Me.BTN_ACCESO_16 = New System.Windows.Forms.Button

@@ -42,7 +42,7 @@ Partial Class FRM_REFERENCIAS_DETALLE
         Me.TextBox2 = New System.Windows.Forms.TextBox
         Me.TXT_STOCK = New System.Windows.Forms.TextBox
         Me.CMB_MARCA = New System.Windows.Forms.ComboBox
-        Me.CMB_IVA = New System.Windows.Forms.ComboBox
+        Me.CMB_IVA = New ComboBoxMono
         Me.TXT_PRECIO_COMPRA = New System.Windows.Forms.TextBox
         Me.TXT_PRECIO_VENTA = New System.Windows.Forms.TextBox
         Me.Label3 = New System.Windows.Forms.Label
@@ -556,7 +556,7 @@ Partial Class FRM_REFERENCIAS_DETALLE
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents TXT_STOCK As System.Windows.Forms.TextBox
     Friend WithEvents CMB_MARCA As System.Windows.Forms.ComboBox
-    Friend WithEvents CMB_IVA As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_IVA As ComboBoxMono
     Friend WithEvents TXT_PRECIO_COMPRA As System.Windows.Forms.TextBox
     Friend WithEvents TXT_PRECIO_VENTA As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label

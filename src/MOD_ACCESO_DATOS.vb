@@ -380,11 +380,7 @@ Module MOD_ACCESO_DATOS
 
                 Dim DS As DataSet
                 DS = DecompressData(B)
-                ' Mono's ComboBox finds a SelectedValue with Equals, without the conversion that
-                ' .NET's DataView makes, so the ids are kept as Long, the type the callers assign.
-                DT_CLIENTES = DS.Tables(0).Clone
-                DT_CLIENTES.Columns("ID").DataType = GetType(Long)
-                DT_CLIENTES.Load(DS.Tables(0).CreateDataReader)
+                DT_CLIENTES = DS.Tables(0)
 
             Catch ex As Exception
                 MsgBox(Err.Description)

@@ -31,7 +31,7 @@ Partial Class TP_PRINCIPAL
     Friend WithEvents BTN_ACCESO_9 As System.Windows.Forms.Button
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents BTN_ACCESO_10 As System.Windows.Forms.Button
-    Friend WithEvents CMB_CLIENTE As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_CLIENTE As ComboBoxMono
     Friend WithEvents BTN_ACCESO_15 As System.Windows.Forms.Button
     Friend WithEvents LW_FAMILIAS As System.Windows.Forms.ListView
     Friend WithEvents BTN_ACCESO_16 As System.Windows.Forms.Button

@@ -31,7 +31,7 @@ Partial Class TP_PRINCIPAL
         Me.Label15 = New System.Windows.Forms.Label
         Me.TXT_AD = New System.Windows.Forms.TextBox
         Me.Label14 = New System.Windows.Forms.Label
-        Me.CMB_CLIENTE = New System.Windows.Forms.ComboBox
+        Me.CMB_CLIENTE = New ComboBoxMono
         Me.LW_FAMILIAS = New System.Windows.Forms.ListView
         Me.Label11 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label

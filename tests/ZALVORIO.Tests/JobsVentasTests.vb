@@ -171,4 +171,47 @@ Public Class JobsVentasTests
                    main.Dispose()
                End Sub)
     End Sub
+
+    ' A saved ticket reopened from the ticket list shows its client and is turned into an invoice for it.
+    <Fact>
+    Public Sub SavedTicketReopenedKeepsItsClientAndBecomesAnInvoice()
+        TestSession.Login()
+        Dim idCliente As Long, ticket As Long, mostrado = "", antes = 0
+        Ui.Run(Sub()
+                   Tienda()
+                   idCliente = Cliente("MARIA LOPEZ", 0)
+                   Dim f = Tpv()
+                   f.CMB_CLIENTE.SelectedValue = idCliente
+                   f.LW_FAMILIAS.FocusedItem = f.LW_FAMILIAS.Items(0)
+                   Clic(f.LW_FAMILIAS)
+                   f.BTN_ACCESO_1.PerformClick()
+                   Ui.OnShown(Of FRM_COBROS)(Sub(c)
+                                                 Importe(c.TXT_METALICO, "10")
+                                                 c.CMD_CONTINUAR.PerformClick()
+                                             End Sub)
+                   f.CMD_FACTURAR.PerformClick()
+                   ticket = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)
+                   Forms.FRM_PRINCIPAL.Dispose()
+                   Forms.FRM_COBROS.Dispose()
+               End Sub)
+        Ui.Run(Sub()
+                   Dim main = Principal()
+                   main.TicketsToolStripMenuItem.PerformClick()
+                   Dim t = Forms.FRM_FACTURAS_T
+                   antes = Ui.Messages.Count
+                   Ui.OnShown(Of FRM_FACTURAS_DETALLE)(Sub(d)
+                                                           Esperar(Function() d.CMD_GUARDAR.Enabled)
+                                                           mostrado = d.CMB_CLIENTE.Text
+                                                           d.CMD_CREAR_FACTURA.PerformClick()
+                                                           d.CMD_SALIR.PerformClick()
+                                                       End Sub)
+                   GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t.GRID_FACTURAS, {EventArgs.Empty})
+                   t.CMD_SALIR.PerformClick()
+                   main.Dispose()
+               End Sub)
+
+        Assert.Equal("MARIA LOPEZ", mostrado)
+        Assert.Equal({"FACTURA CREADA CORRECTAMENTE A PARTIR DEL TICKET"}, Ui.Messages.Skip(antes).ToArray())
+        Ui.Run(Sub() Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM TBL_FACTURAS_CABECERAS WHERE TIPO = 1 AND ID_TICKET = " & ticket & " AND ID_USUARIO = " & LID_LOGIN)))
+    End Sub
 End Class
