@@ -20,17 +20,18 @@ Public Class DataServerTests
         Assert.Equal(5, LNG_SCALAR("SELECT COUNT(*) FROM TBL_AUX_FPAGO"))
         'LAS TABLAS CON Ñ EN SUS COLUMNAS (CONTRASEÑA, AÑO) Y LA VISTA QUE LAS LEE
         Assert.Equal("0", STR_SCALAR("SELECT COUNT(*) FROM CS_LOGIN"))
-        Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM CS_REFERENCIAS"))
+        Assert.Equal(0, LNG_SCALAR("SELECT COUNT(*) FROM CS_REFERENCIAS WHERE ID_USUARIO = " & LID_LOGIN))
     End Sub
 
     <Fact>
     Public Sub SqlQuery_Y_ObtenerId_PredicenElIdDeLaFilaNueva()
         TestSession.Login()
-        Assert.Equal(1, OBTENER_ID("TBL_REFERENCIAS", "ID"))
+        'LA REFERENCIA 1 ES LA PLANTILLA DE LAS CUENTAS NUEVAS
+        Assert.Equal(2, OBTENER_ID("TBL_REFERENCIAS", "ID"))
         Assert.True(REFERENCIA("0000007", "10"))
         Assert.True(REFERENCIA("A1", "10"))
-        Assert.Equal(3, OBTENER_ID("TBL_REFERENCIAS", "ID"))
-        Assert.Equal(2, LNG_SCALAR("SELECT MAX(ID) FROM TBL_REFERENCIAS"))
+        Assert.Equal(4, OBTENER_ID("TBL_REFERENCIAS", "ID"))
+        Assert.Equal(3, LNG_SCALAR("SELECT MAX(ID) FROM TBL_REFERENCIAS"))
         'OTRO CAMPO: EL MAYOR CODIGO NUMERICO + 1 (ISNUMERIC, CAST AS NUMERIC)
         Assert.Equal(8, OBTENER_ID("TBL_REFERENCIAS", "CODIGO"))
     End Sub
@@ -70,7 +71,7 @@ Public Class DataServerTests
                        Assert.False(GRID.Columns("ID").Visible)
                        Assert.Single(DT.Select("Eliminado = 0"))
 
-                       LLENAR_COMBO(COMBO, "SELECT ID, DESCRIPCION FROM TBL_REFERENCIAS WHERE ELIMINADO = 0", "DESCRIPCION", "ID")
+                       LLENAR_COMBO(COMBO, "SELECT ID, DESCRIPCION FROM TBL_REFERENCIAS WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN, "DESCRIPCION", "ID")
                        Assert.Equal(1, COMBO.Items.Count)
                        Assert.Equal(New String() {"PRODUCTO 1"}, CType(COMBO.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(R) CStr(R("DESCRIPCION"))).ToArray)
                    End Using
@@ -82,7 +83,7 @@ Public Class DataServerTests
         TestSession.Login()
         REFERENCIA("1", "12,5")
         Dim WS As New ZALVORIO.SoldaVioWs.Services With {.Url = STR_SERVIDOR & "/Services.asmx"}
-        Dim DT As DataTable = WS.DB_DATATABLE("SELECT ID, PVP, CURRENT_TIMESTAMP AS AHORA FROM TBL_REFERENCIAS", STR_TOKEN, STR_BD)
+        Dim DT As DataTable = WS.DB_DATATABLE("SELECT ID, PVP, CURRENT_TIMESTAMP AS AHORA FROM TBL_REFERENCIAS WHERE ID_USUARIO = " & LID_LOGIN, STR_TOKEN, STR_BD)
         Assert.Equal(12.5D, DT.Rows(0)("PVP"))
         Assert.True(Math.Abs((CDate(DT.Rows(0)("AHORA")) - Now).TotalMinutes) < 2)
     End Sub
@@ -92,10 +93,10 @@ Public Class DataServerTests
         TestSession.Login()
         REFERENCIA("1", "1")
         REFERENCIA("2", "2")
-        Assert.Equal(2, LNG_SCALAR("SELECT TOP 1 ID FROM TBL_REFERENCIAS WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"))
-        Assert.Equal(0, LNG_SCALAR("SELECT ISNULL(MAX(ID), 0) FROM TBL_CLIENTES"))
-        Assert.Equal("R00000002 - PRODUCTO 2", STR_SCALAR("SELECT 'R' + RIGHT('00000000' + CAST(ID AS NVARCHAR), 8) + ' - ' + DESCRIPCION FROM TBL_REFERENCIAS WHERE ID = 2"))
-        Assert.Equal(3, LNG_SCALAR("SELECT ISNULL(PVP, 0) + 1 FROM TBL_REFERENCIAS WHERE ID = 2"))
+        Assert.Equal(3, LNG_SCALAR("SELECT TOP 1 ID FROM TBL_REFERENCIAS WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"))
+        Assert.Equal(0, LNG_SCALAR("SELECT ISNULL(MAX(ID), 0) FROM TBL_CLIENTES WHERE ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal("R00000003 - PRODUCTO 2", STR_SCALAR("SELECT 'R' + RIGHT('00000000' + CAST(ID AS NVARCHAR), 8) + ' - ' + DESCRIPCION FROM TBL_REFERENCIAS WHERE ID = 3"))
+        Assert.Equal(3, LNG_SCALAR("SELECT ISNULL(PVP, 0) + 1 FROM TBL_REFERENCIAS WHERE ID = 3"))
         'LOS TEXTOS SE COMPARAN SIN DISTINGUIR MAYUSCULAS, TAMBIEN LA Ñ
         Assert.Equal(1, LNG_SCALAR("SELECT COUNT(*) FROM TBL_REFERENCIAS WHERE DESCRIPCION = 'producto 1'"))
         SQL_QUERY("UPDATE TBL_REFERENCIAS SET MARCA = 'PEÑA' WHERE ID = 1")

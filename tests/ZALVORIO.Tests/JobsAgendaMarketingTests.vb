@@ -192,7 +192,7 @@ Public Class JobsAgendaMarketingTests
                 LID_LOGIN & ",'0000000" & referencia & "'," & SQL_FORMATO(Today.ToShortDateString, 1, 2) & ",0,2,1,0,0)")
             idTicket = Ultimo("TBL_FACTURAS_CABECERAS")
             Sql("INSERT INTO TBL_FACTURAS_LINEAS (ID_USUARIO, ID_FACTURA, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, PRECIO, IVA, DESCUENTO, ELIMINADO) VALUES (" &
-                LID_LOGIN & "," & idTicket & "," & referencia & ",'000000" & referencia & "','X',1,20,1,0,0)")
+                LID_LOGIN & "," & idTicket & "," & LNG_SCALAR("SELECT ID FROM TBL_REFERENCIAS WHERE CODIGO = '000000" & referencia & "' AND ID_USUARIO = " & LID_LOGIN) & ",'000000" & referencia & "','X',1,20,1,0,0)")
             Sql("INSERT INTO TBL_FACTURAS_TOTALES (ID_USUARIO, ID_FACTURA, SUMA, TOTAL) VALUES (" & LID_LOGIN & "," & idTicket & ",20,20)")
         Next
 
@@ -233,16 +233,23 @@ Public Class JobsAgendaMarketingTests
     End Sub
     ' ---------------------------------------------------------------- J. Agenda
 
-    ' An account whose company row has three employees and an agenda of quarter hours from 09:00
-    ' to 11:00 and its unassigned room, with what the login reads from it (FRM_PRINCIPAL.CARGAR_COMBOS, the client list).
+    ' A new account of three employees as FRM_EMPRESA's first save leaves it: its agenda's quarter
+    ' hours from 09:00 to 20:00, its unassigned room and its holidays come from the templates.
     Private Shared Sub Agenda()
-        TestSession.Login()
-        Sql("INSERT INTO TBL_DATOS_CONTROL (ID, NOMBRE, EMPLEADOS, USUARIOS, ELIMINADO) VALUES (" & LID_LOGIN & ",'CENTRO',3,5,0)")
-        For Each hora In {"09:00", "09:15", "09:30", "09:45", "10:00", "10:15", "10:30", "10:45", "11:00"}
-            Sql("INSERT INTO TBL_DIETARIO_HORAS (ID_USUARIO, HORA) VALUES (" & LID_LOGIN & ",'" & hora & "')")
-        Next
-        Sql("INSERT INTO TBL_DIETARIO_UBICACIONES (ID_USUARIO, UBICACION, COLOR, ELIMINADO) VALUES (" & LID_LOGIN & ",'NO ASIGNADO',-1,0)")
-        LID_NUMERO_EMPLEADOS = 3 : LID_EMPLEADO = 1
+        TestSession.Login(0)
+        Cuando(Of FRM_EMPRESA)(Sub(f)
+                                   f.TXT_USUARIO.Text = "agenda"
+                                   f.TXT_CONTRASEÑA.Text = "agenda" : f.TXT_CONFIRMAR.Text = "agenda"
+                                   f.TXT_NOMBRE.Text = "CENTRO" : f.TXT_DNI.Text = "B30000000"
+                                   f.CMB_EMPLEADOS.Text = "3" : f.CMB_ACTIVIDAD.SelectedValue = 2
+                                   f.TXT_DOMICILIO.Text = "CALLE MAYOR 1"
+                                   f.TXT_CODIGO_POSTAL.Text = "30500" : f.TXT_POBLACION.Text = "MOLINA" : f.TXT_PROVINCIA.Text = "MURCIA"
+                                   f.TXT_MOVIL.Text = "600111000" : f.TXT_EMAIL.Text = "centro@example.com"
+                                   f.CMD_GUARDAR.PerformClick()
+                               End Sub)
+        Ui.Run(Sub() Forms.FRM_EMPRESA.ShowDialog())
+        ' what the login then sets
+        LID_LOGIN = LNG_SCALAR("SELECT ID FROM TBL_DATOS_CONTROL WHERE USUARIO = 'agenda'") : LID_EMPLEADO = 1
     End Sub
 
     Private Shared Sub Clientes()
@@ -340,13 +347,13 @@ Public Class JobsAgendaMarketingTests
                    main.Dispose()
                End Sub)
 
-        Assert.Equal(1, festivos)
+        Assert.Equal(10, festivos)
         Assert.Equal("MARTA", cabecera)
         Assert.Equal(5, horas)
         Assert.True(negrita)
         Assert.True(disponible)
         Assert.Equal(2L, LNG_SCALAR("SELECT EMPLEADOS FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN))
-        Assert.Equal("SAN ESTEBAN", STR_SCALAR("SELECT DESCRIPCION FROM CS_DIETARIO_FESTIVOS WHERE ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal("SAN ESTEBAN", STR_SCALAR("SELECT DESCRIPCION FROM CS_DIETARIO_FESTIVOS WHERE MONTH(FECHA) = 12 AND DAY(FECHA) = 26 AND ID_USUARIO = " & LID_LOGIN))
         Assert.Equal(CLng(Weekday(Today, FirstDayOfWeek.Sunday)), LNG_SCALAR("SELECT DIA FROM TBL_DIETARIO_HORARIO WHERE DISPONIBLE = 1 AND EMPLEADO = 1 AND ID_USUARIO = " & LID_LOGIN))
     End Sub
 

@@ -1,7 +1,7 @@
 ' Clients and their clinical tabs: the client list and its menus, the client card (save, delete,
 ' recover, renumber, the town by postcode, the tabs by business activity), the optometry, contact
-' lens, skin, measures and laser sheets with their ticket and A4 report, and the client's bonos,
-' each driven from the screen that opens it in the program.
+' lens, skin, measures and laser sheets with their ticket and A4 report, the client's bonos and
+' points, each driven from the screen that opens it in the program.
 Imports System.IO
 Imports System.Reflection
 
@@ -409,6 +409,37 @@ Public Class JobsClientesTests
                    Assert.Equal(1, ticket.Rows.Count)
                    Assert.Equal(cliente & "|2|BONO 10 SESIONES|1|150", String.Join("|", ticket.Rows(0).ItemArray.Select(Function(v) CStr(If(TypeOf v Is Decimal Or TypeOf v Is Double, CDbl(v), v)))))
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PointsRedeemedFromTheCardAreListedAndTheRedemptionCancelled()
+        TestSession.Login()
+        Dim cliente As Long
+        Ui.Run(Sub()
+                   cliente = JobsClientesTests.Cliente("00001", "EVA", "SANZ")
+                   SQL_QUERY("UPDATE TBL_CLIENTES SET PUNTOS = 1 WHERE ID = " & cliente)
+                   ' a ticket of 50 € of the client and the 100 points it earned, as the sale saves them
+                   SQL_QUERY("INSERT INTO TBL_FACTURAS_CABECERAS (ID_USUARIO, NUMERO, FECHA, CLIENTE, TIPO, FPAGO, DEUDA, ELIMINADO) VALUES (" & LID_LOGIN & ",'00000001'," & SQL_FORMATO(Today.ToShortDateString, 1) & "," & cliente & ",2,1,0,0)")
+                   Dim ticket = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)
+                   SQL_QUERY("INSERT INTO TBL_FACTURAS_TOTALES (ID_USUARIO, ID_FACTURA, SUMA, TOTAL) VALUES (" & LID_LOGIN & "," & ticket & ",50,50)")
+                   SQL_QUERY("INSERT INTO TBL_CLIENTES_PUNTOS (ID_USUARIO, ID_FACTURA, FECHA, PUNTOS, PUNTOS_USADOS, USADOS, CANJEO, ELIMINADO) VALUES (" & LID_LOGIN & "," & ticket & "," & SQL_FORMATO(Today.ToShortDateString, 1) & ",100,0,0,0,0)")
+               End Sub)
+        BLN_PUNTOS = True : LNG_VALIDEZ = 365
+        Dim canjeados = "", anulados = ""
+        Cuando(Of FRM_CLIENTES_DETALLE)(Sub(d)
+                                            ' the points tab is not selected: under Mono its selection throws in the card's tab handler
+                                            d.TXT_PUNTOS.Text = "30"
+                                            Evento(d.CMD_CANJEAR, "OnClick")
+                                            canjeados = d.GRID_PUNTOS.Rows.Count & "|" & d.GRID_PUNTOS.Item(3, 0).Value.ToString & "|" & d.TXT_TOTAL_PUNTOS.Text
+                                            ' the redemption's delete button, answered yes
+                                            Ui.OnMessage(Function(t) DialogResult.Yes)
+                                            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.GRID_PUNTOS, {New DataGridViewCellEventArgs(0, 0)})
+                                            anulados = d.GRID_PUNTOS.Rows.Count & "|" & d.TXT_TOTAL_PUNTOS.Text
+                                            d.CMD_SALIR.PerformClick()
+                                        End Sub)
+        Ui.Run(Sub() Forms.FRM_CLIENTES_DETALLE.Ficha(1, cliente))
+        Assert.Equal("2|-30|70", canjeados)
+        Assert.Equal("1|100", anulados)
     End Sub
 
     ' Answers the next save dialog (Mono's file dialog form) with the path.

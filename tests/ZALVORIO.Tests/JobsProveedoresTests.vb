@@ -50,12 +50,13 @@ Public Class JobsProveedoresTests
         Return LNG_SCALAR("SELECT MAX(ID) FROM " & tabla & " WHERE ID_USUARIO = " & LID_LOGIN)
     End Function
 
-    ' The account's company row (the lists' "TODOS" comes from it) and its VAT and surcharge types.
+    ' The account's company row (the lists' "TODOS" comes from it), its VAT type and its surcharge
+    ' types, these copied from the templates as FRM_EMPRESA's first save copies them.
     Private Shared Sub Impuestos()
         Guardar("INSERT INTO TBL_DATOS_CONTROL (NOMBRE, ELIMINADO) VALUES ('CENTRO', 0)")
         Assert.Equal(LID_LOGIN, LNG_SCALAR("SELECT MAX(ID) FROM TBL_DATOS_CONTROL"))
         Guardar("INSERT INTO TBL_AUX_TIPO_IVA (ID_USUARIO, VALOR, DESCRIPCION, DEFECTO, ELIMINADO) VALUES (" & LID_LOGIN & ", 21, '21 %', 1, 0)")
-        Guardar("INSERT INTO TBL_AUX_RECARGO (ID_USUARIO, VALOR, DESCRIPCION, DEFECTO, ELIMINADO) VALUES (" & LID_LOGIN & ", 0, '0 %', 1, 0)")
+        Guardar("INSERT INTO TBL_AUX_RECARGO (ID_USUARIO, VALOR, DESCRIPCION, DEFECTO, ELIMINADO) SELECT " & LID_LOGIN & ", VALOR, DESCRIPCION, DEFECTO, 0 FROM TBL_AUX_RECARGO WHERE ID_USUARIO = 0")
     End Sub
 
     Private Shared Function Proveedor(nombre As String) As Long
@@ -183,11 +184,12 @@ Public Class JobsProveedoresTests
     <Fact>
     Public Sub UnPedidoSeGuardaConSusTotalesYAlRecibirloSumaStock()
         TestSession.Login()
-        Dim idRef, idProv As Long
+        Dim idRef, idRef2, idProv As Long
         Ejecutar(Sub()
                    Impuestos()
                    idProv = Proveedor("COSMETICA LEVANTE")
                    idRef = Referencia("TINTE5", "COLORIS")
+                   idRef2 = Referencia("LACA", "COLORIS")
                End Sub)
         Ejecutar(Sub()
                    Dim main = Principal()
@@ -197,22 +199,25 @@ Public Class JobsProveedoresTests
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
                                                       Esperar(d)
                                                       d.CMB_PROVEEDOR.SelectedValue = CInt(idProv)
-                                                      d.GRID_LINEAS.Rows.Add(Nothing, idRef, "TINTE5", "ARTICULO TINTE5", "3", "0", "10,00 €", "21 %", "0 %", "0 %")
+                                                      ' two lines, each with a surcharge of the account's list: none, then 5,2 %
+                                                      d.GRID_LINEAS.Rows.Add(Nothing, idRef, "TINTE5", "ARTICULO TINTE5", "3", "0", "10,00 €", "21 %", d.Recargo.Items(0), "0 %")
+                                                      d.GRID_LINEAS.Rows.Add(Nothing, idRef2, "LACA", "ARTICULO LACA", "2", "0", "10,00 €", "21 %", d.Recargo.Items(1), "0 %")
                                                       Escribir(d.GRID_LINEAS, 0, 4, "3")
-                                                      Assert.Equal("36,30 €", d.TXT_TOTAL.Text)
+                                                      Assert.Equal("61,54 €", d.TXT_TOTAL.Text)
                                                       Assert.False(d.CHK_ENTREGADO.Checked)
                                                       d.CMD_GUARDAR.PerformClick()
                                                   End Sub)
                    f.CMD_NUEVO.PerformClick()
                    Revisar()
                    Assert.Equal(1, f.GRID_PEDIDOS.RowCount)
-                   Assert.Equal(36.3, DBL_FILTRO(f.TXT_IMPORTE.Text))
+                   Assert.Equal(61.54, DBL_FILTRO(f.TXT_IMPORTE.Text))
                    Assert.Equal(0, Stock(idRef))
 
-                   ' The goods arrive: the order is opened again and its line marked as delivered.
+                   ' The goods arrive: the order is opened again and its lines marked as delivered.
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
                                                       Esperar(d)
                                                       Escribir(d.GRID_LINEAS, 0, 5, "3")
+                                                      Escribir(d.GRID_LINEAS, 1, 5, "2")
                                                       Assert.True(d.CHK_ENTREGADO.Checked)
                                                       d.CMD_GUARDAR.PerformClick()
                                                   End Sub)
@@ -223,10 +228,11 @@ Public Class JobsProveedoresTests
                    Assert.Equal(0, f.GRID_PEDIDOS.RowCount)
                    f.CompletadoToolStripMenuItem.PerformClick()
                    Assert.Equal(1, f.GRID_PEDIDOS.RowCount)
+                   Assert.Equal(61.54, DBL_FILTRO(f.TXT_IMPORTE.Text))
                    f.CMD_SALIR.PerformClick()
                    main.Dispose()
                End Sub)
-        Assert.Equal(1, LNG_SCALAR("SELECT COUNT(*) FROM TBL_PEDIDOS_LINEAS WHERE ELIMINADO = 0 AND CANTIDAD = 3 AND ENTREGADO = 3 AND ID_USUARIO = " & LID_LOGIN))
+        Assert.Equal(2, LNG_SCALAR("SELECT COUNT(*) FROM TBL_PEDIDOS_LINEAS WHERE ELIMINADO = 0 AND CANTIDAD = ENTREGADO AND ID_USUARIO = " & LID_LOGIN))
     End Sub
     <Fact>
     Public Sub DosPedidosPasanAUnaFacturaDeProveedorYNoPasanDosVeces()
@@ -284,15 +290,15 @@ Public Class JobsProveedoresTests
                      Cuando(Of FRM_VENCIMIENTOS_DETALLE)(Sub(d)
                                                              d.TXT_NUMERO.Text = "FP-77"
                                                              d.CMB_PROVEEDOR.SelectedValue = CInt(idProv)
-                                                             d.GRID_LINEAS.Rows.Add(Nothing, "2", "FOLIOS", "50,00 €", "21 %", "0 %", "0 %")
+                                                             d.GRID_LINEAS.Rows.Add(Nothing, "2", "FOLIOS", "50,00 €", "21 %", d.Recargo.Items(1), "0 %")
                                                              d.CMD_GUARDAR.PerformClick()
                                                          End Sub)
                      f.CMD_NUEVO.PerformClick()
                      Revisar()
                      Dim factura = Fila(f.GRID_VENCIMIENTOS, "NUMERO", "FP-77")
-                     Assert.Equal(121.0, CDbl(factura.Cells("TOTAL").Value))
-                     Assert.Equal(121.0, CDbl(factura.Cells("PENDIENTE").Value))
-                     Assert.Equal(121.0, DBL_FILTRO(f.TXT_PENDIENTE.Text))
+                     Assert.Equal(126.2, CDbl(factura.Cells("TOTAL").Value))
+                     Assert.Equal(126.2, CDbl(factura.Cells("PENDIENTE").Value))
+                     Assert.Equal(126.2, DBL_FILTRO(f.TXT_PENDIENTE.Text))
 
                      ' Opened again from the list and printed.
                      Listado(impresas, "NUMERO", "RAZON_SOCIAL")
@@ -318,7 +324,7 @@ Public Class JobsProveedoresTests
                              LID_LOGIN & ", 'FP-9', " & SQL_FORMATO(Today.ToShortDateString, 1, 2) & ", " & SQL_FORMATO("10:00", 5, 2) & ", " & idProv & ", 0, 0)")
                      id = Ultimo("TBL_VENCIMIENTOS_CABECERAS")
                      Guardar("INSERT INTO TBL_VENCIMIENTOS_LINEAS (ID_USUARIO, ID_VENCIMIENTO, CANTIDAD, DESCRIPCION, PRECIO, IVA, RECARGO, DESCUENTO, ELIMINADO) VALUES (" &
-                             LID_LOGIN & ", " & id & ", 1, 'ARCHIVADORES', 100, " & Ultimo("TBL_AUX_TIPO_IVA") & ", " & Ultimo("TBL_AUX_RECARGO") & ", 0, 0)")
+                             LID_LOGIN & ", " & id & ", 1, 'ARCHIVADORES', 100, " & Ultimo("TBL_AUX_TIPO_IVA") & ", " & LNG_SCALAR("SELECT ID FROM TBL_AUX_RECARGO WHERE DEFECTO = 1 AND ID_USUARIO = " & LID_LOGIN) & ", 0, 0)")
                      Guardar("INSERT INTO TBL_VENCIMIENTOS_TOTALES (ID_USUARIO, ID_VENCIMIENTO, BASE_IMP, IVA, RECARGO, DESCUENTO, TOTAL) VALUES (" & LID_LOGIN & ", " & id & ", 100, 21, 0, 0, 121)")
                  End Sub)
         Dim cuotas = -1, totalCuotas = ""
@@ -350,6 +356,14 @@ Public Class JobsProveedoresTests
                      v.PendienteToolStripMenuItem.PerformClick()
                      Dim pendiente = v.GRID_VENCIMIENTOS.Rows.Cast(Of DataGridViewRow).Single()
                      Assert.Equal(Today.AddDays(60), CDate(pendiente.Cells("FECHA_VTO").Value))
+                     ' the instalment opens its invoice
+                     Dim abierta = ""
+                     Cuando(Of FRM_VENCIMIENTOS_DETALLE)(Sub(d)
+                                                             abierta = d.TXT_NUMERO.Text
+                                                             d.CMD_SALIR.PerformClick()
+                                                         End Sub)
+                     DobleClick(v.GRID_VENCIMIENTOS, pendiente)
+                     Assert.Equal("FP-9", abierta)
                      v.CMD_SALIR.PerformClick()
                      main.Dispose()
                  End Sub)

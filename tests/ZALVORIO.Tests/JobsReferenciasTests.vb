@@ -428,7 +428,7 @@ Public Class JobsReferenciasTests
             End Sub)
         Assert.Equal({"0000001=" & STR_FORMATO("11", 3, 2), "0000002=" & STR_FORMATO("22", 3, 2)}, previstos)
         Dim dt As DataTable = Nothing
-        Ui.Run(Sub() dt = DB("SELECT CODIGO, PVP, PVC FROM TBL_REFERENCIAS ORDER BY CODIGO"))
+        Ui.Run(Sub() dt = DB("SELECT CODIGO, PVP, PVC FROM TBL_REFERENCIAS WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY CODIGO"))
         Assert.Equal({11.0, 22.0, 5.0}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("PVP"))).ToArray())
         ' only the sale price was chosen
         Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(4.0, CDbl(r("PVC"))))
@@ -446,6 +446,8 @@ Public Class JobsReferenciasTests
                    a = Referencia("0000001", "CREMA", "9", "SOLEX")
                    b = Referencia("0000002", "LOCION", "6", "SOLEX")
                    Inventario(a, 2)
+                   ' the label sheet chosen in the printing settings
+                   SQL_QUERY("INSERT INTO TBL_DATOS_CONTROL (ID, NOMBRE, ETIQUETAS, ELIMINADO) VALUES (" & LID_LOGIN & ",'CENTRO',2,0)")
                End Sub)
         Dim cuenta As String = Nothing, informe As String() = Nothing, titulo As String = Nothing
         Cuando(Of FRM_REFERENCIAS_IMPRIMIR)(
@@ -482,7 +484,7 @@ Public Class JobsReferenciasTests
                 main.Dispose()
             End Sub)
         Assert.Equal("Cuenta de etiquetas: 7", cuenta)
-        Assert.Equal("ETIQUETAS REFERENCIAS (COPYLAR)", titulo)
+        Assert.Equal("ETIQUETAS REFERENCIAS (APLI 1282)", titulo)
         Assert.Equal({"", "", "0000001", "0000001", "0000001", "0000001", "0000001"}, informe.OrderBy(Function(c) c).ToArray())
     End Sub
     <Fact>
@@ -617,7 +619,7 @@ Public Class JobsReferenciasTests
                                                    End Sub)
                 f.CMD_NUEVO.PerformClick()
                 Assert.Equal({"YA EXISTE UNA REFERENCIA CON ESTE CÓDIGO", "EL CAMPO DESCRIPCION DE REFERENCIA NO PUEDE ESTAR VACÍO ... "}, Ui.Messages.ToArray())
-                Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_REFERENCIAS"))
+                Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_REFERENCIAS WHERE ID_USUARIO = " & LID_LOGIN))
 
                 Cuando(Of FRM_REFERENCIAS_DETALLE)(Sub(d)
                                                        ElegirArchivo(imagen)
@@ -634,7 +636,7 @@ Public Class JobsReferenciasTests
                 Elegir(f.GRID_REFERENCIAS, "CODIGO", "0000001")
                 DobleClick(f.GRID_REFERENCIAS)
                 Assert.Contains("REFERENCIA DUPLICADA CORRECTAMENTE", Ui.Messages)
-                Assert.Equal(imagen, STR_SCALAR("SELECT IMAGEN FROM TBL_REFERENCIAS WHERE CODIGO = '0000001'"))
+                Assert.Equal(imagen, STR_SCALAR("SELECT IMAGEN FROM TBL_REFERENCIAS WHERE CODIGO = '0000001' AND ID_USUARIO = " & LID_LOGIN))
                 f.CMD_SALIR.PerformClick()
                 main.Dispose()
             End Sub)
