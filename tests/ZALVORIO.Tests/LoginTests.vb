@@ -1,5 +1,5 @@
 ' The login (issue 4): FRM_LOGIN as HACER_LOGIN shows it, against the login database ERP_SOLDAVIO
-' of the stand-in server, whose demo account is user demo, password demo (tenant 1).
+' of the stand-in server, whose demo account is user centro, password centro (tenant 1).
 Public Class LoginTests
     Private Shared ReadOnly Property Forms As Global.ZALVORIO.My.MyProject.MyForms
         Get
@@ -25,9 +25,9 @@ Public Class LoginTests
 
     <Fact>
     Public Sub ElAdministradorDeLaCuentaEntraConTodosLosPermisos()
-        Entrar("demo", "demo")
+        Entrar("centro", "centro")
         Assert.Equal(1L, LID_LOGIN)
-        Assert.Equal("demo", STR_USER)
+        Assert.Equal("centro", STR_USER)
         Assert.True(BLN_SEG(INT_BLNSEG.ADMIN))
         Assert.True(BLN_SEG(INT_BLNSEG.ENVIARPROMO))
         Assert.False(BLN_SEG(INT_BLNSEG.SOLOLECTURA))
@@ -35,8 +35,13 @@ Public Class LoginTests
 
     <Fact>
     Public Sub UnUsuarioDadoDeAltaPorElAdministradorEntraConSusPermisos()
-        Entrar("demo", "demo")
+        Entrar("centro", "centro")
         Dim usuario = "u" & Guid.NewGuid().ToString("N").Substring(0, 10)
+        ' Seguridad > Nuevo, within the users the account has contracted
+        Ui.OnShown(Of FRM_SEGURIDAD)(Sub(s)
+                                         s.CMD_NUEVO.PerformClick()
+                                         s.CMD_SALIR.PerformClick()
+                                     End Sub)
         Ui.OnShown(Of FRM_SEGURIDAD_DETALLE)(Sub(f)
                                                  f.TXT_USUARIO.Text = usuario
                                                  f.TXT_PASSWORD.Text = "secreta"
@@ -45,9 +50,11 @@ Public Class LoginTests
                                                  f.CHK_SOLOLECTURA1.Checked = True
                                                  f.CMD_GUARDAR.PerformClick()
                                              End Sub)
-        Ui.Run(Sub() Forms.FRM_SEGURIDAD_DETALLE.Ficha(2, 0))
+        Ui.Run(Sub() Forms.FRM_SEGURIDAD.ShowDialog())
 
         Entrar(usuario, "secreta")
+        ' the account keeps its room for the next run
+        SQL_QUERY("UPDATE TBL_SEGURIDAD SET ELIMINADO = 1 WHERE USUARIO = '" & usuario & "'", STR_BD_LOGIN, STR_SERVIDOR_LOGIN)
         Assert.Equal(1L, LID_LOGIN)
         Assert.Equal(usuario, STR_USER)
         Assert.False(BLN_SEG(INT_BLNSEG.ADMIN))
@@ -59,12 +66,12 @@ Public Class LoginTests
     <Fact>
     Public Sub UnaContraseñaEquivocadaOUnUsuarioVacioNoEntran()
         Ui.Messages.Clear()
-        Entrar("demo", "otra")
+        Entrar("centro", "otra")
         Assert.Equal(0L, LID_LOGIN)
         Assert.Contains("EL USUARIO O LA CONTRASEÑA NO SON CORRECTOS", Ui.Messages)
 
         Ui.Messages.Clear()
-        Entrar("", "demo")
+        Entrar("", "centro")
         Assert.Equal(0L, LID_LOGIN)
         Assert.Contains("EL CAMPO USUARIO NO PUEDE ESTAR VACÍO ... ", Ui.Messages)
     End Sub
