@@ -4,7 +4,8 @@ Imports System.Reflection
 ''' A grid that behaves, where the program's screens rely on it, as .NET's DataGridView does and
 ''' Mono's does not: cells found by column name in any case (the sales code names the same
 ''' column "Precio", "PRECIO" or "precio"), a row typed into the new row made a line with its
-''' RowsAdded, no RowsRemoved for Mono's own removal of the new row, and icons drawn in image cells.
+''' RowsAdded, no RowsRemoved for Mono's own removal of the new row nor CellFormatting while it
+''' binds a grid again, and icons drawn in image cells.
 ''' </summary>
 Public Class DataGridViewMono
     Inherits DataGridView
@@ -46,9 +47,22 @@ Public Class DataGridViewMono
         MyBase.OnRowsRemoved(e)
     End Sub
 
+    Private BLN_ENLAZANDO As Boolean
+
+    ''' <summary>
+    ''' Mono binds the grid again when its window is made, taking its columns out one by one and
+    ''' formatting the rows left, whose cells the screens' CellFormatting handlers then miss; .NET
+    ''' does not, so the handlers are not called meanwhile.
+    ''' </summary>
+    Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+        BLN_ENLAZANDO = True
+        MyBase.OnHandleCreated(e)
+        BLN_ENLAZANDO = False
+    End Sub
+
     ''' <summary>Mono's image cell draws only an Image: an icon is drawn as its bitmap.</summary>
     Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
         If TypeOf e.Value Is Icon Then e.Value = DirectCast(e.Value, Icon).ToBitmap
-        MyBase.OnCellFormatting(e)
+        If Not BLN_ENLAZANDO Then MyBase.OnCellFormatting(e)
     End Sub
 End Class

@@ -323,10 +323,8 @@ Partial Public Class FRM_CLIENTES_DETALLE
             TpvWs.Dispose()
             TpvWs = Nothing
 
-            Dim objThreadCombos As New System.Threading.Thread(AddressOf Me.CARGAR_COMBOS)
-            objThreadCombos.Start()
-            Dim objThreadDocumentos As New System.Threading.Thread(AddressOf Me.CARGAR_DOCUMENTOS)
-            objThreadDocumentos.Start()
+            CARGAR_COMBOS()
+            CARGAR_DOCUMENTOS()
 
         Catch ex As Exception
 

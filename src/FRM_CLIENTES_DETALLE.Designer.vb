@@ -102,7 +102,7 @@ Partial Class FRM_CLIENTES_DETALLE
         Me.Label17 = New System.Windows.Forms.Label()
         Me.DTP_FECHA_PUNTOS = New System.Windows.Forms.DateTimePicker()
         Me.CHK_ACTIVAR = New System.Windows.Forms.CheckBox()
-        Me.GRID_PUNTOS = New System.Windows.Forms.DataGridView()
+        Me.GRID_PUNTOS = New DataGridViewMono()
         Me.ELIMINAR = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.TST_BOTONERA.SuspendLayout
         Me.TAB_FICHAS.SuspendLayout

@@ -31,7 +31,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents DTP_FECHA_PUNTOS As System.Windows.Forms.DateTimePicker
     Friend WithEvents CHK_ACTIVAR As System.Windows.Forms.CheckBox
-    Friend WithEvents GRID_PUNTOS As System.Windows.Forms.DataGridView
+    Friend WithEvents GRID_PUNTOS As DataGridViewMono
     ''' <summary>
     ''' This and the three columns further down are grid columns held as fields rather than
     ''' controls. Code can then reach them by field name instead of looking them up in a grid's

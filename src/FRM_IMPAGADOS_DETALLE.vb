@@ -81,9 +81,7 @@ Public Class FRM_IMPAGADOS_DETALLE
 
                 CARGAR_LINEAS(LID_LOCAL)
 
-                Dim oProceso As New System.Threading.Thread(AddressOf CARGAR)
-                oProceso.Priority = Threading.ThreadPriority.Highest
-                oProceso.Start()
+                CARGAR(LID_LOCAL)
 
             Case MOD_VARIABLES.INT_ACCIONES.AÑADIR
                 If LID > 0 Then LID_CLIENTE = LID
@@ -521,12 +519,12 @@ Public Class FRM_IMPAGADOS_DETALLE
                     MsgBox("YA SE HA CREADO EL TICKET T" & STR_FACTURA & " A PARTIR DE ESTA DEUDA")
                 Else
                     If GUARDAR_FACTURA() Then
-                        Me.Dispose()
                         Dim FRM As New FRM_FACTURAS_DETALLE
                         FRM.RD_FACTURA.Enabled = False
                         FRM.Ficha(MOD_VARIABLES.INT_ACCIONES.MODIFICAR, LID_FACTURA)
                         FRM.Dispose()
                         FRM = Nothing
+                        Me.Dispose()
                     Else
                         MsgBox("ERROR GUARDANDO EL TICKET A PARTIR DE LA DEUDA")
                     End If

@@ -72,7 +72,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
     End Sub
 
     ''' <summary>
-    ''' Shows the form modally; MODIFICAR loads lines on this thread and the header on a worker,
+    ''' Shows the form modally; MODIFICAR loads the lines and then the header,
     ''' AÑADIR clears the form while the combos load on a worker.
     ''' </summary>
     Public Sub Ficha(ByVal sACCION As Integer, Optional ByVal LID As Long = 0)
@@ -83,11 +83,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                 LID_LOCAL = LID
                 TXT_PAGADO.Select()
                 Call CARGAR_LINEAS(LID_LOCAL)
-                ' Start passes no argument, so CARGAR receives 0 and falls back to LID_LOCAL;
-                ' LID_LOCAL must be set before this line.
-                Dim thrCarga As New Thread(AddressOf CARGAR)
-                thrCarga.Priority = ThreadPriority.Highest
-                thrCarga.Start()
+                CARGAR(LID_LOCAL)
             Case INT_ACCIONES.AÑADIR
                 ' In add mode LID is a client ID, not a debt ID.
                 If LID > 0 Then LID_CLIENTE = LID
@@ -175,8 +171,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
     End Sub
 
     Private Sub CARGAR(ByVal LID As Long)
-        ' A zero here comes from the thread started in Ficha; the page keys pass the target ID
-        ' directly.
+        ' A zero here stands for LID_LOCAL; the page keys pass the target ID directly.
         If LID = 0 Then LID = LID_LOCAL
 
         Dim STR_SQL As String = ""

@@ -190,13 +190,12 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         End If
 
         If GUARDAR_FACTURA(2) Then
-            ' Dispose does not clear fields, so LID_FACTURA is still readable below.
-            Me.Dispose()
             Dim FICHA_FACTURA As New FRM_FACTURAS_DETALLE
             FICHA_FACTURA.RD_FACTURA.Enabled = False
             FICHA_FACTURA.Ficha(1, LID_FACTURA)
             FICHA_FACTURA.Dispose()
             FICHA_FACTURA = Nothing
+            Me.Dispose()
         Else
             MsgBox("ERROR GUARDANDO EL TICKET A PARTIR DE LA DEUDA")
         End If

@@ -1254,11 +1254,11 @@ Public Class FRM_PRESUPUESTOS_DETALLE
                 'guardamos el ticket
                 If GUARDAR_FACTURA() = True Then
 
-                    'cerramos la ventana
-                    Me.Dispose()
-
                     'llamar a la ventana del ticket
                     FRM_FACTURAS_DETALLE.Ficha(1, LID_FACTURA)
+
+                    'cerramos la ventana
+                    Me.Dispose()
                 Else
                     MsgBox("ERROR GUARDANDO EL TICKET A PARTIR DEL PRESUPUESTO")
                 End If
@@ -1272,9 +1272,6 @@ Public Class FRM_PRESUPUESTOS_DETALLE
                 'guardamos el encargo
                 If GUARDAR_ENCARGO() Then
 
-                    'cerramos la ventana
-                    Me.Dispose()
-
                     'llamar a la ventana del encargo
                     Select Case LID_ACTIVIDAD
                         Case 3
@@ -1282,6 +1279,9 @@ Public Class FRM_PRESUPUESTOS_DETALLE
                         Case Else
                             FRM_IMPAGADOS_DETALLE.Ficha(1, LID_DEUDA)
                     End Select
+
+                    'cerramos la ventana
+                    Me.Dispose()
 
                 Else
                     MsgBox("ERROR GUARDANDO EL ENCARGO A PARTIR DEL PRESUPUESTO")

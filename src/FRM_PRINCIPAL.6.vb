@@ -4,7 +4,10 @@ Partial Public Class FRM_PRINCIPAL
     Public Sub ELIMINAR_PESTAÑA()
         Try
             If TAB_PRINCIPAL.SelectedTab.Text = "TPV" Then Exit Sub
-            TAB_PRINCIPAL.TabPages.Remove(TAB_PRINCIPAL.SelectedTab)
+            'LA PESTAÑA SE QUITA CUANDO YA NO ES LA SELECCIONADA: MONO NO CAMBIA LA SELECCION AL QUITARLA
+            Dim PESTAÑA As TabPage = TAB_PRINCIPAL.SelectedTab
+            TAB_PRINCIPAL.SelectedIndex = 0
+            TAB_PRINCIPAL.TabPages.Remove(PESTAÑA)
 
         Catch ex As Exception
 

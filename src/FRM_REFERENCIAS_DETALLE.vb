@@ -246,8 +246,7 @@ Public Class FRM_REFERENCIAS_DETALLE
                 STR_SQL &= "WHERE REFERENCIAS = 1 AND ELIMINADO = 0 AND B.ID_REFERENCIA = " & LID_LOCAL
                 LLENAR_GRID(GRID_SOLICITANTES, STR_SQL, True, "", "")
             End If
-            Dim THR_STOCK = New Threading.Thread(AddressOf CARGAR_STOCK)
-            THR_STOCK.Start()
+            CARGAR_STOCK()
             reader.Close()
             ws.Dispose()
             ws = Nothing
@@ -520,8 +519,7 @@ Public Class FRM_REFERENCIAS_DETALLE
                     End Select
             End Select
 
-            Dim THR_STOCK = New Threading.Thread(AddressOf CARGAR_STOCK)
-            THR_STOCK.Start()
+            CARGAR_STOCK()
 
 
         Catch ex As Exception

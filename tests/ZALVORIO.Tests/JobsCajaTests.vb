@@ -196,7 +196,7 @@ Public Class JobsCajaTests
     End Sub
 
     ' F2: "Crear Ticket" turns the budget into a ticket with its lines and totals and opens it.
-    <Fact(Skip:="Under Mono the budget form, disposed by Crear Ticket before it opens the ticket, gets its print drop-down created (ObjectDisposedException) and the run hangs")>
+    <Fact>
     Public Sub UnPresupuestoPasaATicket()
         Dim cliente = Cuenta()
         Dim id = Presupuesto(cliente)
@@ -221,7 +221,7 @@ Public Class JobsCajaTests
     End Sub
 
     ' F2: "Crear Encargo" turns the budget into a customer order owed in full and opens it.
-    <Fact(Skip:="Under Mono the budget form, disposed by Crear Encargo before it opens the order, hangs the run as Crear Ticket does")>
+    <Fact>
     Public Sub UnPresupuestoPasaAEncargo()
         Dim cliente = Cuenta()
         Dim id = Presupuesto(cliente)
@@ -348,7 +348,7 @@ Public Class JobsCajaTests
     End Sub
 
     ' G3 (optics): saving an order ticked "Recibido" texts the customer that it has arrived.
-    <Fact(Skip:="Intermittent under Mono: the order form fills itself from another thread, and at times the save is not reached when the test drives it")>
+    <Fact>
     Public Sub UnEncargoRecibidoAvisaAlClientePorSms()
         Dim cliente = Cuenta(3)
         Guardar("INSERT INTO TBL_AUX_SMS (ID_USUARIO, USUARIO, CONTRASEÑA, REMITENTE, TIPO_ENVIO, MENSAJE_ENCARGO) VALUES (" &

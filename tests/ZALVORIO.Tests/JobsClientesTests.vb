@@ -451,7 +451,8 @@ Public Class JobsClientesTests
         BLN_PUNTOS = True : LNG_VALIDEZ = 365
         Dim canjeados = "", anulados = ""
         Cuando(Of FRM_CLIENTES_DETALLE)(Sub(d)
-                                            ' the points tab is not selected: under Mono its selection throws in the card's tab handler
+                                            d.TAB_FICHAS.SelectedTab = d.TP_PUNTOS
+                                            Application.DoEvents()
                                             d.TXT_PUNTOS.Text = "30"
                                             Evento(d.CMD_CANJEAR, "OnClick")
                                             canjeados = d.GRID_PUNTOS.Rows.Count & "|" & d.GRID_PUNTOS.Item(3, 0).Value.ToString & "|" & d.TXT_TOTAL_PUNTOS.Text

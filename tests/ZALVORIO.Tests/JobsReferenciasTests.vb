@@ -159,7 +159,7 @@ Public Class JobsReferenciasTests
             End Sub)
     End Sub
 
-    <Fact(Skip:="Under Mono the product screen's stock thread (CARGAR_STOCK fills the grid from another thread) can hang the UI thread when this runs first in a fresh session")>
+    <Fact>
     Public Sub ProductScreenListsTheMovementsAndOpensEachSourceDocument()
         TestSession.Login()
         Dim idRef As Long = 0
