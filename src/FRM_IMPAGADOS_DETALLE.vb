@@ -206,6 +206,8 @@ Public Class FRM_IMPAGADOS_DETALLE
                 End If
             Loop
             ODR.Close()
+            'PAGADO Y PENDIENTE, LOS DE LOS COBROS DE LA DEUDA
+            CALCULAR_PENDIENTE()
 
             oCliente.Dispose()
             oCliente = Nothing

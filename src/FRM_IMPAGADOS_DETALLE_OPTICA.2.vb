@@ -268,6 +268,8 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                     LBL_TICKET.Text = "Ticket creado: " & STR_TICKET
                 End If
             End While
+            'PAGADO Y PENDIENTE, LOS DE LOS COBROS DE LA DEUDA
+            CALCULAR_PENDIENTE()
 
             ' Cerramos conexiones
             dtrLectura.Close()
