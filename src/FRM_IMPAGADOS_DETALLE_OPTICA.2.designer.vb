@@ -58,6 +58,6 @@ Partial Class FRM_IMPAGADOS_DETALLE_OPTICA
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents TXT_CENTROS_OD As System.Windows.Forms.TextBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents CMB_ID_LENTILLAS As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_ID_LENTILLAS As ComboBoxMono
     Friend WithEvents Label14 As System.Windows.Forms.Label
 End Class

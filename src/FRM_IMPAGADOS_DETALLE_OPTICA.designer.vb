@@ -76,9 +76,9 @@ Partial Class FRM_IMPAGADOS_DETALLE_OPTICA
         Me.Label18 = New System.Windows.Forms.Label
         Me.TXT_CENTROS_OD = New System.Windows.Forms.TextBox
         Me.Label13 = New System.Windows.Forms.Label
-        Me.CMB_ID_LENTILLAS = New System.Windows.Forms.ComboBox
+        Me.CMB_ID_LENTILLAS = New ComboBoxMono
         Me.Label14 = New System.Windows.Forms.Label
-        Me.CMB_ID_OPTOMETRIA = New System.Windows.Forms.ComboBox
+        Me.CMB_ID_OPTOMETRIA = New ComboBoxMono
         Me.TST_BOTONERA.SuspendLayout()
         Me.PNL_TIPO.SuspendLayout()
         CType(Me.GRID_COBROS, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -44,7 +44,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents CMB_ID_OPTOMETRIA As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_ID_OPTOMETRIA As ComboBoxMono
     Friend WithEvents ImprimirA5OptometriaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImprimirA5LentillasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImprimirA6ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -36,7 +36,7 @@ Partial Class FRM_VENTACRUZADA_DETALLE
         Me.Label4 = New System.Windows.Forms.Label
         Me.CMB_FAMILIA = New System.Windows.Forms.ComboBox
         Me.Label6 = New System.Windows.Forms.Label
-        Me.CMB_REFERENCIA = New System.Windows.Forms.ComboBox
+        Me.CMB_REFERENCIA = New ComboBoxMono
         Me.Label7 = New System.Windows.Forms.Label
         Me.DTP_FECHA_DESDE = New System.Windows.Forms.DateTimePicker
         Me.Label8 = New System.Windows.Forms.Label
@@ -413,7 +413,7 @@ Partial Class FRM_VENTACRUZADA_DETALLE
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents CMB_FAMILIA As System.Windows.Forms.ComboBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents CMB_REFERENCIA As System.Windows.Forms.ComboBox
+    Friend WithEvents CMB_REFERENCIA As ComboBoxMono
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents DTP_FECHA_DESDE As System.Windows.Forms.DateTimePicker
     Friend WithEvents Label8 As System.Windows.Forms.Label
