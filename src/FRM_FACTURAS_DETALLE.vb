@@ -73,14 +73,8 @@ Public Class FRM_FACTURAS_DETALLE
             Case INT_ACCIONES.MODIFICAR
                 LID_LOCAL = LID
                 CARGAR_LINEAS(LID_LOCAL)
-                'Call desde otro thread
-                Dim thSegundo As New System.Threading.Thread(AddressOf CARGAR)
-                thSegundo.Priority = Threading.ThreadPriority.Highest
-                thSegundo.Start()
-                'Call desde otro thread
-                Dim thTotales As New System.Threading.Thread(Sub() Call CARGAR_TOTALES())
-                thTotales.Priority = Threading.ThreadPriority.Highest
-                thTotales.Start()
+                CARGAR(LID_LOCAL)
+                CARGAR_TOTALES()
 
             Case INT_ACCIONES.AÑADIR
 
@@ -1117,10 +1111,7 @@ Public Class FRM_FACTURAS_DETALLE
             CARGAR_LINEAS(LID_LOCAL)
             CARGAR_TOTALES(LID_LOCAL)
 
-            'Call desde otro thread
-            Dim thSegundo As New System.Threading.Thread(AddressOf CARGAR)
-            thSegundo.Priority = Threading.ThreadPriority.Highest
-            thSegundo.Start()
+            CARGAR(LID_LOCAL)
 
 
         Else
@@ -1403,10 +1394,7 @@ Public Class FRM_FACTURAS_DETALLE
                                 CARGAR_LINEAS(LID_LOCAL)
                                 CARGAR_TOTALES(LID_LOCAL)
 
-                                'Call desde otro thread
-                                Dim thSegundo As New System.Threading.Thread(AddressOf CARGAR)
-                                thSegundo.Priority = Threading.ThreadPriority.Highest
-                                thSegundo.Start()
+                                CARGAR(LID_LOCAL)
 
                                 STR_SQL = "UPDATE TBL_FACTURAS_TOTALES SET"
                                 STR_SQL = STR_SQL & " SUMA = " & SQL_FORMATO(TXT_SUMA.Text, 2, 2) & ","

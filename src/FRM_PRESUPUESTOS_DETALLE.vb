@@ -49,12 +49,10 @@ Public Class FRM_PRESUPUESTOS_DETALLE
                 'CARGAR LAS LINEAS
                 CARGAR_LINEAS(LID_LOCAL)
                 'CARGAR LA CABECERA
-                Dim THREAD_DATOS As New Threading.Thread(AddressOf Me.CARGAR) With {.Priority = Threading.ThreadPriority.Highest}
-                THREAD_DATOS.Start()
+                CARGAR(LID_LOCAL)
 
                 'CARGAR TOTALES 
-                Dim THREAD_TOTALES As New Threading.Thread(AddressOf Me.CARGAR_TOTALES) With {.Priority = Threading.ThreadPriority.Highest}
-                THREAD_TOTALES.Start()
+                CARGAR_TOTALES()
 
                 '2.-AÑADIR UNA NUEVA FICHA
                 '--------------------------------

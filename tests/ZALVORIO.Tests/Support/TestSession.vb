@@ -11,6 +11,8 @@ Public Module TestSession
         STR_SERVIDOR = SERVIDOR
         STR_BD = "TEST_" & Guid.NewGuid().ToString("N").Substring(0, 12).ToUpper()
         STR_TOKEN = OBTENER_TOKEN()
+        ' the business activity a login reads from the account's company row, which a new one lacks
+        LID_ACTIVIDAD = 0
         For i = 0 To 32
             BLN_SEG(i) = Not (i >= 26 And i <= 31)
         Next
