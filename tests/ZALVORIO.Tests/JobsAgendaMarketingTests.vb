@@ -357,10 +357,9 @@ Public Class JobsAgendaMarketingTests
         Assert.Equal(CLng(Weekday(Today, FirstDayOfWeek.Sunday)), LNG_SCALAR("SELECT DIA FROM TBL_DIETARIO_HORARIO WHERE DISPONIBLE = 1 AND EMPLEADO = 1 AND ID_USUARIO = " & LID_LOGIN))
     End Sub
 
-    <Fact>
-    Public Sub LaMulticitaReservaLasSemanasPedidasEnElDiaMarcado()
-        Agenda()
-        Dim idCliente = Cliente("LUIS", "600333444")
+    ' Three weekly 15-minute appointments at 10:00 on Mondays with employee 2, as the agenda's
+    ' Multicita menu books them; a refused series leaves its form to be closed.
+    Private Shared Sub Multicita(idCliente As Long)
         Clientes()
         Cuando(Of FRM_DIETARIO_MULTICITA)(Sub(m)
                                               m.CMB_HORA.Text = "10:00"
@@ -370,6 +369,7 @@ Public Class JobsAgendaMarketingTests
                                               m.TXT_REPETICIONES.Text = "3"
                                               m.CHK_LUNES.Checked = True
                                               m.CMD_GUARDAR.PerformClick()
+                                              If Not m.IsDisposed Then m.CMD_SALIR.PerformClick()
                                           End Sub)
         Ui.Run(Sub()
                    Dim main = TestSession.Principal()
@@ -378,6 +378,13 @@ Public Class JobsAgendaMarketingTests
                    Forms.FRM_DIETARIO.CMD_SALIR.PerformClick()
                    main.Dispose()
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LaMulticitaReservaLasSemanasPedidasEnElDiaMarcado()
+        Agenda()
+        Dim idCliente = Cliente("LUIS", "600333444")
+        Multicita(idCliente)
 
         Dim lunes = Today.AddDays((8 - Weekday(Today, FirstDayOfWeek.Monday)) Mod 7)
         Dim fechas = Enumerable.Range(0, 3).Select(Function(i) lunes.AddDays(7 * i)).ToArray()
@@ -393,26 +400,8 @@ Public Class JobsAgendaMarketingTests
         Dim ocupado = Today.AddDays((8 - Weekday(Today, FirstDayOfWeek.Monday)) Mod 7 + 7)
         Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
             LID_LOGIN & "," & SQL_FORMATO(ocupado.ToShortDateString, 1, 2) & ",'10:00',15,'TINTE',2,0,0,0,0,0)")
-        Clientes()
         Ui.Messages.Clear()
-        Cuando(Of FRM_DIETARIO_MULTICITA)(Sub(m)
-                                              m.CMB_HORA.Text = "10:00"
-                                              m.CMB_TIEMPO.Text = "15"
-                                              m.CMB_CLIENTE.SelectedValue = idCliente
-                                              m.TXT_DESCRIPCION.Text = "REHABILITACION"
-                                              m.CMB_EMPLEADO.Text = "2"
-                                              m.TXT_REPETICIONES.Text = "3"
-                                              m.CHK_LUNES.Checked = True
-                                              m.CMD_GUARDAR.PerformClick()
-                                              m.CMD_SALIR.PerformClick()
-                                          End Sub)
-        Ui.Run(Sub()
-                   Dim main = TestSession.Principal()
-                   main.CMD_DIETARIO.PerformClick()
-                   Forms.FRM_DIETARIO.MulticitaToolStripMenuItem.PerformClick()
-                   Forms.FRM_DIETARIO.CMD_SALIR.PerformClick()
-                   main.Dispose()
-               End Sub)
+        Multicita(idCliente)
 
         Assert.Equal({"HORA RESERVADA EL DIA: " & ocupado.ToShortDateString & " A LAS: 10:00"}, Ui.Messages.ToArray())
         Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO WHERE ID_USUARIO = " & LID_LOGIN))
