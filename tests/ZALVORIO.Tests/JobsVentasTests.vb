@@ -66,7 +66,9 @@ Public Class JobsVentasTests
         Dim main = Principal()
         CARGAR_PANTALLA(Forms.FRM_PRINCIPAL, False, False)
         Dim f = Forms.FRM_PRINCIPAL
-        Esperar(Function() LID_PRIMER_CLIENTE > 0 AndAlso COMBO_FORMATO(f.CMB_CLIENTE) = LID_PRIMER_CLIENTE AndAlso f.Iva.Items.Count > 0 AndAlso f.LW_FAMILIAS.Items.Count > 0)
+        ' the client list's thread ends choosing the passing client and setting BLN_CARGAR_COMBOS
+        Dim clientes = GetType(FRM_PRINCIPAL).GetField("BLN_CARGAR_COMBOS", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Esperar(Function() CBool(clientes.GetValue(f)) AndAlso LID_PRIMER_CLIENTE > 0 AndAlso COMBO_FORMATO(f.CMB_CLIENTE) = LID_PRIMER_CLIENTE AndAlso f.Iva.Items.Count > 0 AndAlso f.LW_FAMILIAS.Items.Count > 0)
         Return f
     End Function
 
