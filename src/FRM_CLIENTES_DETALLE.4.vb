@@ -189,6 +189,13 @@ Partial Public Class FRM_CLIENTES_DETALLE
         Else
             INT_ACCION = 1
             GUARDAR = True
+            'REFRESCAR LOS CLIENTES
+            Try
+                Dim WS As New SoldaVioWs.Services
+                WS.Url = STR_SERVIDOR & "/Services.asmx"
+                DT_CLIENTES = WS.DB_DATATABLE("SELECT * FROM CS_CLIENTES WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY NOM", STR_TOKEN, STR_BD)
+            Catch ex As Exception
+            End Try
         End If
 
     End Function

@@ -274,7 +274,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
         STR_SQL += " FROM TBL_DIETARIO A "
 
-        STR_SQL += " WHERE A.CLIENTE = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN
+        STR_SQL += " WHERE A.CLIENTE = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN & " AND A.ELIMINADO = 0"
 
         STR_SQL += " ORDER BY FECHA ASC "
 

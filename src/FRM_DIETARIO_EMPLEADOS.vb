@@ -158,6 +158,7 @@ Public Class FRM_DIETARIO_EMPLEADOS
         If Not MOD_ACCESO_DATOS.SQL_QUERY(STR_SQL, "", "") Then
             MsgBox("ERROR ACTUALIZANDO LOS EMPLEADOS")
         Else
+            MOD_VARIABLES.LID_NUMERO_EMPLEADOS = MOD_OPERACIONES.SQL_FORMATO(CMB_EMPLEADOS.Text, 7, 2)
             'SALIMOS
             Me.Dispose()
         End If

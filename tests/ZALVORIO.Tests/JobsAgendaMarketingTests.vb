@@ -284,6 +284,47 @@ Public Class JobsAgendaMarketingTests
     End Sub
 
     <Fact>
+    Public Sub UnaClienteGuardadaEnSuFichaTieneCitaYAnuladaSaleDeVerCitas()
+        Agenda()
+        Clientes()
+        Cuando(Of FRM_CLIENTES_DETALLE)(Sub(d)
+                                            d.TXT_NOMBRE.Text = "LUCIA" : d.TXT_APELLIDOS.Text = "SOLER"
+                                            d.CMD_GUARDAR.PerformClick()
+                                        End Sub)
+        Ui.Run(Sub() Forms.FRM_CLIENTES_DETALLE.Ficha(2))
+        Dim idCliente = Ultimo("TBL_CLIENTES")
+        Dim clienteCita As Object = Nothing
+        Dim citas As New List(Of Integer)
+        Dim elegir = Sub(s As FRM_SELECCION)
+                         citas.Add(s.GRID.RowCount)
+                         If s.GRID.RowCount = 0 Then s.CMD_SALIR.PerformClick() : Return
+                         s.GRID.CurrentCell = s.GRID.Rows(0).Cells("DESCRIPCION")
+                         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s.GRID, {EventArgs.Empty})
+                     End Sub
+        Cuando(Of FRM_CLIENTES_DETALLE)(Sub(d)
+                                            Cuando(Of FRM_DIETARIO_DETALLE)(Sub(c)
+                                                                                clienteCita = c.CMB_CLIENTE.SelectedValue
+                                                                                c.TXT_DESCRIPCION.Text = "CORTE"
+                                                                                c.CMD_GUARDAR.PerformClick()
+                                                                                If Not c.IsDisposed Then c.CMD_SALIR.PerformClick()
+                                                                            End Sub)
+                                            d.CMD_CITA.PerformClick()
+                                            ' "Ver citas": the appointment chosen and cancelled ("Eliminar cita"), then the list again
+                                            Cuando(Of FRM_SELECCION)(elegir)
+                                            d.CMD_VER_CITA.PerformClick()
+                                            Cuando(Of FRM_SELECCION)(elegir)
+                                            d.CMD_VER_CITA.PerformClick()
+                                            d.CMD_SALIR.PerformClick()
+                                        End Sub)
+        Ui.OnMessage(Function(m) If(m.StartsWith("¿Que desea"), DialogResult.Cancel, DialogResult.Yes))
+        Ui.Run(Sub() Forms.FRM_CLIENTES_DETALLE.Ficha(1, idCliente))
+
+        Assert.Equal(idCliente, CLng(clienteCita))
+        Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM TBL_DIETARIO WHERE ELIMINADO = 1 AND DESCRIPCION = 'CORTE'"))
+        Assert.Equal({1, 0}, citas)
+    End Sub
+
+    <Fact>
     Public Sub UnaCitaQuePisaOtraDelMismoEmpleadoSeRechaza()
         Agenda()
         Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
@@ -328,13 +369,14 @@ Public Class JobsAgendaMarketingTests
                                              f.TXT_DESCRIPCION.Text = "SAN ESTEBAN"
                                              f.CMD_GUARDAR.PerformClick()
                                          End Sub)
-        Dim cabecera As String = Nothing, horas As Integer, negrita As Boolean, disponible As Boolean
+        Dim cabecera As String = Nothing, horas, empleados As Integer, negrita As Boolean, disponible As Boolean
         Ui.Run(Sub()
                    Dim main = TestSession.Principal()
                    main.CMD_DIETARIO.PerformClick()
                    Dim agenda = Forms.FRM_DIETARIO
                    agenda.EmpleadosToolStripMenuItem.PerformClick()
                    cabecera = agenda.GRID_DIETARIO.Columns(1).HeaderText
+                   empleados = agenda.GRID_DIETARIO.ColumnCount - 1
                    horas = agenda.GRID_DIETARIO.RowCount
                    negrita = agenda.MC_CALENDARIO.BoldedDates.Contains(festivo)
                    ' the staff schedule: employee 1 available at 09:15 on the day shown
@@ -349,6 +391,7 @@ Public Class JobsAgendaMarketingTests
 
         Assert.Equal(10, festivos)
         Assert.Equal("MARTA", cabecera)
+        Assert.Equal(2, empleados)
         Assert.Equal(5, horas)
         Assert.True(negrita)
         Assert.True(disponible)

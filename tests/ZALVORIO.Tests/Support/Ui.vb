@@ -99,6 +99,14 @@ Public Module Ui
             End SyncLock
             If handler IsNot Nothing Then
                 Seen.Add(f)
+                ' a form shown again once hidden (a default instance's ShowDialog) is a new showing
+                Dim hidden As EventHandler = Nothing
+                hidden = Sub()
+                             If f.Visible Then Return
+                             Seen.Remove(f)
+                             RemoveHandler f.VisibleChanged, hidden
+                         End Sub
+                AddHandler f.VisibleChanged, hidden
                 ' Run from the form's own message loop, not inside this tick: Mono fires no tick
                 ' while a tick runs, so a message box the handler opens is answered only this way.
                 f.BeginInvoke(Sub() handler(f))
