@@ -196,7 +196,7 @@ Public Class FRM_ACERCADE
         Dim DATOS As String = ""
         Dim fileWriter As New System.IO.StreamWriter(STR_RUTA, True, System.Text.Encoding.Default)
 
-        Me.Cursor = Cursors.WaitCursor
+        Me.Invoke(New MethodInvoker(Sub() Me.Cursor = Cursors.WaitCursor))
         Try
             SQL_COM = " SELECT TOP 1000 * FROM " & TABLE & " WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC "
 
@@ -246,7 +246,7 @@ Public Class FRM_ACERCADE
             fileWriter.Close()
             Exit Sub
         Finally
-            Me.Cursor = Cursors.Default
+            Me.Invoke(New MethodInvoker(Sub() Me.Cursor = Cursors.Default))
         End Try
 
         progressDlg.UpdateProgress(i, "Exportando tabla: " & TABLE)
