@@ -33,6 +33,7 @@ Public Class FRM_ACERCADE_EXPORTAR
             ProgressBar1.BeginInvoke(New DelegateUpdate(AddressOf UpdateDelegateImpl), New Object() {progress, text})
         Else
             ProgressBar1.Value = progress
+            Label1.Text = text
         End If
     End Sub
 
