@@ -9,6 +9,7 @@ Public Class FRM_AUX_BONOS
         If BLN_SEG(4) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then
@@ -69,6 +70,8 @@ Public Class FRM_AUX_BONOS
             miConexion = Nothing
 
         Catch ex As Exception
+            MsgBox("ERROR CARGANDO LOS DATOS DEL BONO: " & ex.Message, vbExclamation)
+            CMD_GUARDAR.Enabled = False
             Exit Sub
         End Try
     End Sub
@@ -134,6 +137,8 @@ Public Class FRM_AUX_BONOS
 
             TXT_PRECIO_VALORADO.Text = STR_FORMATO(DBL_TOTAL_VALORADO.ToString, 3, 2)
         Catch ex As Exception
+            MsgBox("ERROR CARGANDO LAS LINEAS DEL BONO: " & ex.Message, vbExclamation)
+            CMD_GUARDAR.Enabled = False
         End Try
     End Sub
 
@@ -379,7 +384,7 @@ Public Class FRM_AUX_BONOS
     End Sub
 
     Private Sub GRID_LINEAS_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
-        Me.Dispose()
+        e.ThrowException = False
     End Sub
 
     Private Sub GRID_LINEAS_EDITINGCONTROLSHOWING(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles GRID_LINEAS.EditingControlShowing
