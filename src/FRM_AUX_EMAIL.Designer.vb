@@ -158,7 +158,7 @@ Partial Class FRM_AUX_EMAIL
         Me.TXT_ASUNTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.TXT_ASUNTO.Font = New System.Drawing.Font("Tahoma", 12.0!)
         Me.TXT_ASUNTO.Location = New System.Drawing.Point(15, 130)
-        Me.TXT_ASUNTO.MaxLength = 15
+        Me.TXT_ASUNTO.MaxLength = 255
         Me.TXT_ASUNTO.Name = "TXT_ASUNTO"
         Me.TXT_ASUNTO.Size = New System.Drawing.Size(638, 27)
         Me.TXT_ASUNTO.TabIndex = 255
