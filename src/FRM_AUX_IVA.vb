@@ -12,6 +12,7 @@ Public Class FRM_AUX_IVA
         If Not BLN_SEG(6) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         ' With BLN_SEG(27) set, the form opens read-only.
         If BLN_SEG(27) Then
@@ -35,7 +36,7 @@ Public Class FRM_AUX_IVA
             Exit Sub
         End If
         'MARCAMOS EL IVA POR DEFECTO
-        LID_IVA_DEFECTO = LNG_SCALAR("SELECT ID FROM TBL_AUX_TIPO_IVA WHERE DEFECTO = 1 AND ID_USUARIO = " & LID_LOGIN)
+        LID_IVA_DEFECTO = LNG_SCALAR("SELECT ID FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND DEFECTO = 1 AND ID_USUARIO = " & LID_LOGIN)
         Me.Dispose()
     End Sub
 
@@ -45,8 +46,8 @@ Public Class FRM_AUX_IVA
             LID_LOCAL = LNG_FILTRO(GRID_IVA.CurrentRow.Cells("ID").Value)       'El FILTRO LO USO COMO CONVERSOR A LNG, YA QUE EL CELLS NOS DEVUELVE UN STR.
             If LID_LOCAL = 0 Then Exit Sub
             INT_ACCION = 1                                                      'EDITAR
-            If Not BLN_SEG(28) Then CMD_ELIMINAR.Enabled = True
-            CMD_GUARDAR.Enabled = True
+            If Not BLN_SEG(28) And Not BLN_SEG(27) Then CMD_ELIMINAR.Enabled = True
+            CMD_GUARDAR.Enabled = Not BLN_SEG(27)
             TXT_VALOR.Text = STR_SCALAR("SELECT VALOR FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL)
             TXT_DESCRIPCION.Text = STR_SCALAR("SELECT DESCRIPCION FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL)
             CHK_DEFECTO.Checked = CBool(STR_SCALAR("SELECT DEFECTO FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL))
@@ -130,7 +131,7 @@ Public Class FRM_AUX_IVA
         Dim strSQL As String = ""
         ' LIMPIAR leaves the description as "", so this catches a save where no value was typed
         ' since the last clear.
-        If TXT_DESCRIPCION.Text = "" Then
+        If TXT_DESCRIPCION.Text = "" Or TXT_VALOR.Text.Trim = "" Then
             MsgBox("DEBE RELLENAR LA DESCRIPCION DEL IVA")
             TXT_DESCRIPCION.Focus()
             VALIDAR_CONTROLES = False
@@ -138,7 +139,8 @@ Public Class FRM_AUX_IVA
         End If
         'VALIDAMOS EL CAMPO 'VALOR' NO SE REPITA
         strSQL = "SELECT COUNT(*) FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " AND VALOR = " & LNG_FILTRO(TXT_VALOR.Text)
-        If LNG_SCALAR(strSQL) > 0 And INT_ACCION = 2 Then
+        If INT_ACCION = 1 Then strSQL = strSQL & " AND ID <> " & LID_LOCAL
+        If LNG_SCALAR(strSQL) > 0 Then
             MsgBox("YA EXISTE 1 REGISTRO CON ESTE VALOR")
             TXT_VALOR.Focus()
             VALIDAR_CONTROLES = False
