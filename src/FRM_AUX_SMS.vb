@@ -8,11 +8,12 @@ Public Class FRM_AUX_SMS
 
         Call ASIGNAR_COLOR_FORM(Me)
 
-        ' Either failing check closes the dialog, but Load keeps running after Dispose, so the
-        ' credit line below still executes.
+        ' Either failing check closes the dialog and ends Load, so the
+        ' credit line below is skipped.
         If BLN_SEG(32) = False Or BLN_SEG(31) = True Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         TXT_CREDITO_SMS.Text = LNG_CREDITO.ToString
