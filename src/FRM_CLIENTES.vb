@@ -19,6 +19,7 @@ Public Class FRM_CLIENTES
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then
@@ -301,6 +302,7 @@ Public Class FRM_CLIENTES
 
         Catch ex As Exception
             MsgBox("ERROR EN LA EXPORTACION")
+            STREMAILS.Close()
             Exit Sub
         End Try
 
@@ -376,6 +378,7 @@ Public Class FRM_CLIENTES
 
         Catch ex As Exception
             MsgBox("NO SE HA PODIDO EXPORTAR EL FICHERO")
+            STREMAILS.Close()
             Exit Sub
         Finally
             Me.Cursor = Cursors.Default
