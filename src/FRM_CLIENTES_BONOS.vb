@@ -4,6 +4,7 @@ Public Class FRM_CLIENTES_BONOS
     Dim LID_TICKET As Long = 0
     Dim LID_CLIENTE As Long = 0
     Dim BLN_COMBOS As Boolean = False
+    Dim BLN_ERROR_CARGA As Boolean = False
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
@@ -12,6 +13,7 @@ Public Class FRM_CLIENTES_BONOS
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then
             CMD_ELIMINAR.Enabled = False
@@ -30,6 +32,7 @@ Public Class FRM_CLIENTES_BONOS
         INT_ACCION = sACCION
         LID_CLIENTE = ID_CLIENTE
         LID_LOCAL = LID
+        BLN_ERROR_CARGA = False
         CARGAR_COMBOS()
         LIMPIAR()
         Select Case sACCION
@@ -38,6 +41,7 @@ Public Class FRM_CLIENTES_BONOS
             Case 2
                 DTP_FECHA.Focus()
         End Select
+        If BLN_ERROR_CARGA Then Exit Sub
         Me.ShowDialog()
     End Sub
     Private Sub CARGAR_COMBOS()
@@ -94,6 +98,8 @@ Public Class FRM_CLIENTES_BONOS
             DTR_DATOS.Close()
             WS.Dispose() : WS = Nothing
         Catch EX As Exception
+            MsgBox("ERROR CARGANDO EL BONO: " & EX.Message, MsgBoxStyle.Exclamation)
+            BLN_ERROR_CARGA = True
             Exit Sub
         End Try
     End Sub
@@ -121,6 +127,7 @@ Public Class FRM_CLIENTES_BONOS
             DTR_DATOS.Close()
             WS.Dispose() : WS = Nothing
         Catch EX As Exception
+            MsgBox("ERROR CARGANDO LAS VISITAS DEL BONO: " & EX.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
         TXT_PENDIENTES.Text = LNG_FILTRO(TXT_VISITAS.Text) - GRID_VISITAS.Rows.Count
