@@ -9,7 +9,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
         Dim SQL As String = ""
 
         If INT_ACCION <> 1 Or LID_LOCAL = 0 Then
-            Return False
+            Return MyBase.ProcessCmdKey(msg, keyData)
         End If
 
         ' WParam holds the bare virtual-key code, so Shift or Ctrl with PageUp or PageDown pages
@@ -57,6 +57,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         ' Type 3 sends email; any other value keeps the button's existing text.
