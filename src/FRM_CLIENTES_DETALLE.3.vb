@@ -148,7 +148,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
         If LID_USUARIO = 0 Then LID_USUARIO = OBTENER_ID("TBL_DATOS_CONTROL", "ID")
 
         'COMPRUEBO SI LAS PROVINCIAS EXISTEN
-        STR_SQL = "SELECT ID FROM TBL_AUX_PROVINCIAS WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
+        STR_SQL = "SELECT ID FROM TBL_AUX_PROVINCIAS WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_USUARIO
         STR_SQL = STR_SQL & " AND PROVINCIA = " & SQL_FORMATO(TXT_PROVINCIA.Text, 6, 2)
         LID_PROVINCIA = LNG_SCALAR(STR_SQL, "", "")
 
@@ -162,7 +162,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             End If
         End If
 
-        STR_SQL = "SELECT ID FROM TBL_AUX_POBLACIONES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
+        STR_SQL = "SELECT ID FROM TBL_AUX_POBLACIONES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_USUARIO
         STR_SQL = STR_SQL & " AND CODIGO_POSTAL = " & SQL_FORMATO(TXT_CODIGO_POSTAL.Text, 6, 2)
         STR_SQL = STR_SQL & " AND ID_PROVINCIA = " & LID_PROVINCIA
         STR_SQL = STR_SQL & " AND POBLACION = " & SQL_FORMATO(TXT_POBLACION.Text, 6, 2)
@@ -180,7 +180,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             End If
         Else
             'COMPRUEBO SI SE HA CAMBIADO LA PROVINCIA DE LA POBLACIÓN
-            STR_SQL = "SELECT ID_PROVINCIA FROM TBL_AUX_POBLACIONES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
+            STR_SQL = "SELECT ID_PROVINCIA FROM TBL_AUX_POBLACIONES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_USUARIO
             STR_SQL = STR_SQL & " AND ID = " & LID_POBLACION
 
             If LNG_SCALAR(STR_SQL, "", "") <> LID_PROVINCIA Then
@@ -211,7 +211,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
     End Sub
     Private Sub TXT_DNI_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TXT_DNI.KeyPress
 
-        If ((e.KeyChar < "0" Or e.KeyChar > "9") And (e.KeyChar < "A" Or e.KeyChar > "Z") And (e.KeyChar < "`" Or e.KeyChar > "i") And (e.KeyChar < "p" Or e.KeyChar > "z") And e.KeyChar <> Chr(Keys.Back) And e.KeyChar <> ")") Then
+        If ((e.KeyChar < "0" Or e.KeyChar > "9") And (e.KeyChar < "A" Or e.KeyChar > "Z") And (e.KeyChar < "a" Or e.KeyChar > "z") And e.KeyChar <> Chr(Keys.Back) And e.KeyChar <> ")") Then
             e.KeyChar = Chr(0)
             Exit Sub
         End If
@@ -327,7 +327,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             CARGAR_DOCUMENTOS()
 
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LOS DATOS: " & ex.Message)
         End Try
 
     End Sub
