@@ -293,6 +293,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
                     WS.Url = STR_SERVIDOR & "/Services.asmx"
                     DT_CLIENTES = WS.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
                 Catch ex As Exception
+                    MsgBox("ERROR ACTUALIZANDO LOS CLIENTES: " & ex.Message, MsgBoxStyle.Exclamation)
                     Exit Sub
                 Finally
                     'REACTIVAR EL BOTON
