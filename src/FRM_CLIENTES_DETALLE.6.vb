@@ -71,7 +71,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             wsSQL.Dispose()
             wsSQL = Nothing
         Catch ex As Exception
-
+            MsgBox("Error ACTUALIZANDO LAS LINEAS DE PUNTOS: " & ex.Message)
         Finally
             CARGAR_GRID_PUNTOS(LID_LOCAL)
         End Try
@@ -99,7 +99,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             Exit Sub
         End If
 
-        Dim DBL_PUNTOS_ACTUALES As Double = LNG_SCALAR("Select SUM(TOTAL) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 0 And ID_CLIENTE = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        Dim DBL_PUNTOS_ACTUALES As Double = LNG_SCALAR("Select SUM(TOTAL) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 0 And ID_CLIENTE = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN & " And FECHA >= " & SQL_FORMATO(DateAdd(DateInterval.Day, LNG_VALIDEZ * -1, Today).ToShortDateString, 1, 2), "", "")
 
         If DBL_PUNTOS_ACTUALES = 0 Then
             MsgBox("NO DISPONE DE PUNTOS PARA CANJEAR")
@@ -165,7 +165,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             wsSQL.Dispose()
             wsSQL = Nothing
         Catch ex As Exception
-
+            MsgBox("Error ACTUALIZANDO LAS LINEAS DE PUNTOS: " & ex.Message)
         Finally
             CARGAR_GRID_PUNTOS(LID_LOCAL)
             TXT_PUNTOS.Text = ""
@@ -235,8 +235,11 @@ Partial Public Class FRM_CLIENTES_DETALLE
         End If
     End Sub
     Private Sub CARGAR_DOCUMENTOS()
+        Static BLN_CARGANDO As Boolean = False
+        If BLN_CARGANDO Then Exit Sub
         If Not My.Computer.FileSystem.DirectoryExists(TXT_BUSCAR.Text) Then Exit Sub
         GRID_DOCUMENTOS.DefaultCellStyle.ForeColor = Color.Black
+        BLN_CARGANDO = True
         Try
             Dim filePaths() As String = Directory.GetFiles(TXT_BUSCAR.Text)
 
@@ -267,6 +270,8 @@ Partial Public Class FRM_CLIENTES_DETALLE
             Next
         Catch ex As Exception
 
+        Finally
+            BLN_CARGANDO = False
         End Try
 
     End Sub
@@ -289,6 +294,8 @@ Partial Public Class FRM_CLIENTES_DETALLE
         If MAIN_TIMER Is Nothing Then
             MAIN_TIMER = New System.Windows.Forms.Timer
             AddHandler MAIN_TIMER.Tick, AddressOf TimerEventHandler
+            Dim TMR_FORM As System.Windows.Forms.Timer = MAIN_TIMER
+            AddHandler Me.Disposed, Sub(s As Object, a As EventArgs) TMR_FORM.Dispose()
         End If
         If TAB_FICHAS.SelectedTab Is TP_DOCUMENTOS And My.Computer.FileSystem.DirectoryExists(TXT_BUSCAR.Text) Then
             MAIN_TIMER.Interval = 500
