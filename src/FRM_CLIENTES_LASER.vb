@@ -13,7 +13,7 @@ Public Class FRM_CLIENTES_LASER
         ASIGNAR_COLOR_FORM(Me)
 
         '//SI EL USUARIO NO TIENE ACCESO A LA VTNA SE CIERRA
-        If BLN_SEG(2) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose()
+        If BLN_SEG(2) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
 
         '//CONTROL DE ACCESO
         If BLN_SEG(27) = True Then Me.CMD_ELIMINAR.Enabled = False : Me.CMD_GUARDAR.Enabled = False
@@ -26,20 +26,20 @@ Public Class FRM_CLIENTES_LASER
         Dim SQL_STR As String
         Dim LNG_ID As Long
         SQL_STR = ""
-        If (Not INT_ACCION = 1) Or (LID_LOCAL = 0) Then Exit Function
+        If (Not INT_ACCION = 1) Or (LID_LOCAL = 0) Then Return MyBase.ProcessCmdKey(msg, keyData)
 
         Select Case msg.WParam.ToInt32
 
             Case Keys.PageUp
 
-                SQL_STR = "SELECT TOP 1 ID FROM TBL_CLIENTES_LASER WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"
+                SQL_STR = "SELECT TOP 1 ID FROM TBL_CLIENTES_LASER WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND (ELIMINADO = 0 OR ELIMINADO IS NULL) ORDER BY ID DESC"
                 LNG_ID = LNG_SCALAR(SQL_STR, "", "")
                 If LNG_ID < LID_LOCAL And LNG_ID > 0 Then CARGAR(LNG_ID)
                 Return True
 
             Case Keys.PageDown
 
-                SQL_STR = "SELECT TOP 1 ID FROM TBL_CLIENTES_LASER WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID"
+                SQL_STR = "SELECT TOP 1 ID FROM TBL_CLIENTES_LASER WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND (ELIMINADO = 0 OR ELIMINADO IS NULL) ORDER BY ID"
                 LNG_ID = LNG_SCALAR(SQL_STR, "", "")
                 If LNG_ID > LID_LOCAL And LNG_ID > 0 Then CARGAR(LNG_ID)
                 Return True
@@ -90,6 +90,7 @@ Public Class FRM_CLIENTES_LASER
     End Sub
 
     Private Sub CARGAR(ByVal LID As Long)
+        Me.CMD_GUARDAR.Enabled = Not BLN_SEG(27)
 
         '//CARGAMOS DATOS
 
@@ -121,7 +122,8 @@ Public Class FRM_CLIENTES_LASER
 
 
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO: " & ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly)
+            Me.CMD_GUARDAR.Enabled = False
         End Try
 
     End Sub
