@@ -31,14 +31,14 @@ Public Class FRM_CLIENTES_MEDIDAS
         Select Case msg.WParam.ToInt32
             'AVANCE DE FICHA
             Case Keys.PageUp 'Retroceso de página
-                sSQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_MEDIDAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"
+                sSQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_MEDIDAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0 ORDER BY ID DESC"
                 lID = LNG_SCALAR(sSQL, "", "")
                 If lID < LID_LOCAL And lID > 0 Then
                     CARGAR(lID)
                 End If
                 Return True
             Case Keys.PageDown 'Avance de página
-                sSQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_MEDIDAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID"
+                sSQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_MEDIDAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0 ORDER BY ID"
                 lID = LNG_SCALAR(sSQL, "", "")
                 If lID > LID_LOCAL And lID > 0 Then
                     CARGAR(lID)
@@ -97,13 +97,15 @@ Public Class FRM_CLIENTES_MEDIDAS
         TXT_PESO2.Text = ""
     End Sub
     Private Sub CARGAR(ByVal LID As Long)
+        Me.CMD_GUARDAR.Enabled = Not BLN_SEG(27)
         Dim sSQL As String = ""
         LID_LOCAL = LID
         sSQL = "SELECT * FROM TBL_CLIENTES_MEDIDAS WHERE ID = " & LID & " AND ID_USUARIO = " & LID_LOGIN
 
+        Dim wsAccesoDatos As SoldaVioWs.Services = Nothing
+        Dim dtrDatos As DataTableReader = Nothing
         Try
-            Dim wsAccesoDatos As New SoldaVioWs.Services
-            Dim dtrDatos As DataTableReader
+            wsAccesoDatos = New SoldaVioWs.Services
             wsAccesoDatos.Url = STR_SERVIDOR & "/Services.asmx"
 
             dtrDatos = wsAccesoDatos.DB_DATATABLE(sSQL, STR_TOKEN, STR_BD).CreateDataReader
@@ -143,12 +145,14 @@ Public Class FRM_CLIENTES_MEDIDAS
 
             End While
 
-            dtrDatos.Close()
-
-            wsAccesoDatos.Dispose()
-            wsAccesoDatos = Nothing
         Catch ex As Exception
+            Me.CMD_GUARDAR.Enabled = False
+            MsgBox("ERROR CARGANDO", MsgBoxStyle.Exclamation)
+        Finally
+            If dtrDatos IsNot Nothing Then dtrDatos.Close()
 
+            If wsAccesoDatos IsNot Nothing Then wsAccesoDatos.Dispose()
+            wsAccesoDatos = Nothing
         End Try
 
     End Sub
