@@ -6,7 +6,7 @@ Public Class FRM_CLIENTES_OPTOMETRIA
     Dim LID_DEUDA As Long = 0
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         Dim STR_SQL As String = ""
-        If INT_ACCION <> 1 Or LID_LOCAL = 0 Then Exit Function
+        If INT_ACCION <> 1 Or LID_LOCAL = 0 Then Return MyBase.ProcessCmdKey(msg, keyData)
         Select Case msg.WParam.ToInt32
             Case Keys.PageUp
                 STR_SQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_OPTOMETRIA WHERE ELIMINADO = 0 AND ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"
@@ -83,12 +83,14 @@ Public Class FRM_CLIENTES_OPTOMETRIA
         Dim BLNPROPIA As Boolean = True
         LID_LOCAL = LID
         Dim STR_SQL As String = "SELECT * FROM TBL_CLIENTES_OPTOMETRIA WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN
+        Dim ws As SoldaVioWs.Services = Nothing
+        Dim dr As DataTableReader = Nothing
         Try
-            Dim ws As New SoldaVioWs.Services
+            ws = New SoldaVioWs.Services
             ws.Url = STR_SERVIDOR & "/Services.asmx"
             Dim DAT_DATOS As DataTable
             DAT_DATOS = ws.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
-            Dim dr As DataTableReader = DAT_DATOS.CreateDataReader
+            dr = DAT_DATOS.CreateDataReader
             While dr.Read
 
                 CMB_EMPLEADO.Text = STR_FORMATO(dr("EMPLEADO").ToString.Trim, 6, 2)
@@ -134,11 +136,12 @@ Public Class FRM_CLIENTES_OPTOMETRIA
                 TXT_MARCA_OD.Text = STR_FORMATO(dr("MARCA_OD").ToString.Trim, 6, 2)
                 TXT_MARCA_OI.Text = STR_FORMATO(dr("MARCA_OI").ToString.Trim, 6, 2)
             End While
-            dr.Close()
-            ws.Dispose()
-            ws = Nothing
         Catch ex As Exception
             MsgBox("ERROR CARGANDO EL REGISTRO: " & Err.Description)
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If ws IsNot Nothing Then ws.Dispose()
+            ws = Nothing
         End Try
     End Sub
 #End Region
