@@ -14,6 +14,7 @@ Public Class FRM_CLIENTES_PIEL
       Dim STR_SQL As String = ""
       'si se pulsa re pag o av pag
       If INT_ACCION <> 1 Or LID_LOCAL = 0 Then
+         Return MyBase.ProcessCmdKey(msg, keyData)
       Else
          Select Case (msg.WParam.ToInt32())
             'REPAG
@@ -103,6 +104,7 @@ Public Class FRM_CLIENTES_PIEL
             TPVW = Nothing
          End With
       Catch EX As Exception
+         MsgBox("ERROR CARGANDO LISTAS", MsgBoxStyle.Exclamation)
       End Try
    End Sub
 
@@ -125,18 +127,21 @@ Public Class FRM_CLIENTES_PIEL
    End Sub
 
    Private Sub CARGAR(ByVal LID As Long)
+      CMD_GUARDAR.Enabled = Not BLN_SEG(27)
       Dim STR_SQL As String
       STR_SQL = ""
 
       LID_LOCAL = LID
       'cargar
       STR_SQL = "SELECT * FROM TBL_CLIENTES_DIAGNOSTICO WHERE ID = " & LID & " AND ID_USUARIO = " & LID_LOGIN
+      Dim TPVW As SoldaVioWs.Services = Nothing
       Try
-         Dim TPVW As New SoldaVioWs.Services
+         TPVW = New SoldaVioWs.Services
          TPVW.Url = STR_SERVIDOR & "/Services.asmx"
 
          Dim dt As DataTable = TPVW.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
-         With dt.CreateDataReader
+         Using RDR As DataTableReader = dt.CreateDataReader
+         With RDR
             While .Read()
 
                CMB_DIAGNOSTICO.SelectedValue = DBL_FILTRO(.Item("DIAGNOSTICO").ToString.Trim)
@@ -155,8 +160,12 @@ Public Class FRM_CLIENTES_PIEL
             TPVW.Dispose()
             TPVW = Nothing
          End With
+         End Using
       Catch EX As Exception
-
+         CMD_GUARDAR.Enabled = False
+         MsgBox("ERROR CARGANDO EL REGISTRO", MsgBoxStyle.Exclamation)
+      Finally
+         If TPVW IsNot Nothing Then TPVW.Dispose()
       End Try
 
    End Sub
