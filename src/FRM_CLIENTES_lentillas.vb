@@ -7,11 +7,10 @@ Public Class FRM_CLIENTES_lentillas
 
     ''' <summary>
     ''' Page Up and Page Down step through this customer's records only in edit mode (INT_ACCION =
-    ''' 1) with a record loaded. Otherwise the function returns False at once, without passing the
-    ''' key to the base class.
+    ''' 1) with a record loaded. Otherwise the key goes straight to the base class.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As Keys) As Boolean
-        If INT_ACCION <> 1 Or LID_LOCAL = 0 Then Exit Function
+        If INT_ACCION <> 1 Or LID_LOCAL = 0 Then Return MyBase.ProcessCmdKey(msg, keyData)
         Dim STR_SELECT As String = ""
         ' This reads the raw key code from WParam rather than keyData, so modifier bits are not
         ' part of the match. Shift+PageUp navigates the same as PageUp.
@@ -51,6 +50,7 @@ Public Class FRM_CLIENTES_lentillas
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then 'SOLO VER
             CMD_ELIMINAR.Enabled = False
@@ -140,19 +140,21 @@ Public Class FRM_CLIENTES_lentillas
         Dim STR_SELECT As String
         STR_SELECT = "SELECT * FROM TBL_CLIENTES_LENTILLAS WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN
 
+        Dim WS_WEB As ZALVORIO.SoldaVioWs.Services = Nothing
+        Dim DR_DATOS As DataTableReader = Nothing
         Try
             'ABRIMOS EL SERVICIO WEB DE LA BASE DE DATOS
-            Dim WS_WEB As New ZALVORIO.SoldaVioWs.Services
+            WS_WEB = New ZALVORIO.SoldaVioWs.Services
             WS_WEB.Url = STR_SERVIDOR & "/Services.asmx"
             Dim DT_DATOS As DataTable = WS_WEB.DB_DATATABLE(STR_SELECT, STR_TOKEN, STR_BD)
-            Dim DR_DATOS As DataTableReader = DT_DATOS.CreateDataReader
+            DR_DATOS = DT_DATOS.CreateDataReader
 
             While DR_DATOS.Read
                 CMB_EMPLEADO.Text = STR_FORMATO(DR_DATOS.Item("EMPLEADO").ToString.Trim, 6, 2)
                 TXT_MARCA.Text = STR_FORMATO(DR_DATOS.Item("MARCA").ToString.Trim, 6, 2)
-                ' A null FECHA leaves the picker unchanged. When stepping between records, that is
-                ' the previous record's date, because LIMPIAR is not called between loads.
-                If DR_DATOS.Item("FECHA") IsNot System.DBNull.Value Then DTP_FECHA.Text = STR_FORMATO(DR_DATOS.Item("FECHA").ToString.Trim, 1, 2)
+                ' A null FECHA shows today's date, the same default LIMPIAR sets, so no date from
+                ' a previous record is kept.
+                If DR_DATOS.Item("FECHA") IsNot System.DBNull.Value Then DTP_FECHA.Text = STR_FORMATO(DR_DATOS.Item("FECHA").ToString.Trim, 1, 2) Else DTP_FECHA.Value = Today
                 TXT_RADIO_UD.Text = STR_FORMATO(DR_DATOS.Item("RADIO_UD").ToString.Trim, 6, 2)
                 TXT_ESFERA_UD.Text = STR_FORMATO(DR_DATOS.Item("ESFERA_UD").ToString.Trim, 6, 2)
                 TXT_CILINDRO_UD.Text = STR_FORMATO(DR_DATOS.Item("CILINDRO_UD").ToString.Trim, 6, 2)
@@ -171,10 +173,10 @@ Public Class FRM_CLIENTES_lentillas
                 TXT_ADICION_UE.Text = STR_FORMATO(DR_DATOS.Item("ADICION_UE").ToString.Trim, 6, 2)
                 TXT_AV_UE.Text = STR_FORMATO(DR_DATOS.Item("AV_UE").ToString.Trim, 6, 2)
 
-                ' CBool on the text "True" or "False" selects the radio button. An empty or other
-                ' value throws and jumps to the Catch, so the fields after this line are not
-                ' filled.
-                Select Case CBool(DR_DATOS.Item("GR_PROPIA").ToString.Trim)
+                ' CBool on the text "True" or "False" selects the radio button. A null value
+                ' selects Ajena. Any other value throws and jumps to the Catch, so the fields
+                ' after this line are not filled.
+                Select Case DR_DATOS.Item("GR_PROPIA") IsNot System.DBNull.Value AndAlso CBool(DR_DATOS.Item("GR_PROPIA").ToString.Trim)
                     Case False
                         RB_AJENA.Checked = True
                     Case BLN_TRUE
@@ -197,12 +199,12 @@ Public Class FRM_CLIENTES_lentillas
                 TXT_OBSERVACIONES2.Text = STR_FORMATO(DR_DATOS.Item("OBSERVACIONES").ToString.Trim, 6, 2)
             End While
 
-            DR_DATOS.Close()
-            WS_WEB.Dispose()
-            WS_WEB = Nothing
-
         Catch ex As Exception
             MsgBox("ERROR CARGANDO EL REGISTRO: " & Err.Description)
+        Finally
+            If DR_DATOS IsNot Nothing Then DR_DATOS.Close()
+            If WS_WEB IsNot Nothing Then WS_WEB.Dispose()
+            WS_WEB = Nothing
         End Try
     End Sub
 
