@@ -30,6 +30,8 @@ Public Class FRM_COBROS
         INT_ACCION = sACCION
         LID_TICKET = LID
         DBL_IMPORTE = IMPORTE
+        LID_RESULTADO = 0
+        LID_FPAGO = 1
         ' Fields are cleared first so values from an earlier use of the form do not carry over.
         LIMPIAR()
 
@@ -68,7 +70,8 @@ Public Class FRM_COBROS
         STR_SQL = "SELECT * FROM TBL_COBROS" _
         & " WHERE ID_FACTURA = " & LID & " AND ID_USUARIO = " & LID_LOGIN
 
-        ' A failure while reading leaves the fields as far as they were filled.
+        ' A failure while reading leaves the fields as far as they were filled; it is shown to the
+        ' cashier and Continuar then closes without saving.
         Try
 
             Dim WS_Servicio As New SoldaVioWs.Services()
@@ -104,7 +107,8 @@ Public Class FRM_COBROS
             WS_Servicio = Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbExclamation)
+            INT_ACCION = 0
         End Try
 
         Return
@@ -124,7 +128,7 @@ Public Class FRM_COBROS
 
             ' Positive means part of the total is still unpaid. For example, a total of 20,00 paid
             ' with 15,00 cash and 3,00 card leaves 2,00.
-            Dim DBL_DIFERENCIA_PAGOS As Double = DBL_IMPORTE - DBL_TOTAL_MEDIOS_PAGOS
+            Dim DBL_DIFERENCIA_PAGOS As Double = Math.Round(DBL_IMPORTE - DBL_TOTAL_MEDIOS_PAGOS, 2)
             Select Case INT_ACCION
                 Case 2
 
@@ -429,7 +433,12 @@ Public Class FRM_COBROS
 
         'VALIDACIONES
         If (CType(sender, Button).Name = "CMD_COLON") Then
-            ' A comma from the keypad is refused while the target field is empty.
+            ' A comma from the keypad is refused while the target field is empty or already has one.
+            If (InStr(Me.TXT_METALICO.Text, ",") > 0 And LID_FOCUSED = 1) Then Exit Sub
+            If (InStr(Me.TXT_TARJETA.Text, ",") > 0 And LID_FOCUSED = 2) Then Exit Sub
+            If (InStr(Me.TXT_VALE.Text, ",") > 0 And LID_FOCUSED = 3) Then Exit Sub
+            If (InStr(Me.TXT_BANCO.Text, ",") > 0 And LID_FOCUSED = 4) Then Exit Sub
+            If (InStr(Me.TXT_PAYPAL.Text, ",") > 0 And LID_FOCUSED = 5) Then Exit Sub
             If (Me.TXT_METALICO.Text.Length = 0 And LID_FOCUSED = 1) Then Exit Sub
             If (Me.TXT_TARJETA.Text.Length = 0 And LID_FOCUSED = 2) Then Exit Sub
             If (Me.TXT_VALE.Text.Length = 0 And LID_FOCUSED = 3) Then Exit Sub
