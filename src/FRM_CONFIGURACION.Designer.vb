@@ -110,7 +110,7 @@ Partial Class FRM_CONFIGURACION
         Me.TXT_RUTA_DOCUMENTOS.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.TXT_RUTA_DOCUMENTOS.Font = New System.Drawing.Font("Tahoma", 12.0!)
         Me.TXT_RUTA_DOCUMENTOS.Location = New System.Drawing.Point(154, 97)
-        Me.TXT_RUTA_DOCUMENTOS.MaxLength = 1
+        Me.TXT_RUTA_DOCUMENTOS.MaxLength = 32767
         Me.TXT_RUTA_DOCUMENTOS.Name = "TXT_RUTA_DOCUMENTOS"
         Me.TXT_RUTA_DOCUMENTOS.Size = New System.Drawing.Size(404, 27)
         Me.TXT_RUTA_DOCUMENTOS.TabIndex = 3
