@@ -9,6 +9,7 @@ Public Class FRM_CONFIGURACION
         If BLN_SEG(0) = False Then
             Call MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.", MsgBoxStyle.OkOnly)
             Me.Dispose()
+            Exit Sub
         End If
 
         ' These keys must match the ones written in CMD_GUARDAR_Click.
