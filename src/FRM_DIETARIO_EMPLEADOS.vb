@@ -122,9 +122,9 @@ Public Class FRM_DIETARIO_EMPLEADOS
             Dim DT_FINAL2 As DateTime = MOD_ACCESO_DATOS.STR_SCALAR("SELECT MAX(HORA) FROM TBL_DIETARIO_HORAS WHERE ID_USUARIO = " & MOD_VARIABLES.LID_LOGIN, "", "")
             Dim DT_INICIO1_N As DateTime = DTP_INICIO1HORA.Value
             Dim DT_FINAL2_N As DateTime = DTP_FINAL2HORA.Value
-            ' The slots are rewritten only when the number of minutes between start and end
-            ' differs from the stored span.
-            If DateDiff(DateInterval.Minute, DT_INICIO1, DT_FINAL2) = DateDiff(DateInterval.Minute, DT_INICIO1_N, DT_FINAL2_N) Then
+            ' The slots are rewritten when the start time or the number of minutes between start
+            ' and end differs from the stored ones.
+            If Format(DT_INICIO1, "HH:mm") = Format(DT_INICIO1_N, "HH:mm") And DateDiff(DateInterval.Minute, DT_INICIO1, DT_FINAL2) = DateDiff(DateInterval.Minute, DT_INICIO1_N, DT_FINAL2_N) Then
                 'LO DEJAMOS ESTAR, QUE NO HAY DIFERENCIAS
             Else
                 'PROCEDEMOS A ELIMINAR LOS DATOS ANTIGUOS
