@@ -65,6 +65,8 @@ Public Class FRM_DIETARIO_FESTIVOS
             INT_WS = Nothing
 
         Catch AS_EXCEPTION As Exception
+            MsgBox("ERROR CARGANDO EL DIA FESTIVO ...", MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
 
         End Try
     End Sub
