@@ -70,6 +70,8 @@ Public Class FRM_EMPRESA
             WS = Nothing
 
         Catch ex As Exception
+            MsgBox("ERROR CARGANDO LOS DATOS: " & ex.Message, MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
         End Try
 
     End Sub
@@ -170,7 +172,7 @@ Public Class FRM_EMPRESA
     Private Sub TXT_DNI_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TXT_DNI.KeyPress
         If Not (e.KeyChar >= "0" And e.KeyChar <= "9") Then
             If Not (e.KeyChar >= "A" And e.KeyChar <= "Z") Then
-                If Not (e.KeyChar >= "`" And e.KeyChar <= "z") Then
+                If Not (e.KeyChar >= "a" And e.KeyChar <= "z") Then
                     If e.KeyChar <> vbBack And e.KeyChar <> ")" Then
                         e.KeyChar = Chr(0)
                     End If
