@@ -24,6 +24,7 @@ Public Class FRM_FACTURAS_ABONO
     Private Sub CARGAR_LINEAS(ByVal LID As Long)
 
         Dim STR_SQL As String = ""
+        Dim TABLA As SoldaVioWs.Services = Nothing
 
         Try
             STR_SQL = "SELECT A.ID, A.ID_REFERENCIA, A.CANTIDAD, A.PRECIO, A.DESCRIPCION, B.DESCRIPCION AS DESC_IVA "
@@ -33,7 +34,7 @@ Public Class FRM_FACTURAS_ABONO
 
             GRID_LINEAS.Rows.Clear()
 
-            Dim TABLA As New SoldaVioWs.Services
+            TABLA = New SoldaVioWs.Services
             TABLA.Url = STR_SERVIDOR & "/Services.asmx"
             Dim DT As DataTable = TABLA.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
 
@@ -80,6 +81,13 @@ Public Class FRM_FACTURAS_ABONO
             TABLA = Nothing
 
         Catch ex As Exception
+
+            GRID_LINEAS.Rows.Clear()
+            MsgBox("ERROR CARGANDO LAS LINEAS DE LA FACTURA ...", MsgBoxStyle.Exclamation)
+
+        Finally
+
+            If TABLA IsNot Nothing Then TABLA.Dispose()
 
         End Try
 
