@@ -10,6 +10,7 @@ Public Class FRM_FACTURAS_CONFIGURACION
         If BLN_SEG(16) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
             CMD_GUARDAR.Enabled = False
@@ -48,11 +49,12 @@ Public Class FRM_FACTURAS_CONFIGURACION
         End If
 
 
+        Dim WS As SoldaVioWs.Services = Nothing
         Try
             Dim SQL As String
             SQL = "SELECT * FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN
             Dim Table As DataTable
-            Dim WS As New SoldaVioWs.Services
+            WS = New SoldaVioWs.Services
             WS.Url = STR_SERVIDOR & "/Services.asmx"
             Table = WS.DB_DATATABLE(SQL, STR_TOKEN, STR_BD)
             Dim Reader As DataTableReader
@@ -90,7 +92,11 @@ Public Class FRM_FACTURAS_CONFIGURACION
             WS.Dispose()
             WS = Nothing
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LOS DATOS DE CONTROL")
+            CMD_GUARDAR.Enabled = False
+            CMD_PROBAR.Enabled = False
+        Finally
+            If WS IsNot Nothing Then WS.Dispose()
         End Try
 
     End Sub
@@ -184,7 +190,9 @@ Public Class FRM_FACTURAS_CONFIGURACION
     Private Sub CMD_BUSCAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_BUSCAR.Click
         DLG_IMAGEN.Filter = "Imagenes (*.png,*.bmp,*.jpeg,*.jpg,*.gif)|*.png;*.bmp;*.jpeg;*.jpg;*.gif"
         If DLG_IMAGEN.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Dim OLD_IMAGE As System.Drawing.Image = PIC_LOGO.Image
             PIC_LOGO.Image = System.Drawing.Image.FromFile(DLG_IMAGEN.FileName)
+            If OLD_IMAGE IsNot Nothing Then OLD_IMAGE.Dispose()
         Else
             If System.IO.File.Exists(Application.StartupPath & "\Logo.png") Then
                 PIC_LOGO.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\logo.png")
