@@ -98,7 +98,7 @@ Public Class FRM_FACTURAS_F
 
     Private Sub GRID_FACTURAS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_FACTURAS.CellFormatting
         Try
-            If LNG_FILTRO(GRID_FACTURAS.Item(8, e.RowIndex).Value) < 0 Then
+            If DBL_FILTRO(GRID_FACTURAS.Item(8, e.RowIndex).Value) < 0 Then
                 e.CellStyle.ForeColor = Color.Red
             Else
                 e.CellStyle.ForeColor = Color.Black
@@ -138,6 +138,11 @@ Public Class FRM_FACTURAS_F
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub FRM_FACTURAS_F_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
     End Sub
 
     Private Sub tmrTimeNew_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -187,11 +192,12 @@ Public Class FRM_FACTURAS_F
         STRSELECT = STRSELECT & " AND FECHA >= " & SQL_FORMATO(DTFECHAINICIO.ToShortDateString, 1, 2)
         STRSELECT = STRSELECT & " AND FECHA <=  " & SQL_FORMATO(DTFECHAFIN.ToShortDateString, 1, 2)
         STRSELECT = STRSELECT & " ORDER BY FECHA, HORA"
+        Dim REGISTRO As DataTableReader = Nothing
+        Dim ws As SoldaVioWs.Services = Nothing
         Try
             Dim DTTEMPORALDATATABLE As DataTable
-            Dim REGISTRO As DataTableReader
             Dim LNG_ID As Long
-            Dim ws As SoldaVioWs.Services = New SoldaVioWs.Services
+            ws = New SoldaVioWs.Services
             ws.Url = STR_SERVIDOR & "/Services.asmx"
             DTTEMPORALDATATABLE = ws.DB_DATATABLE(STRSELECT, STR_TOKEN, STR_BD)
             REGISTRO = DTTEMPORALDATATABLE.CreateDataReader
@@ -213,6 +219,9 @@ Public Class FRM_FACTURAS_F
         Catch ex As Exception
             MsgBox("ERROR REENUMERANDO LAS FACTURAS")
             Exit Sub
+        Finally
+            If REGISTRO IsNot Nothing Then REGISTRO.Close()
+            If ws IsNot Nothing Then ws.Dispose()
         End Try
         LLENAR_GRID_FACTURAS()
 
