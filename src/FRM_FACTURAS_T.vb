@@ -18,6 +18,7 @@ Public Class FRM_FACTURAS_T
             LLENAR_GRID_FACTURAS(TXT_BUSCAR.Text)
             TXT_BUSCAR.Focus()
         Catch ex As System.Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
     End Sub
@@ -177,7 +178,7 @@ Public Class FRM_FACTURAS_T
         If MsgBox("SE HAN ENCONTRADO " & LNG_NUM & " TICKETS PARA PASAR A FACTURA, ¿ESTA COMPLETAMENTE SEGURO DE CONTINUAR?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             For Each dg_row As DataGridViewRow In ROWS_SEL
                 LNG_ID = LNG_FILTRO(dg_row.Cells(0).Value)
-                If LNG_ID > 0 Then
+                If LNG_ID > 0 AndAlso LNG_FILTRO(dg_row.Cells(9).Value) = 0 Then
                     AR_DATOS(int_filas) = LNG_ID
                     int_filas += 1
                 End If
@@ -187,7 +188,7 @@ Public Class FRM_FACTURAS_T
             Array.Sort(AR_DATOS)
 
             For Each L As Long In AR_DATOS
-                If Not GUARDAR_FACTURA(L) Then
+                If L > 0 AndAlso Not GUARDAR_FACTURA(L) Then
                     MsgBox("ERROR EN EL PROCESO DE TRASPASO A FACTURAS")
                     Exit Sub
                 End If
