@@ -40,6 +40,11 @@ Public Class FRM_GASTOS
         Me.Dispose()
     End Sub
 
+    Private Sub FRM_GASTOS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     '*************************************************************************************************************************
     ' •*****•
     '      CREAR NUEVO GASTOS.....CREAR NUEVO GASTOS......CREAR NUEVO GASTOS...CREAR NUEVO GASTOS....CREAR NUEVO GASTOS...  
@@ -76,6 +81,7 @@ Public Class FRM_GASTOS
         If BLN_SEG(21) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
 
         End If
 
