@@ -25,6 +25,7 @@ Public Class FRM_IMPAGADOS
         If Not BLN_SEG(20) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then '27: ACCEDER A SOLO LECTURA
             CMD_NUEVO.Enabled = False
@@ -111,7 +112,7 @@ Public Class FRM_IMPAGADOS
             WS.Dispose()
             WS = Nothing
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LOS DATOS DEL LISTADO, LOS TOTALES PUEDEN ESTAR INCOMPLETOS ..." & vbCrLf & ex.Message, vbExclamation)
         End Try
         'VOY A RELLENAR LAS CELDAS DE LAS KPIS DEL FACTURADO Y LO PENDIENTE
         DBL_FA = 0
@@ -322,7 +323,9 @@ Public Class FRM_IMPAGADOS
             WS.Dispose()
             WS = Nothing
         Catch ex As Exception
-
+            MsgBox("ERROR LEYENDO LAS LINEAS DEL ENCARGO ..." & vbCrLf & ex.Message, vbExclamation)
+            SQL_QUERY("DELETE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & LNG_ID & " AND DEUDA = " & LID_ENCARGO & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+            Return False
         End Try
 
         'AHORA HAY QUE CALCULAR LAS DOS CELDAS DE ABAJO
@@ -340,6 +343,7 @@ Public Class FRM_IMPAGADOS
         STR_SQL &= SQL_FORMATO(DBL_TOTAL.ToString, 2, 2) & ")"
         If Not SQL_QUERY(STR_SQL, "", "") Then
             MsgBox("ERROR ARCHIVANDO LOS DATOS DE LOS TOTALES DEL TICKET ...", vbExclamation)
+            SQL_QUERY("DELETE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & LNG_ID & " AND DEUDA = " & LID_ENCARGO & " AND ID_USUARIO = " & LID_LOGIN, "", "")
             Return False
         End If
 
