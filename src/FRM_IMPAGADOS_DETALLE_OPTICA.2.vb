@@ -24,6 +24,8 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                 ' The guard keeps the current debt loaded unless a positive ID below the current
                 ' one comes back.
                 If LID_NUEVO < LID_LOCAL And LID_NUEVO > 0 Then
+                    LID_LOCAL = LID_NUEVO
+                    Call CARGAR_LINEAS(LID_LOCAL)
                     Call CARGAR(LID_NUEVO)
                 End If
 
@@ -37,6 +39,8 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
 
                 ' Same guard as above, for a higher ID.
                 If LID_NUEVO > LID_LOCAL And LID_NUEVO > 0 Then
+                    LID_LOCAL = LID_NUEVO
+                    Call CARGAR_LINEAS(LID_LOCAL)
                     Call CARGAR(LID_NUEVO)
                 End If
 
@@ -266,6 +270,9 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                     LBL_TICKET.Visible = True
                     LBL_TICKET.Tag = LID_FACTURA
                     LBL_TICKET.Text = "Ticket creado: " & STR_TICKET
+                Else
+                    LBL_TICKET.Visible = False
+                    LBL_TICKET.Tag = ""
                 End If
             End While
             'PAGADO Y PENDIENTE, LOS DE LOS COBROS DE LA DEUDA
@@ -276,10 +283,11 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
             objWs.Dispose()
             objWs = Nothing
         Catch ex As Exception
+            Exit Sub
         End Try
 
         ' Undoes the disabling at the start of CARGAR_LINEAS under the same permission rule as the
-        ' Load handler; it runs even when the load above failed, since its errors are swallowed.
+        ' Load handler; it is skipped when the load above fails.
         If BLN_SEG(27) = False Then
             CMD_GUARDAR.Enabled = True
             If BLN_SEG(28) = False Then CMD_ELIMINAR.Enabled = True
@@ -370,9 +378,9 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                 End If
 
                 LID_REFERENCIA = LNG_FILTRO(dtrLectura("EMPLEADO").ToString)
-                ' Only numbers above the employee count are mapped to 1, keeping them within the 1
+                ' Numbers above the employee count or below 1 are mapped to 1, keeping them within the 1
                 ' to LID_NUMERO_EMPLEADOS list filled above.
-                If LID_REFERENCIA > LID_NUMERO_EMPLEADOS Then LID_REFERENCIA = 1
+                If LID_REFERENCIA > LID_NUMERO_EMPLEADOS Or LID_REFERENCIA < 1 Then LID_REFERENCIA = 1
 
                 GRID_LINEAS.Rows.Add(
                     STR_FORMATO(dtrLectura("ID").ToString, 7, 2), ' 0 id
