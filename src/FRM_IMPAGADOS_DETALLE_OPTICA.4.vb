@@ -78,6 +78,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
 
                     If SQL_QUERY(STR_SQL, "", "") = False Then
                         MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DE LA DEUDA ...", MsgBoxStyle.Exclamation)
+                        INT_ACCION = 1
                         Return False
                     End If
                 Next
