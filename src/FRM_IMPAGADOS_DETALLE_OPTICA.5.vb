@@ -58,6 +58,17 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
             Return False
         End If
 
+        'OBTENEMOS EL ID REAL DE LA CABECERA INSERTADA
+        STR_SQL = "SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE ID_USUARIO = " & MOD_VARIABLES.LID_LOGIN
+        STR_SQL &= " AND NUMERO = " & MOD_OPERACIONES.SQL_FORMATO(PREFIJO, 6, 2)
+        STR_SQL &= " AND TIPO = " & LID_TIPO & " AND DEUDA = " & LID_LOCAL & " AND ELIMINADO = 0"
+        LID_FACTURA = MOD_ACCESO_DATOS.LNG_SCALAR(STR_SQL, "", "")
+
+        If LID_FACTURA = 0 Then
+            MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS CABECERAS DEL TICKET ...", MsgBoxStyle.Exclamation)
+            Return False
+        End If
+
         'GUARDAMOS EN LA TABLA LINEAS 
 
         Dim SUMA As Double = 0, SUMA_LINEA As Double = 0, DTO_OTROS As Double = 0
