@@ -38,7 +38,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
 
     Private Sub GRID_LINEAS_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
 
-        MyBase.Dispose()
+        e.ThrowException = False
 
     End Sub
 
