@@ -52,9 +52,11 @@ Partial Public Class FRM_MAIN
         Try
             Dim req As System.Net.WebRequest
             req = req.Create("http://servidor.example/version.txt")
-            Dim reader As New System.IO.StreamReader(req.GetResponse.GetResponseStream)
-            strVS = reader.ReadLine.ToString
-            reader.Dispose()
+            Using resp As System.Net.WebResponse = req.GetResponse
+                Using reader As New System.IO.StreamReader(resp.GetResponseStream)
+                    strVS = reader.ReadLine.ToString
+                End Using
+            End Using
         Catch ex As Exception
             strVS = STR_VERSION
         End Try
@@ -62,12 +64,14 @@ Partial Public Class FRM_MAIN
         If LNG_FILTRO(strVS.Replace(".", "")) > LNG_FILTRO(STR_VERSION.Replace(".", "")) Then
             If MsgBox("la version que tiene instalada del programa es la: " & STR_VERSION & " hay disponible la actualizacion: " & strVS & ". ¿Desea descargarla?", MsgBoxStyle.YesNo) = vbYes Then
                 Dim wb As WebClient
+                Dim BLN_RENOMBRADO As Boolean = False
                 Dim url_to_download_from As String = "http://descargas.example/download/Intacto_Red.exe"
                 Try
                     If IO.File.Exists(Application.StartupPath & "\Intacto Red.old") Then
                         IO.File.Delete(Application.StartupPath & "\Intacto Red.old")
                     End If
                     My.Computer.FileSystem.RenameFile(Application.StartupPath & "\Intacto Red.exe", "Intacto Red.old")
+                    BLN_RENOMBRADO = True
                 Catch ex As Exception
                 End Try
                 Try
@@ -80,7 +84,13 @@ Partial Public Class FRM_MAIN
                     Me.Dispose()
                     End
                 Catch ex As Exception
-
+                    If BLN_RENOMBRADO Then
+                        Try
+                            If IO.File.Exists(Application.StartupPath & "\Intacto Red.exe") Then IO.File.Delete(Application.StartupPath & "\Intacto Red.exe")
+                            My.Computer.FileSystem.RenameFile(Application.StartupPath & "\Intacto Red.old", "Intacto Red.exe")
+                        Catch
+                        End Try
+                    End If
                 End Try
 
             Else
@@ -148,6 +158,9 @@ Partial Public Class FRM_MAIN
         End If
         str_consulta = "SELECT ID_GRUPO FROM TBL_GRUPOS_USUARIOS WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN
         LID_GRUPO = LNG_SCALAR(str_consulta, "", "")
+        BLN_REFERENCIAS = False
+        BLN_CLIENTES = False
+        BLN_DIETARIO = False
         If LID_GRUPO > 0 Then
             str_consulta = "SELECT ISNULL(REFERENCIAS,0) AS REFERENCIAS, ISNULL(CLIENTES,0) AS CLIENTES, ISNULL(DIETARIO,0) AS DIETARIO "
             str_consulta = str_consulta & " FROM TBL_GRUPOS_USUARIOS WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY ID ASC"
@@ -166,7 +179,7 @@ Partial Public Class FRM_MAIN
                 ws.Dispose()
                 ws = Nothing
             Catch ex As Exception
-
+                MsgBox("error de conexion con el servidor")
             End Try
         End If
 
