@@ -39,6 +39,8 @@ Partial Public Class FRM_MAIN
             TabV.Dispose()
             TabV = Nothing
         Catch ex As Exception
+            Dim strMensajeSms As String = "ERROR AL CARGAR LA CONFIGURACION DE SMS Y EMAIL: " & ex.Message
+            Invoke(Sub() MsgBox(strMensajeSms, vbExclamation))
         End Try
         'CONSULTAR CREDITO SMS
         LNG_CREDITO = CONSULTAR_CREDITO()
