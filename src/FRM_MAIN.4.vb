@@ -5,17 +5,17 @@ Partial Public Class FRM_MAIN
         ' Clicking the main part of the split button opens its drop-down list, the same as
         ' clicking the arrow. The handler name does not match the button; the Handles clause
         ' decides which button it serves.
-        CMD_COMPRAS.DropDown.Show(CMD_COMPRAS.Bounds.Bottom, CMD_COMPRAS.Bounds.Left)
+        CMD_COMPRAS.ShowDropDown()
     End Sub
 
     Private Sub CMD_CLIENTES_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_TABLAS.ButtonClick
         ' Same as the purchases button: a click on the button body opens the tables drop-down.
-        CMD_TABLAS.DropDown.Show(CMD_TABLAS.Bounds.Bottom, CMD_TABLAS.Bounds.Left)
+        CMD_TABLAS.ShowDropDown()
     End Sub
 
     Private Sub CMD_PROVEEDORES_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VENTAS.ButtonClick
         ' Same as the other split buttons: a click on the button body opens the sales drop-down.
-        CMD_VENTAS.DropDown.Show(CMD_VENTAS.Bounds.Bottom, CMD_VENTAS.Bounds.Left)
+        CMD_VENTAS.ShowDropDown()
     End Sub
 
     '----------------------------
