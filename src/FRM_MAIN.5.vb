@@ -147,6 +147,7 @@ Partial Public Class FRM_MAIN
 
         Catch ex As Exception
             MsgBox("NO SE HA PODIDO EXPORTAR EL FICHERO")
+            LOB_WRITER.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -176,37 +177,37 @@ Partial Public Class FRM_MAIN
                         DBL_TOTAL_2009_1 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
                     Case 2
                         DBL_TOTAL_2009_2 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_2 = (((DBL_TOTAL_2009_2 / DBL_TOTAL_2008_2) * 100) - 100)
+                        If DBL_TOTAL_2008_2 <> 0 Then DBL_EVOL_2 = (((DBL_TOTAL_2009_2 / DBL_TOTAL_2008_2) * 100) - 100)
                     Case 3
                         DBL_TOTAL_2009_3 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_3 = (((DBL_TOTAL_2009_3 / DBL_TOTAL_2008_3) * 100) - 100)
+                        If DBL_TOTAL_2008_3 <> 0 Then DBL_EVOL_3 = (((DBL_TOTAL_2009_3 / DBL_TOTAL_2008_3) * 100) - 100)
                     Case 4
                         DBL_TOTAL_2009_4 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_4 = (((DBL_TOTAL_2009_4 / DBL_TOTAL_2008_4) * 100) - 100)
+                        If DBL_TOTAL_2008_4 <> 0 Then DBL_EVOL_4 = (((DBL_TOTAL_2009_4 / DBL_TOTAL_2008_4) * 100) - 100)
                     Case 5
                         DBL_TOTAL_2009_5 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_5 = (((DBL_TOTAL_2009_5 / DBL_TOTAL_2008_5) * 100) - 100)
+                        If DBL_TOTAL_2008_5 <> 0 Then DBL_EVOL_5 = (((DBL_TOTAL_2009_5 / DBL_TOTAL_2008_5) * 100) - 100)
                     Case 6
                         DBL_TOTAL_2009_6 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_6 = (((DBL_TOTAL_2009_6 / DBL_TOTAL_2008_6) * 100) - 100)
+                        If DBL_TOTAL_2008_6 <> 0 Then DBL_EVOL_6 = (((DBL_TOTAL_2009_6 / DBL_TOTAL_2008_6) * 100) - 100)
                     Case 7
                         DBL_TOTAL_2009_7 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_7 = (((DBL_TOTAL_2009_7 / DBL_TOTAL_2008_7) * 100) - 100)
+                        If DBL_TOTAL_2008_7 <> 0 Then DBL_EVOL_7 = (((DBL_TOTAL_2009_7 / DBL_TOTAL_2008_7) * 100) - 100)
                     Case 8
                         DBL_TOTAL_2009_8 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_8 = (((DBL_TOTAL_2009_8 / DBL_TOTAL_2008_8) * 100) - 100)
+                        If DBL_TOTAL_2008_8 <> 0 Then DBL_EVOL_8 = (((DBL_TOTAL_2009_8 / DBL_TOTAL_2008_8) * 100) - 100)
                     Case 9
                         DBL_TOTAL_2009_9 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_9 = (((DBL_TOTAL_2009_9 / DBL_TOTAL_2008_9) * 100) - 100)
+                        If DBL_TOTAL_2008_9 <> 0 Then DBL_EVOL_9 = (((DBL_TOTAL_2009_9 / DBL_TOTAL_2008_9) * 100) - 100)
                     Case 10
                         DBL_TOTAL_2009_10 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_10 = (((DBL_TOTAL_2009_10 / DBL_TOTAL_2008_10) * 100) - 100)
+                        If DBL_TOTAL_2008_10 <> 0 Then DBL_EVOL_10 = (((DBL_TOTAL_2009_10 / DBL_TOTAL_2008_10) * 100) - 100)
                     Case 11
                         DBL_TOTAL_2009_11 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_11 = (((DBL_TOTAL_2009_11 / DBL_TOTAL_2008_11) * 100) - 100)
+                        If DBL_TOTAL_2008_11 <> 0 Then DBL_EVOL_11 = (((DBL_TOTAL_2009_11 / DBL_TOTAL_2008_11) * 100) - 100)
                     Case 12
                         DBL_TOTAL_2009_12 = DBL_FILTRO(ltbr_select_datatablereader_1("TOTAL").ToString)
-                        DBL_EVOL_12 = (((DBL_TOTAL_2009_12 / DBL_TOTAL_2008_12) * 100) - 100)
+                        If DBL_TOTAL_2008_12 <> 0 Then DBL_EVOL_12 = (((DBL_TOTAL_2009_12 / DBL_TOTAL_2008_12) * 100) - 100)
                 End Select
             Loop
             ltbr_select_datatablereader_1.Close()
@@ -216,6 +217,7 @@ Partial Public Class FRM_MAIN
 
         Catch ex As Exception
             MsgBox("NO SE HA PODIDO EXPORTAR EL FICHERO")
+            LOB_WRITER.Close()
 
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -318,6 +320,7 @@ Partial Public Class FRM_MAIN
 
                 Catch ex As Exception
                     MsgBox("NO SE HA PODIDO EXPORTAR EL FICHERO")
+                    LOB_WRITER.Close()
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -349,6 +352,7 @@ Partial Public Class FRM_MAIN
 
         Catch ex As Exception
             MsgBox("NO SE HA PODIDO EXPORTAR EL FICHERO")
+            LOB_WRITER.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
