@@ -13,6 +13,11 @@ Public Class FRM_PEDIDOS
         Me.Dispose()
     End Sub
 
+    Private Sub FRM_PEDIDOS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     Private Sub CMD_NUEVO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_NUEVO.Click
         Try
 
@@ -22,7 +27,7 @@ Public Class FRM_PEDIDOS
             LLENAR_GRID_PEDIDOS(TXT_BUSCAR.Text)
             TXT_BUSCAR.Focus()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -33,6 +38,7 @@ Public Class FRM_PEDIDOS
         If BLN_SEG(12) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
             Me.CMD_VENCIMIENTO.Enabled = False
