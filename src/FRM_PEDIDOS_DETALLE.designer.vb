@@ -308,7 +308,7 @@
         'Entregado
         '
         DataGridViewCellStyle6.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(192, Byte), Integer))
-        DataGridViewCellStyle6.Format = "C2"
+        DataGridViewCellStyle6.Format = "N0"
         DataGridViewCellStyle6.NullValue = Nothing
         Me.Entregado.DefaultCellStyle = DataGridViewCellStyle6
         Me.Entregado.HeaderText = "Entr"
