@@ -74,8 +74,7 @@ Public Class FRM_PEDIDOS_DETALLE
         INT_ACCION = sACCION
         LID_LOCAL = LID
         LIMPIAR()
-        Dim thr As Threading.Thread = New Threading.Thread(AddressOf CARGAR_COMBOS)
-        thr.Start()
+        CARGAR_COMBOS()
 
         Select Case sACCION
             Case 1
@@ -154,6 +153,10 @@ Public Class FRM_PEDIDOS_DETALLE
 
             CARGAR_LINEAS(LID)
         Catch ex As Exception
+            MsgBox("ERROR CARGANDO LOS DATOS DEL PEDIDO ...", MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
+            CMD_IMPRIMIR.Enabled = False
+            CMD_VENCIMIENTO.Enabled = False
         End Try
     End Sub
 
@@ -201,7 +204,7 @@ Public Class FRM_PEDIDOS_DETALLE
 
     Private Sub CMD_PROVEEDOR_NUEVO(sender As Object, e As EventArgs) Handles CMD_PROVEEDOR.Click
         FRM_PROVEEDORES_DETALLE.Ficha(2, 0)
-        LLENAR_COMBO(CMB_PROVEEDOR, "SELECT * FROM TBL_PROVEEDORES WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY RAZON_SOCIAL", "RAZON_SOCIAL", "ID")
+        LLENAR_COMBO(CMB_PROVEEDOR, "SELECT * FROM TBL_PROVEEDORES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " ORDER BY RAZON_SOCIAL", "RAZON_SOCIAL", "ID")
     End Sub
 
     Private Sub CMD_SALIR_Click(sender As Object, e As EventArgs) Handles CMD_SALIR.Click
@@ -408,7 +411,7 @@ Public Class FRM_PEDIDOS_DETALLE
             End If
 
             If GRID_LINEAS.Rows(intRep).Cells(6).Value Is Nothing Then
-                GRID_LINEAS.Rows(intRep).Cells(5).Value = "0"
+                GRID_LINEAS.Rows(intRep).Cells(6).Value = "0"
             End If
 
             If GRID_LINEAS.Rows(intRep).Cells(3).Value = "" Then
@@ -588,7 +591,7 @@ Public Class FRM_PEDIDOS_DETALLE
     End Sub
 
     Private Sub GRID_LINEAS_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
-        Me.Dispose()
+        e.ThrowException = False
     End Sub
 
     Private Sub GRID_LINEAS_EDITINGCONTROLSHOWING(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles GRID_LINEAS.EditingControlShowing
@@ -642,9 +645,6 @@ Public Class FRM_PEDIDOS_DETALLE
                         STR_LISTADO = "Select ID, CODIGO, DESCRIPCION, MARCA, PVC, PVP, STOCK FROM CS_REFERENCIAS WHERE ELIMINADO = 0 And DESCRIPCION Like '%" & STR_BUSCAR & "%' "
                         STR_LISTADO = STR_LISTADO & " AND ID_USUARIO = " & LID_LOGIN
                 End Select
-                STR_LISTADO = "SELECT ID, CODIGO, DESCRIPCION, MARCA, PVC, PVP, STOCK FROM CS_REFERENCIAS WHERE ELIMINADO = 0 AND DESCRIPCION LIKE '%" & STR_BUSCAR
-                STR_LISTADO = STR_LISTADO & "%' AND ID_USUARIO = " & LID_LOGIN
-
                 FRM_SELECCION.FICHA(STR_LISTADO, "BUSCAR REFERENCIA")
                 Dim LID_ENCONTRADO As Long = FRM_SELECCION.ID_BUSCADO
                 If LID_ENCONTRADO > 0 Then
