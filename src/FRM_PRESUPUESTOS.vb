@@ -18,7 +18,13 @@ Public Class FRM_PRESUPUESTOS
             Call LLENAR_GRID_PRESUPUESTOS(TXT_BUSCAR.Text)
             TXT_BUSCAR.Focus()
         Catch ex As Exception
+            MsgBox(Err.Description, MsgBoxStyle.OkOnly)
         End Try
+    End Sub
+
+    Private Sub FRM_PRESUPUESTOS_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
     End Sub
 
     Private Sub FRM_PRESUPUESTOS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -28,6 +34,7 @@ Public Class FRM_PRESUPUESTOS
         If BLN_SEG(17) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.", MsgBoxStyle.OkOnly)
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
@@ -75,7 +82,7 @@ Public Class FRM_PRESUPUESTOS
         STR_CONSULTA = "SELECT A.ID, A.NUMERO, A.FECHA, A.FECHA_VTO, B.NOM AS NOMBRE, C.BASE_IMP, C.IVA, C.TOTAL, D.ID AS ID_F "
         STR_CONSULTA += " FROM TBL_PRESUPUESTOS_CABECERAS A "
         STR_CONSULTA += " LEFT JOIN CS_CLIENTES B ON A.CLIENTE = B.ID AND A.ID_USUARIO = B.ID_USUARIO "
-        STR_CONSULTA += " LEFT JOIN TBL_PRESUPUESTOS_TOTALES C ON A.ID = C.ID_PRESUPUESTO AND A.ID_USUARIO = B.ID_USUARIO "
+        STR_CONSULTA += " LEFT JOIN TBL_PRESUPUESTOS_TOTALES C ON A.ID = C.ID_PRESUPUESTO AND A.ID_USUARIO = C.ID_USUARIO "
         STR_CONSULTA += " LEFT JOIN (SELECT MAX(ID) AS ID , ID_USUARIO, ID_PRESUPUESTO FROM TBL_FACTURAS_CABECERAS WHERE ELIMINADO = 0 GROUP BY ID_USUARIO, ID_PRESUPUESTO) AS D "
         STR_CONSULTA += " ON A.ID = D.ID_PRESUPUESTO AND A.ID_USUARIO = D.ID_USUARIO "
         STR_CONSULTA += " WHERE A.ELIMINADO = 0 AND A.ID_USUARIO = " & LID_LOGIN
