@@ -139,11 +139,15 @@ Partial Public Class FRM_PRINCIPAL
             LISTA_REFERENCIAS = RECARGAR_REFERENCIAS()
 
         Catch ex As Exception
-
+            MsgBox("Error al cargar empleados y referencias: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
     Sub CARGAR_FAMILIAS()
+        If Me.InvokeRequired Then
+            Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf CARGAR_FAMILIAS))
+            Return
+        End If
         Dim STRSQL As String = ""
         Try
             LW_FAMILIAS.Items.Clear()
@@ -172,7 +176,7 @@ Partial Public Class FRM_PRINCIPAL
             WS.Dispose()
             WS = Nothing
         Catch ex As Exception
-
+            MsgBox("Error al cargar las familias: " & ex.Message, MsgBoxStyle.Exclamation)
         Finally
             RefreshMyList(LW_FAMILIAS, templist)
             TXT_BUSCAR.Enabled = True
@@ -181,6 +185,10 @@ Partial Public Class FRM_PRINCIPAL
         DT_REFERENCIAS = DTT_REFERENCIAS_CARGA()
     End Sub
     Sub CARGAR_CLIENTES()
+        If Me.InvokeRequired Then
+            Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf CARGAR_CLIENTES))
+            Return
+        End If
         Try
             BLN_CARGAR_COMBOS = False
 
@@ -193,7 +201,7 @@ Partial Public Class FRM_PRINCIPAL
             BLN_CARGAR_COMBOS = True
 
         Catch ex As Exception
-
+            MsgBox("Error al cargar los clientes: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -216,7 +224,7 @@ Partial Public Class FRM_PRINCIPAL
             WS.Dispose()
             WS = Nothing
         Catch ex As Exception
-
+            MsgBox("Error al cargar los tipos de IVA: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class
