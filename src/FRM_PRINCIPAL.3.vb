@@ -14,6 +14,9 @@ Partial Public Class FRM_PRINCIPAL
         Dim INT_BTN As Integer = 1
 
         Try
+            For Each BTN_AUX As Button In New Button() {BTN_ACCESO_1, BTN_ACCESO_2, BTN_ACCESO_3, BTN_ACCESO_4, BTN_ACCESO_5, BTN_ACCESO_6, BTN_ACCESO_7, BTN_ACCESO_8, BTN_ACCESO_9, BTN_ACCESO_10, BTN_ACCESO_11, BTN_ACCESO_12, BTN_ACCESO_13, BTN_ACCESO_14, BTN_ACCESO_15, BTN_ACCESO_16, BTN_ACCESO_17, BTN_ACCESO_18, BTN_ACCESO_19, BTN_ACCESO_20}
+                If BTN_AUX.BackgroundImage IsNot Nothing Then BTN_AUX.BackgroundImage.Dispose()
+            Next
             BTN_ACCESO_1.BackgroundImage = My.Resources.botones._1 : BTN_ACCESO_1.Text = "" : BTN_ACCESO_1.Tag = "" : ToolTip1.SetToolTip(BTN_ACCESO_1, "")
             BTN_ACCESO_2.BackgroundImage = My.Resources.botones._2 : BTN_ACCESO_2.Text = "" : BTN_ACCESO_2.Tag = "" : ToolTip1.SetToolTip(BTN_ACCESO_2, "")
             BTN_ACCESO_3.BackgroundImage = My.Resources.botones._3 : BTN_ACCESO_3.Text = "" : BTN_ACCESO_3.Tag = "" : ToolTip1.SetToolTip(BTN_ACCESO_3, "")
@@ -52,6 +55,8 @@ Partial Public Class FRM_PRINCIPAL
             Dim dta As DataTableReader = DT_FILTRO_AUX.CreateDataReader
 
             While dta.Read
+
+                If INT_BTN > 20 Then Exit While
 
                 Select Case INT_BTN
                     Case 1 : BTN_ACT = BTN_ACCESO_1
@@ -105,6 +110,7 @@ Partial Public Class FRM_PRINCIPAL
 
             End While
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -176,6 +182,7 @@ Partial Public Class FRM_PRINCIPAL
             LWS_MIROTIX_DB_ACCESO = Nothing
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
         Call CALCULAR_TOTALES()
@@ -335,6 +342,7 @@ Partial Public Class FRM_PRINCIPAL
                 LWS_MIROTIX_DB_ACCESO.Dispose()
                 LWS_MIROTIX_DB_ACCESO = Nothing
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
 
             Call CALCULAR_TOTALES()
