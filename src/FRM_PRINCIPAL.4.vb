@@ -73,6 +73,8 @@ Partial Public Class FRM_PRINCIPAL
 
                         If LID_REFERENCIA > 0 Then
 
+                            Dim WS_SERVICES As SoldaVioWs.Services = Nothing
+
                             Try
 
                                 STR_QUERY = " SELECT A.ID, A.ID_USUARIO, A.ID_GRUPO, A.CODIGO, A.DESCRIPCION, A.PVP, B.DESCRIPCION AS IVA, A.PRODUCTO, A.SSEG "
@@ -85,7 +87,7 @@ Partial Public Class FRM_PRINCIPAL
                                 Else : STR_QUERY = STR_QUERY & " AND A.ID_USUARIO = " & LID_LOGIN
                                 End If
 
-                                Dim WS_SERVICES As New SoldaVioWs.Services
+                                WS_SERVICES = New SoldaVioWs.Services
                                 WS_SERVICES.Url = STR_SERVIDOR & "/Services.asmx"
 
                                 Dim DT As DataTable = WS_SERVICES.DB_DATATABLE(STR_QUERY, STR_TOKEN, STR_BD)
@@ -154,6 +156,12 @@ Partial Public Class FRM_PRINCIPAL
                                 WS_SERVICES = Nothing
 
                             Catch ex As Exception
+
+                                MsgBox("ERROR CARGANDO LOS DATOS DE LA REFERENCIA ...", MsgBoxStyle.Exclamation)
+
+                            Finally
+
+                                If WS_SERVICES IsNot Nothing Then WS_SERVICES.Dispose()
 
                             End Try
 
