@@ -208,6 +208,12 @@ Partial Public Class FRM_PRINCIPAL
             ' A value with "%" is taken directly as the percentage and overwrites the discount in
             ' column 7 of every line. For example, "10%" sets 10 on each line.
             TXT_AD.Text = TXT_AD.Text.Replace("%", "").Trim
+            If DBL_FILTRO(TXT_AD.Text) > 100 Then
+                MsgBox("EL DESCUENTO NO PUEDE VALER MAS DEL 100%", MsgBoxStyle.Exclamation, "ERROR")
+                TXT_AD.Focus()
+                TXT_AD.Text = ""
+                Exit Sub
+            End If
 
             For I As Integer = 0 To GRID_LINEAS.Rows.Count - 2
                 GRID_LINEAS.Rows(I).Cells.Item(7).Value = STR_FORMATO(TXT_AD.Text, 4, 2)
@@ -408,6 +414,7 @@ Partial Public Class FRM_PRINCIPAL
             myProcess.StartInfo.FileName = Application.StartupPath & "\" & "soporte.exe"
             myProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
             myProcess.EnableRaisingEvents = True
+            myProcess.SynchronizingObject = Me
             AddHandler myProcess.Exited, AddressOf myProcess_Exited
             myProcess.Start()
         Catch ex As Exception
