@@ -32,7 +32,7 @@ Partial Public Class FRM_PRINCIPAL
             Exit Sub
         End If
 
-        Dim dblPuntos As Double = LNG_SCALAR("SELECT SUM(TOTAL) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 0 AND ID_CLIENTE = " + COMBO_FORMATO(CMB_CLIENTE) + " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        Dim dblPuntos As Double = LNG_SCALAR("SELECT SUM(TOTAL) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 0 AND ID_CLIENTE = " + COMBO_FORMATO(CMB_CLIENTE) + " AND ID_USUARIO = " & LID_LOGIN & " AND FECHA >= " + SQL_FORMATO(DateAdd(DateInterval.Day, LNG_VALIDEZ * -1, Today).ToShortDateString, 1, 2), "", "")
         If dblPuntos = 0 Then
             MsgBox("NO DISPONE DE PUNTOS PARA CANJEAR")
             TXT_CANJEAR.Text = ""
@@ -95,7 +95,7 @@ Partial Public Class FRM_PRINCIPAL
                     Exit Sub
                 End If
             Catch ex As Exception
-
+                MsgBox("ERROR ACTUALIZANDO LAS LINEAS DE PUNTOS")
             Finally
                 TXT_CANJEAR.Text = ""
                 TXT_CANJEAR.Focus()
