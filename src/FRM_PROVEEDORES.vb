@@ -16,6 +16,11 @@ Public Class FRM_PROVEEDORES
         Me.Dispose()
     End Sub
 
+    Private Sub FRM_PROVEEDORES_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     Private Sub CMD_NUEVO_Click(sender As Object, e As EventArgs) Handles CMD_NUEVO.Click
         '************************************************************************************
         'ESCRIBIMOS UN NUEVO PROVEEDOR
@@ -138,12 +143,13 @@ Public Class FRM_PROVEEDORES
         'ABRIMOS EL VIDEO DE AYUDA
         '************************************************************************************
         Try
-            Dim Sounds As New Process()
+            Using Sounds As New Process()
             ' On .NET Framework, Process uses the shell by default, so a web address opens in the
             ' default browser.
             Sounds.StartInfo.FileName = "https://youtu.be/ILhM7QVgs6s"
             Sounds.StartInfo.WindowStyle = ProcessWindowStyle.Normal
             Sounds.Start()
+            End Using
         Catch ex As Exception
 
         End Try
