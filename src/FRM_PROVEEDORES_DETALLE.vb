@@ -11,6 +11,7 @@ Public Class FRM_PROVEEDORES_DETALLE
         If Not BLN_SEG(3) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then
@@ -137,7 +138,7 @@ Public Class FRM_PROVEEDORES_DETALLE
     End Function
 
     Private Sub TXT_DNI_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TXT_DNI.KeyPress
-        If Not (e.KeyChar >= "0" And e.KeyChar <= "9") And Not (e.KeyChar >= "A" And e.KeyChar <= "Z") And Not (e.KeyChar >= "`" And e.KeyChar <= "i") And Not (e.KeyChar >= "p" And e.KeyChar <= "z") And Not (e.KeyChar = Chr(08)) And Not (e.KeyChar = ")") Then e.KeyChar = ""
+        If Not (e.KeyChar >= "0" And e.KeyChar <= "9") And Not (e.KeyChar >= "A" And e.KeyChar <= "Z") And Not (e.KeyChar >= "a" And e.KeyChar <= "o") And Not (e.KeyChar >= "p" And e.KeyChar <= "z") And Not (e.KeyChar = Chr(08)) And Not (e.KeyChar = ")") Then e.KeyChar = ""
     End Sub
 
     Private Sub TXT_DNI_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TXT_DNI.Leave
@@ -173,10 +174,11 @@ Public Class FRM_PROVEEDORES_DETALLE
         Dim sSQL As String
         sSQL = "SELECT * FROM TBL_PROVEEDORES WHERE ID = " & LID & " AND ID_USUARIO = " & LID_LOGIN
 
+        Dim ws As SoldaVioWs.Services = Nothing
+        Dim drDataReader As DataTableReader = Nothing
         Try
-            Dim ws As New SoldaVioWs.Services
+            ws = New SoldaVioWs.Services
             Dim dtDataTable As DataTable
-            Dim drDataReader As DataTableReader
             ws.Url = STR_SERVIDOR & "/Services.asmx"
             dtDataTable = ws.DB_DATATABLE(sSQL, STR_TOKEN, STR_BD)
             drDataReader = dtDataTable.CreateDataReader
@@ -200,7 +202,11 @@ Public Class FRM_PROVEEDORES_DETALLE
             ws = Nothing
 
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LOS DATOS: " & ex.Message, MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
+        Finally
+            If drDataReader IsNot Nothing Then drDataReader.Close()
+            If ws IsNot Nothing Then ws.Dispose()
         End Try
 
     End Sub
@@ -317,6 +323,8 @@ Public Class FRM_PROVEEDORES_DETALLE
                     TXT_CODIGO_POSTAL.Focus()
                     Return False
                 End If
+            ElseIf TXT_PROVINCIA.Text = "" And TXT_POBLACION.Text = "" And TXT_CODIGO_POSTAL.Text = "" Then
+                LID_POBLACION = 0
             End If
 
             Return True
