@@ -4,6 +4,7 @@ Public Class FRM_REFERENCIAS
     Dim BOOL_PVC As Boolean = False
     Dim BOOL_SSEG As Boolean = False
     Dim BLN_CARGADO As Boolean = False
+    Dim BLN_IMPORTANDO As Boolean = False
 
     Private tmrTimeNew As New Windows.Forms.Timer()
     Private Sub FRM_REFERENCIAS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -31,6 +32,7 @@ Public Class FRM_REFERENCIAS
         If BLN_SEG(4) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         ' BLN_SEG(27) disables creating, tools and deleting. BLN_SEG(28) disables deleting only.
@@ -173,6 +175,7 @@ Public Class FRM_REFERENCIAS
         End Try
     End Sub
     Private Sub tmrTimeNew_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        If BLN_IMPORTANDO Then Exit Sub
         ' Stops the timer so the search runs only once per pause.
         tmrTimeNew.Stop()
         LLENAR_GRID_REFERENCIAS(TXT_BUSCAR.Text)
@@ -228,6 +231,7 @@ Public Class FRM_REFERENCIAS
         End If
     End Sub
     Private Sub GRID_REFERENCIAS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles GRID_REFERENCIAS.KeyDown
+        If BLN_IMPORTANDO Then Exit Sub
         Select Case e.KeyCode
             Case Keys.F9
                 If BLN_SEG(26) = True Then Exit Sub
@@ -394,6 +398,7 @@ Public Class FRM_REFERENCIAS
         Dim INT_CONTADOR As Integer = 0
         ' Each line is expected in the export layout: ID first, STOCK tenth. Lines with fewer than
         ' 10 fields are skipped. Exported lines end in ";", so they split into 11 fields.
+        BLN_IMPORTANDO = True
         Do While Not SR.EndOfStream
             Dim STR_DATOS As String = SR.ReadLine()
             Dim STR_LINEA As String() = STR_DATOS.Split(New Char() {";"c})
@@ -402,13 +407,15 @@ Public Class FRM_REFERENCIAS
             Dim LNG_STOCK As Long = LNG_FILTRO(STR_LINEA(9).ToString)
             ' AHORA BUSCO EL PRODUCTO EN LA GRID
             Dim LNG_STOCK_ANTERIOR As Long = 0
-            ' An ID not found in the grid leaves LNG_STOCK_ANTERIOR at 0, so the whole file
-            ' quantity is recorded as the adjustment.
+            ' An ID not found in the grid is skipped.
+            Dim BLN_ENCONTRADO As Boolean = False
             For Each Row As System.Windows.Forms.DataGridViewRow In GRID_REFERENCIAS.Rows
                 If Row.Cells(0).Value = LNG_ID_PRODUCTO Then
                     LNG_STOCK_ANTERIOR = LNG_FILTRO(CType(Row.Cells(9).Value, String))
+                    BLN_ENCONTRADO = True
                 End If
             Next
+            If BLN_ENCONTRADO = False Then Continue Do
             ' Only differences are stored, as the signed change. Example: grid stock 12, file
             ' stock 9 gives CANTIDAD -3.
             If LNG_STOCK_ANTERIOR <> LNG_STOCK Then
@@ -432,6 +439,7 @@ Public Class FRM_REFERENCIAS
             ' Keeps the form painting while a long file is read line by line.
             Application.DoEvents()
         Loop
+        BLN_IMPORTANDO = False
         ' Sends the last batch of fewer than 30 statements.
         If STR_SQL <> "" Then
             If SQL_QUERY(STR_SQL, "", "") = False Then
