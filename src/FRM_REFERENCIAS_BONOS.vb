@@ -21,6 +21,7 @@ Public Class FRM_REFERENCIAS_BONOS
         If Not BLN_SEG(4) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then CMD_NUEVO.Enabled = False
         LLENAR_GRID_REFERENCIAS()
