@@ -38,12 +38,12 @@ Public Class FRM_REFERENCIAS_CONSUMO
         ' A click on the header row gives RowIndex -1.
         If e.RowIndex < 0 Then Exit Sub
         If e.ColumnIndex = 0 Then
-            ' Rows are matched on the row number in column 1, not on the product ID, and only the
-            ' first match is removed.
+            ' The clicked row is removed by its position; the row number in column 1 is only
+            ' checked to skip empty rows.
             Dim LID_BORRADO As Long = LNG_FILTRO(GRID_REFERENCIAS.Item(1, e.RowIndex).Value)
             If LID_BORRADO > 0 And MsgBox("¿ESTA SEGURO QUE DESEA ELIMINAR LA LINEA DE REFERENCIA?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 For a = 0 To GRID_REFERENCIAS.Rows.Count - 1
-                    If LNG_FILTRO(GRID_REFERENCIAS.Item(1, a).Value) = LID_BORRADO Then GRID_REFERENCIAS.Rows.RemoveAt(a) : Exit For
+                    If a = e.RowIndex Then GRID_REFERENCIAS.Rows.RemoveAt(a) : Exit For
                 Next
             End If
         End If
@@ -76,7 +76,7 @@ Public Class FRM_REFERENCIAS_CONSUMO
         Dim SQL As String = ""
         Try
             Dim TXT_OPTION As String = TXT_REFERENCIA.Text
-            If TXT_OPTION = "" Then Exit Sub
+            If TXT_OPTION = "" Then LID_REFERENCIA = 0 : Exit Sub
             SQL = "SELECT ID FROM TBL_REFERENCIAS WHERE ELIMINADO = 0 " & _
             " AND CODIGO = " & SQL_FORMATO(TXT_OPTION, 6, 2)
             ' When a group is set and BLN_REFERENCIAS is on, products are looked up by group;
