@@ -8,6 +8,7 @@ Public Class FRM_REFERENCIAS_IMPRIMIR
         If (Not BLN_SEG(4)) Or (Not BLN_SEG(5)) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         'bloqueamos botonera para demo
@@ -39,7 +40,7 @@ Public Class FRM_REFERENCIAS_IMPRIMIR
         STR_CONSULTA = "SELECT ISNULL(B.ID,0) AS ID_REFERENCIA, A.CODIGO, A.DESCRIPCION, B.MARCA, ISNULL(B.PVC,0) AS PVC, A.PVP, B.STOCK "
         STR_CONSULTA = STR_CONSULTA & " FROM TBL_REFERENCIAS_IMPRIMIR A "
         STR_CONSULTA = STR_CONSULTA & " LEFT JOIN CS_REFERENCIAS B ON A.ID_REFERENCIA = B.ID AND A.ID_USUARIO = B.ID_USUARIO "
-        STR_CONSULTA = STR_CONSULTA & " AND A.ID_USUARIO = " & LID_LOGIN
+        STR_CONSULTA = STR_CONSULTA & " WHERE A.ID_USUARIO = " & LID_LOGIN
         LBL_CUENTA.Text = "Cuenta de etiquetas: " & LLENAR_GRID(Me.GRID_REFERENCIAS, STR_CONSULTA, True, "", "")
     End Sub
     Private Sub CARGAR_COMBOS()
@@ -282,7 +283,7 @@ Public Class FRM_REFERENCIAS_IMPRIMIR
 
                     LNG_STOCK = LNG_FILTRO(RS_A("STOCK").ToString)
                     If LNG_STOCK <= 0 Then
-                        Me.GRID_STOCK.Rows.Add(Me.GRID_REFERENCIAS.Rows.Count + 1, LID_REFERENCIA, RS_A("CODIGO").ToString, RS_A("DESCRIPCION").ToString, 0)
+                        Me.GRID_STOCK.Rows.Add(Me.GRID_STOCK.Rows.Count + 1, LID_REFERENCIA, RS_A("CODIGO").ToString, RS_A("DESCRIPCION").ToString, 0)
                         GoTo SIGUIENTE1
                     End If
 
@@ -312,6 +313,7 @@ SIGUIENTE1:
             RS_A.Close()
             ws.Dispose() : ws = Nothing
         Catch ex As Exception
+            MsgBox("ERROR AGREGANDO REFERENCIA PARA IMPRIMIR: " & ex.Message)
         End Try
 
         'acuralizamos el grid
@@ -388,7 +390,7 @@ SIGUIENTE1:
 
                     LNG_STOCK = LNG_FILTRO(RS_A("STOCK").ToString)
                     If LNG_STOCK <= 0 Then
-                        Me.GRID_STOCK.Rows.Add(Me.GRID_REFERENCIAS.Rows.Count + 1, LID_REFERENCIA, RS_A("CODIGO").ToString, RS_A("DESCRIPCION").ToString, 0)
+                        Me.GRID_STOCK.Rows.Add(Me.GRID_STOCK.Rows.Count + 1, LID_REFERENCIA, RS_A("CODIGO").ToString, RS_A("DESCRIPCION").ToString, 0)
                         GoTo SIGUIENTE1
                     End If
 
@@ -419,6 +421,7 @@ SIGUIENTE1:
 
 
         Catch ex As Exception
+            MsgBox("ERROR AGREGANDO REFERENCIA PARA IMPRIMIR: " & ex.Message)
         End Try
 
         'acuralizamos el grid
@@ -572,7 +575,7 @@ SIGUIENTE1:
 
                     LNG_STOCK = LNG_FILTRO(RS_A("STOCK").ToString)
                     If LNG_STOCK <= 0 Then
-                        Me.GRID_STOCK.Rows.Add(Me.GRID_REFERENCIAS.Rows.Count + 1, LID_REFERENCIA, RS_A("CODIGO").ToString, RS_A("DESCRIPCION").ToString, 0)
+                        Me.GRID_STOCK.Rows.Add(Me.GRID_STOCK.Rows.Count + 1, LID_REFERENCIA, RS_A("CODIGO").ToString, RS_A("DESCRIPCION").ToString, 0)
                         GoTo SIGUIENTE1
                     End If
 
@@ -606,6 +609,8 @@ SIGUIENTE1:
 
 
         Catch ex As Exception
+            If ws IsNot Nothing Then ws.Dispose() : ws = Nothing
+            MsgBox("ERROR AGREGANDO REFERENCIA PARA IMPRIMIR: " & ex.Message)
         End Try
 
         'acuralizamos el grid
