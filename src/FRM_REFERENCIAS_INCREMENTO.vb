@@ -6,6 +6,7 @@ Public Class FRM_REFERENCIAS_INCREMENTO
         If Not BLN_SEG(4) Or Not BLN_SEG(6) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then
             Me.Button1.Enabled = False
@@ -181,6 +182,8 @@ Public Class FRM_REFERENCIAS_INCREMENTO
 
         Catch ex As Exception
             MsgBox("ERROR EN LA PREVISUALIZACION")
+            Me.Button1.Enabled = True
+            Me.Button2.Enabled = True
             Exit Sub
         End Try
 
