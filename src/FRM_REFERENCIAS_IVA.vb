@@ -7,6 +7,7 @@ Public Class FRM_REFERENCIAS_IVA
         If BLN_SEG(4) = False Or BLN_SEG(6) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         ' With BLN_SEG(27) set, both buttons that change data are disabled and the screen only
         ' shows rates.
