@@ -56,7 +56,7 @@ Public Class FRM_REFERENCIAS_STOCK
             End If
 
         Catch ex As Exception
-
+            MsgBox("ERROR BORRANDO REFERENCIA: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -126,7 +126,7 @@ Public Class FRM_REFERENCIAS_STOCK
             WS = Nothing
 
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO REFERENCIAS: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -150,6 +150,10 @@ Public Class FRM_REFERENCIAS_STOCK
 
                 If SQL_QUERY(Query, "", "") Then
                     Fr.Cells(5).Value = LNG_FILTRO(Fr.Cells(4).Value)
+                    If Not SQL_QUERY("UPDATE TBL_REFERENCIAS_STOCK SET STOCK = " & LNG_FILTRO(Fr.Cells(4).Value) & " WHERE ID_REFERENCIA = " & Id_ & " AND ID_USUARIO = " & LID_LOGIN, "", "") Then
+                        MsgBox("ERROR ACTUALIZANDO", MsgBoxStyle.Exclamation)
+                        Exit Sub
+                    End If
                 Else
                     MsgBox("ERROR ACTUALIZANDO", MsgBoxStyle.Exclamation)
                     Exit Sub
@@ -210,6 +214,8 @@ Public Class FRM_REFERENCIAS_STOCK
 
                 If Not SQL_QUERY(Query, "", "") Then
                     MsgBox("ERROR CERRANDO EL INVENTARIO")
+                    CARGAR_GRID_REFERENCIAS()
+                    SUMA_TOTAL()
                     Exit Sub
                 End If
                 Application.DoEvents()
@@ -220,6 +226,9 @@ Public Class FRM_REFERENCIAS_STOCK
             Ws = Nothing
 
         Catch ex As Exception
+            MsgBox("ERROR CERRANDO EL INVENTARIO: " & ex.Message, MsgBoxStyle.Exclamation)
+            CARGAR_GRID_REFERENCIAS()
+            SUMA_TOTAL()
             Exit Sub
         End Try
 
@@ -347,13 +356,15 @@ Public Class FRM_REFERENCIAS_STOCK
                                 CARGAR_GRID_REFERENCIAS()
                                 TXT_CBARRAS.Text = ""
                                 SUMA_TOTAL()
+                            Else
+                                MsgBox("ERROR REGISTRANDO EL CODIGO", MsgBoxStyle.Exclamation)
                             End If
                         End If
 
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox("ERROR REGISTRANDO EL CODIGO: " & ex.Message, MsgBoxStyle.Exclamation)
                 End Try
 
 
