@@ -16,11 +16,10 @@ Public Class FRM_REFERENCIAS_TRASPASAR
     ''' </summary>
     Public Sub FICHA(ByVal ID_REFERENCIA As Long)
         Dim SQL As String
+        LID_REFERENCIA = ID_REFERENCIA
         SQL = "SELECT * FROM TBL_GRUPOS_USUARIOS WHERE ELIMINADO  = 0 AND REFERENCIAS = 1 AND ID_GRUPO = " & LID_GRUPO
         MOD_ACCESO_DATOS.LLENAR_COMBO(Me.CMB_CENTRO1, SQL, "DESCRIPCION", "ID_USUARIO")
         MOD_ACCESO_DATOS.LLENAR_COMBO(Me.CMB_CENTRO2, SQL, "DESCRIPCION", "ID_USUARIO")
-
-        LID_REFERENCIA = ID_REFERENCIA
 
         SQL = "SELECT DESCRIPCION FROM TBL_GRUPOS_USUARIOS WHERE ID_USUARIO = " & LID_LOGIN & " AND ID_GRUPO = " & LID_GRUPO
         ' Keep this after LID_REFERENCIA is set, so the stock lookup fired by selecting the source
@@ -45,8 +44,15 @@ Public Class FRM_REFERENCIAS_TRASPASAR
 
             If MsgBox("¿ESTA SEGURO QUE DESEA ELIMINAR LA LINEA DE TRASPASO?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
-            ' The transfer is marked ELIMINADO rather than removed, scoped to the current group.
-            SQL = "UPDATE TBL_TRASPASOS SET ELIMINADO = 1 " & _
+            ' The transfer is marked ELIMINADO rather than removed, scoped to the current group,
+            ' and opposite movements return the quantity to both centres.
+            SQL = "INSERT INTO TBL_REFERENCIAS_INVENTARIO (ID_USUARIO, FECHA, ID_REFERENCIA, CANTIDAD, DESCRIPCION, ELIMINADO) " & _
+            "SELECT ORIGEN, CURRENT_TIMESTAMP, ID_REFERENCIA, CANTIDAD, " & SQL_FORMATO("Traspaso de stock", 6, 2) & ", 0 FROM TBL_TRASPASOS " & _
+            "WHERE ELIMINADO = 0 AND ID_GRUPO = " & LID_GRUPO & " AND ID = " & LID_HISTORIAL & ";"
+            SQL = SQL & "INSERT INTO TBL_REFERENCIAS_INVENTARIO (ID_USUARIO, FECHA, ID_REFERENCIA, CANTIDAD, DESCRIPCION, ELIMINADO) " & _
+            "SELECT DESTINO, CURRENT_TIMESTAMP, ID_REFERENCIA, CANTIDAD * -1, " & SQL_FORMATO("Traspaso de stock", 6, 2) & ", 0 FROM TBL_TRASPASOS " & _
+            "WHERE ELIMINADO = 0 AND ID_GRUPO = " & LID_GRUPO & " AND ID = " & LID_HISTORIAL & ";"
+            SQL = SQL & "UPDATE TBL_TRASPASOS SET ELIMINADO = 1 " & _
             "WHERE ID_GRUPO = " & LID_GRUPO & " AND ID = " & LID_HISTORIAL
             '
             If Not SQL_QUERY(SQL, "", "") Then
@@ -57,7 +63,7 @@ Public Class FRM_REFERENCIAS_TRASPASAR
             Call MOD_ACCESO_DATOS.LLENAR_GRID(Me.GRID_VENDIDAS, "SELECT * FROM CS_TRASPASOS_HISTORIAL WHERE ID_GRUPO = " & LID_GRUPO & " ORDER BY ID DESC", True, "", "")
 
         Catch ex As Exception
-
+            MsgBox("ERROR ELIMINANDO LA LINEA DE TRASPASO: " & ex.Message)
         End Try
     End Sub
 
