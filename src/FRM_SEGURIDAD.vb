@@ -30,6 +30,7 @@ Public Class FRM_SEGURIDAD
         If BLN_SEG(0) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         ASIGNAR_COLOR_FORM(Me)
         CARGAR_GRID_USUARIOS()
@@ -84,7 +85,7 @@ Public Class FRM_SEGURIDAD
                 CARGAR_GRID_USUARIOS()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class
