@@ -133,7 +133,8 @@ Partial Public Class FRM_SEGURIDAD_DETALLE
             OBJ_WS.Dispose()
             OBJ_WS = Nothing
         Catch ex As Exception
-
+            MsgBox("No se han podido cargar los datos del usuario." & vbCrLf & ex.Message)
+            CMD_GUARDAR.Enabled = False
         End Try
     End Sub
 #End Region

@@ -371,7 +371,7 @@ BORRAR:
     Private Sub TXT_PASSWORD_CONF_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TXT_CONFIRMAR.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
-                CMD_GUARDAR_Click(sender, e)
+                If CMD_GUARDAR.Enabled Then CMD_GUARDAR_Click(sender, e)
         End Select
     End Sub
 
