@@ -17,7 +17,7 @@ Public Class FRM_SELECCION
         Call MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
     End Sub
     Public Sub FICHA(ByVal STR_SQL As String, Optional ByVal STR_TITULO As String = "")
-        ' Any failure here is swallowed and the dialog is never shown, leaving ID_BUSCADO at zero.
+        ' Any failure here is reported to the user and the dialog is not shown, leaving ID_BUSCADO at zero.
         Try
             Me.StartPosition = FormStartPosition.CenterParent
             Me.TXT_NUMERO.Text = MOD_ACCESO_DATOS.LLENAR_GRID(GRID, STR_SQL, True, "", "").ToString
@@ -27,7 +27,8 @@ Public Class FRM_SELECCION
             ' ShowDialog blocks until the form closes, so callers read ID_BUSCADO after FICHA
             ' returns.
             Me.ShowDialog()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
