@@ -44,8 +44,8 @@ Public Class FRM_SELECCION_FILTRO
             TXT_BUSCAR.Select()
             TXT_BUSCAR.Focus()
             Me.ShowDialog()
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
