@@ -33,6 +33,7 @@ Public Class FRM_SMS
         If BLN_SEG(32) = False Or BLN_SEG(27) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
 
@@ -186,6 +187,8 @@ Public Class FRM_SMS
             WS = Nothing
 
         Catch ex As Exception
+
+            MsgBox("ERROR: " & ex.Message, MsgBoxStyle.Critical, "ERROR BUSCANDO CLIENTES")
 
         End Try
 
