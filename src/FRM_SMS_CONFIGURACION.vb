@@ -12,6 +12,7 @@ Public Class FRM_SMS_CONFIGURACION
         If BLN_SEG(7) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         RB_PREMIUM.Checked = True
@@ -104,7 +105,8 @@ Public Class FRM_SMS_CONFIGURACION
             WS.Dispose()
             WS = Nothing
         Catch ex As Exception
-
+            MsgBox("NO SE HA PODIDO CARGAR LA CONFIGURACION", MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
         End Try
     End Sub
 
@@ -281,10 +283,10 @@ Public Class FRM_SMS_CONFIGURACION
         Select Case INT_TIPO_SMS
             Case TIPO_SMS.PUSHBULLET, TIPO_SMS.GRATUITO, TIPO_SMS.PREMIUM
                 If MsgBox("¿ESTA SEGURO QUE DESEA ELIMINAR EL HISTORICO DE MENSAJES SMS?", MsgBoxStyle.YesNo, "PREGUNTA") = MsgBoxResult.Yes Then
-                    STR_SQL = "UPDATE TBL_SMS_HISTORIAL Set ELIMINADO = 1"
+                    STR_SQL = "UPDATE TBL_SMS_HISTORIAL Set ELIMINADO = 1 WHERE ID_USUARIO = " & LID_LOGIN
 
                     If SQL_QUERY(STR_SQL, "", "") = True Then
-                        STR_SQL = "Select ID, FECHA, TELEFONO, MENSAJE, RESPUESTA, CONSUMO, ID_RESPUESTA, ID_BATCH FROM TBL_SMS_HISTORIAL WHERE ELIMINADO = 0 ORDER BY FECHA DESC "
+                        STR_SQL = "Select ID, FECHA, TELEFONO, MENSAJE, RESPUESTA, CONSUMO, ID_RESPUESTA, ID_BATCH FROM TBL_SMS_HISTORIAL WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " ORDER BY FECHA DESC "
                         LLENAR_GRID(GRID_HISTORIAL, STR_SQL, True, "", "")
                     Else
                         MsgBox("NO SE HA PODIDO ELIMINAR EL HISTORIAL DE MENSAJES SMS")
