@@ -15,6 +15,7 @@ Public Class FRM_TOTAL_CAJA
         If BLN_SEG(22) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         ' With BLN_SEG(29), the dates and the search button are locked. Only today's range, set by
@@ -130,6 +131,8 @@ Public Class FRM_TOTAL_CAJA
             Me.MV_FECHA_INICIO.Focus()
 
         Catch ex As Exception
+            TXT_TOTAL.Text = ""
+            MsgBox("NO SE HA PODIDO CALCULAR EL TOTAL DE CAJA: " & ex.Message)
         Finally
             ' The search button stays disabled after a search when BLN_SEG(29) is set, matching
             ' the lock applied in Load.
