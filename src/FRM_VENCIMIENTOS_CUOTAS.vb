@@ -67,6 +67,8 @@ Public Class FRM_VENCIMIENTOS_CUOTAS
             ws.Dispose()
             ws = Nothing
         Catch ex As Exception
+            MsgBox("ERROR CARGANDO: " & ex.Message, MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
         End Try
     End Sub
 
