@@ -182,6 +182,11 @@ Public Class FRM_VENCIMIENTOS_DETALLE
             TPV_WS = Nothing
 
         Catch EX As Exception
+            MsgBox("ERROR CARGANDO LOS DATOS DEL VENCIMIENTO ...", MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
+            CMD_IMPRIMIR.Enabled = False
+            CMD_AÑADIR.Enabled = False
+            CMD_DUPLICAR.Enabled = False
         End Try
 
     End Sub
@@ -367,7 +372,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
         '## creamos la ficha nueva y al salir de la misma 
         '## cargamos la lista de proveedores
         FRM_PROVEEDORES_DETALLE.Ficha(2, 0)
-        Call LLENAR_COMBO(CMB_PROVEEDOR, "SELECT * FROM TBL_PROVEEDORES WHERE ID_USUARIO = " & LID_LOGIN & " ORDER BY RAZON_SOCIAL", "RAZON_SOCIAL", "ID")
+        Call LLENAR_COMBO(CMB_PROVEEDOR, "SELECT * FROM TBL_PROVEEDORES WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " ORDER BY RAZON_SOCIAL", "RAZON_SOCIAL", "ID")
 
     End Sub
 
@@ -488,7 +493,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
 
                     Dim LID_LINEA As Long = GRID_LINEAS.Rows(I).Cells(0).Value
                     Dim LID_IVA As Long = LNG_SCALAR("SELECT ID FROM TBL_AUX_TIPO_IVA WHERE ID_USUARIO = " & LID_LOGIN & " And DESCRIPCION = " & SQL_FORMATO(GRID_LINEAS.Item(4, I).Value.ToString, 6))
-                    Dim LID_RECARGO As Long = LNG_SCALAR("SELECT ID FROM TBL_AUX_RECARGO WHERE ELIMINADO = 0 AND DESCRIPCION = " & SQL_FORMATO(GRID_LINEAS.Item(5, I).Value.ToString, 6) & " AND ID_USUARIO = " & LID_LOGIN)
+                    Dim LID_RECARGO As Long = LNG_SCALAR("SELECT ID FROM TBL_AUX_RECARGO WHERE DESCRIPCION = " & SQL_FORMATO(GRID_LINEAS.Item(5, I).Value.ToString, 6) & " AND ID_USUARIO = " & LID_LOGIN)
 
                     If LNG_SCALAR("SELECT COUNT(*) FROM TBL_VENCIMIENTOS_LINEAS WHERE ID = " & LID_LINEA & " AND ID_VENCIMIENTO = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN) > 0 Then
                         STR_SQL = " UPDATE TBL_VENCIMIENTOS_LINEAS SET"
@@ -635,7 +640,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
 #Region "PROPIEDADES DEL GRID_LINEAS"
 
     Private Sub GRID_LINEAS_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
-        Me.Dispose()
+        e.ThrowException = False
     End Sub
 
     '################################################################################################################################
