@@ -21,7 +21,7 @@ Public Class FRM_VENCIMIENTOS_F
             LLENAR_GRID_VENCIMIENTOS(TXT_BUSCAR.Text)
             TXT_BUSCAR.Focus()
         Catch ex As Exception
-
+            MsgBox(Err.Description)
         End Try
     End Sub
 
@@ -40,7 +40,7 @@ Public Class FRM_VENCIMIENTOS_F
 
     Private Sub FRM_VENCIMIENTOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(13) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose()
+        If BLN_SEG(13) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
         If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
         Dim STR_COMANDO As String
 
@@ -192,8 +192,9 @@ Public Class FRM_VENCIMIENTOS_F
         Dim DR_DATOS As DataTableReader
 
         Dim LID_FACTURA As Long
+        Dim OBJ_WS As SoldaVioWs.Services = Nothing
         Try
-            Dim OBJ_WS As New SoldaVioWs.Services
+            OBJ_WS = New SoldaVioWs.Services
             OBJ_WS.Url = STR_SERVIDOR & "/Services.asmx"
 
             DT_DATATABLE = OBJ_WS.DB_DATATABLE(STR_COMANDO, STR_TOKEN, STR_BD)
@@ -218,6 +219,8 @@ Public Class FRM_VENCIMIENTOS_F
         Catch ex As Exception
             MsgBox("ERROR REENUMERANDO LOS ASIENTOS")
             Exit Sub
+        Finally
+            If OBJ_WS IsNot Nothing Then OBJ_WS.Dispose()
         End Try
 
         LLENAR_GRID_VENCIMIENTOS()
