@@ -20,12 +20,18 @@ Public Class FRM_VENCIMIENTOS_V
         Me.Dispose()
     End Sub
 
+    Private Sub FRM_VENCIMIENTOS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     Private Sub CMD_NUEVO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_NUEVO.Click
         Try
             FRM_VENCIMIENTOS_DETALLE.Ficha(2, 0)
             LLENAR_GRID_VENCIMIENTOS(TXT_BUSCAR.Text)
             TXT_BUSCAR.Focus()
         Catch ex As Exception
+            MsgBox(Err.Description)
         End Try
     End Sub
 
@@ -36,6 +42,7 @@ Public Class FRM_VENCIMIENTOS_V
         If BLN_SEG(14) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
 
