@@ -26,6 +26,7 @@ Public Class FRM_VENTACRUZADA
         If BLN_SEG(11) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
 
@@ -98,6 +99,10 @@ Public Class FRM_VENTACRUZADA
     Private Sub tmrTimeNew_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         tmrTimeNew.Stop()
         LLENAR_GRID_VENTACRUZADA(TXT_BUSCAR.Text)
+    End Sub
+    Private Sub FRM_VENTACRUZADA_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
     End Sub
     ''' <summary>
     ''' 1 shows all campaigns, 2 only active ones, 3 only deactivated ones.
