@@ -67,6 +67,7 @@ Public Class FRM_VENTACRUZADA_DETALLE
         LID_LOCAL = LID
 
         LIMPIAR()
+        CMD_GUARDAR.Enabled = Not BLN_SEG(27)
 
         'GRUPOS
         STR_SQL = "SELECT NULL AS GRUPO FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN
@@ -114,11 +115,13 @@ Public Class FRM_VENTACRUZADA_DETALLE
         Dim STR_SQL As String = "SELECT * FROM TBL_MARKETING_VENTACRUZADA "
         STR_SQL = STR_SQL & " WHERE ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " AND ID = " & LID
 
+        Dim ws As SoldaVioWs.Services = Nothing
+        Dim dr As DataTableReader = Nothing
         Try
-            Dim ws As SoldaVioWs.Services = New SoldaVioWs.Services
+            ws = New SoldaVioWs.Services
             ws.Url = STR_SERVIDOR & "/Services.asmx"
             Dim dt As DataTable = ws.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
-            Dim dr As DataTableReader = dt.CreateDataReader
+            dr = dt.CreateDataReader
             While dr.Read
                 CHK_ACTIVO.Checked = LNG_FILTRO(dr("ACTIVO").ToString)
                 If dr("FECHA_DESDE") IsNot DBNull.Value Then DTP_FECHA_DESDE.Text = STR_FORMATO(dr("FECHA_DESDE").ToString, 1, 2)
@@ -143,12 +146,13 @@ Public Class FRM_VENTACRUZADA_DETALLE
 
             'LLENAMOS GRID TICKETS
             LLENAR_GRID_TICKETS(LID)
-
-            dr.Close()
-            ws.Dispose()
-            ws = Nothing
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LA CAMPAÑA DE VENTA CRUZADA: " & ex.Message, MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If ws IsNot Nothing Then ws.Dispose()
+            ws = Nothing
         End Try
     End Sub
     Private Sub LLENAR_GRID_TICKETS(ByVal LID As Long)
