@@ -193,6 +193,8 @@ Module MOD_ACCESO_DATOS
                         ElseIf Left(NOMBRE, 5) = "FECHA" Or Left(NOMBRE, 4) = "HORA" Or Left(NOMBRE, 5) = "TELEF" Or Left(NOMBRE, 5) = "MOVIL" Then
                             GRID.Columns(NOMBRE).AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
                             GRID.Columns(NOMBRE).DefaultCellStyle.Format = "d" 'SE MUESTRAN SIN HORA
+                            RemoveHandler GRID.CellFormatting, AddressOf FORMATO_FECHA_TEXTO
+                            AddHandler GRID.CellFormatting, AddressOf FORMATO_FECHA_TEXTO
                             GRID.Columns(NOMBRE).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                             'VA LAS SERIES ALINEADAS A LA IZQUIERDA
                         ElseIf Left(NOMBRE, 3) = "COD" Or Left(NOMBRE, 4) = "TIPO" Or Left(NOMBRE, 2) = "OR" Or Left(NOMBRE, 5) = "SERIE" Or
@@ -236,6 +238,15 @@ Module MOD_ACCESO_DATOS
             Return -1
         End Try
     End Function
+
+    Private Sub FORMATO_FECHA_TEXTO(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim GRID As DataGridView = DirectCast(sender, DataGridView)
+        Dim F As Date
+        If e.ColumnIndex >= 0 AndAlso TypeOf e.Value Is String AndAlso Left(GRID.Columns(e.ColumnIndex).Name.ToUpper, 5) = "FECHA" AndAlso Date.TryParse(CStr(e.Value), F) Then
+            e.Value = F.ToString(e.CellStyle.Format)
+            e.FormattingApplied = True
+        End If
+    End Sub
 
     Public Sub LLENAR_COMBO(ByVal COMBO As ComboBox, ByVal STR_SQL As String, ByVal STR_CAMPO_VISIBLE As String, ByVal STR_CAMPO_VALOR As String)
 
@@ -301,7 +312,7 @@ Module MOD_ACCESO_DATOS
         End If
 
         Dim A As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-        Dim Stream As New System.IO.StreamReader(A.GetManifestResourceStream("ZALVORIO.QueriesSQL.sql"), System.Text.Encoding.Default)
+        Using Stream As New System.IO.StreamReader(A.GetManifestResourceStream("ZALVORIO.QueriesSQL.sql"), System.Text.Encoding.Default)
         Do While Stream.EndOfStream = False
             LINEA_VALIDA = True
             STR = Stream.ReadLine.Replace("COLLATE MODERN_SPANISH_CI_AS NULL", "")
@@ -312,7 +323,11 @@ Module MOD_ACCESO_DATOS
 
 
             If STR.Contains("/*") Then
-                BLN_COMENTARIO = True
+                If STR.IndexOf("*/", STR.IndexOf("/*") + 2) >= 0 Then
+                    LINEA_VALIDA = False
+                Else
+                    BLN_COMENTARIO = True
+                End If
             End If
             Do While BLN_COMENTARIO = True
                 STR = Stream.ReadLine.Replace("COLLATE MODERN_SPANISH_CI_AS NULL", "")
@@ -329,7 +344,8 @@ Module MOD_ACCESO_DATOS
 
             If STR.Trim = "GO" Then
                 Try
-                    SQL_QUERY(SQL.Replace(" GO", " ").Trim)
+                    SQL = SQL.Trim
+                    SQL_QUERY(SQL.Substring(0, SQL.Length - 2).Trim)
                 Catch ex As Exception
 
                 Finally
@@ -337,6 +353,7 @@ Module MOD_ACCESO_DATOS
                 End Try
             End If
         Loop
+        End Using
 
         Return True
     End Function
@@ -362,7 +379,7 @@ Module MOD_ACCESO_DATOS
 
             Return DT
         Catch ex As Exception
-            Return Nothing
+            Throw
         End Try
     End Function
 
@@ -374,6 +391,7 @@ Module MOD_ACCESO_DATOS
 
             Try
                 Dim WS As New Services
+                Try
                 WS.Url = STR_SERVIDOR & "/Services.asmx"
                 Dim B() As Byte
                 B = WS.DB_DATASET(STR_SQL, STR_TOKEN, STR_BD)
@@ -381,6 +399,9 @@ Module MOD_ACCESO_DATOS
                 Dim DS As DataSet
                 DS = DecompressData(B)
                 DT_CLIENTES = DS.Tables(0)
+                Finally
+                    WS.Dispose()
+                End Try
 
             Catch ex As Exception
                 MsgBox(Err.Description)
@@ -478,6 +499,7 @@ Module MOD_ACCESO_DATOS
         Try
             Dim WS As Services
             WS = New Services
+            Try
             WS.Url = STR_SERVIDOR & "/Services.asmx"
 
             Dim B() As Byte
@@ -486,6 +508,9 @@ Module MOD_ACCESO_DATOS
             DS = DecompressData(B)
 
             Return DS.Tables(0)
+            Finally
+                WS.Dispose()
+            End Try
         Catch ex As Exception
 
         End Try
