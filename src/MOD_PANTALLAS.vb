@@ -432,7 +432,7 @@ Module MOD_PANTALLAS
                         ' dwTime and TickCount both count milliseconds since system start. The "/"
                         ' gives a Double, which is rounded to Integer with banker's rounding: 2500 ms
                         ' gives 2 s, and 3500 ms gives 4 s.
-                        Return (Environment.TickCount - lastInputInfo.dwTime) / 1000
+                        Return ((CLng(Environment.TickCount) - lastInputInfo.dwTime) And &HFFFFFFFFL) / 1000
                     Else
                         ' A failed call reads as zero seconds idle, the same as input just received.
                         Return 0
