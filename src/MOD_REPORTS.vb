@@ -44,7 +44,9 @@ Module MOD_REPORTS
                 If STR_DIREC = "" Or IO.File.Exists(STR_DIREC) = False Then
                     DRW_TMP.Item("IMAGEN") = IMAGETOBYTE(My.Resources.Iconos.Mirotix)
                 Else
-                    DRW_TMP.Item("IMAGEN") = IMAGETOBYTE(Image.FromFile(STR_DIREC))
+                    Using IMG_LOGO As Image = Image.FromFile(STR_DIREC)
+                        DRW_TMP.Item("IMAGEN") = IMAGETOBYTE(IMG_LOGO)
+                    End Using
                 End If
                 DRW_TMP.Item("TEXTOPIE1") = DTR_CONSULTA.Item("TEXTOPIE1").ToString.Trim
                 DRW_TMP.Item("TEXTOPIE2") = DTR_CONSULTA.Item("TEXTOPIE2").ToString.Trim
@@ -52,6 +54,7 @@ Module MOD_REPORTS
             MY_WS.Dispose()
             MY_WS = Nothing
         Catch ex As Exception
+            MsgBox("ERROR AL CARGAR LOS DATOS DE CABECERA DEL INFORME: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
         DTT_TMP.Rows.Add(DRW_TMP)
@@ -139,7 +142,7 @@ Module MOD_REPORTS
                 Else
                     STR_SQL = STR_SQL & " AND ID_USUARIO = " & LID_LOGIN
                 End If
-                STR_SQL = STR_SQL & " UNION SELECT 0, ID, 'SN', 'SN', 'SN', 'REFERENCIA SIN CODIGO' FROM TBL_REFERENCIAS TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN
+                STR_SQL = STR_SQL & " UNION SELECT 0, ID, 'SN', 'SN', 'SN', 'REFERENCIA SIN CODIGO' FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN
                 Call SQL_QUERY(STR_SQL, "", "")
 
                 'CAMBIO SELECT + INNER JOIN POR UPDATE + SELECT + LEFT JOIN PARA MEJORAR LA VELOCIDAD
@@ -290,7 +293,7 @@ Module MOD_REPORTS
                     MsgBox("DEBE INTRODUCIR UN NUMERO DE EMPLEADO VALIDO")
                     Exit Sub
                 Else
-                    If STR_EDR < 0 Or STR_EDR > 10 Then
+                    If STR_EDR < 1 Or STR_EDR > 10 Then
                         MsgBox("DEBE INTRODUCIR UN NUMERO DE EMPLEADO DEL 1 AL 10")
                         Exit Sub
                     End If
@@ -870,7 +873,11 @@ Module MOD_REPORTS
                     MY_WS.Dispose()
                     MY_WS = Nothing
                 Catch ex As Exception
-
+                    If MY_WS IsNot Nothing Then
+                        MY_WS.Dispose()
+                        MY_WS = Nothing
+                    End If
+                    MsgBox("ERROR AL OBTENER LOS TOTALES POR FORMA DE PAGO: " & ex.Message, MsgBoxStyle.Exclamation)
                 End Try
                 MIS_COSICAS.AnadirTotal("GASTOS: ", STR_FORMATO(STR_SCALAR("SELECT GASTOS FROM TMP_FACTURAS_SUBTOTALES WHERE ID_USUARIO = " & LID_LOGIN, "", ""), 2, 2))
                 MIS_COSICAS.AnadirTotal("A CUENTA: ", STR_FORMATO(STR_SCALAR("SELECT INGRESOS FROM TMP_FACTURAS_SUBTOTALES WHERE ID_USUARIO = " & LID_LOGIN, "", ""), 2, 2))
@@ -939,7 +946,7 @@ Module MOD_REPORTS
             'CORTAR VALE
             If LNG_FILTRO(STR_CORTAR) = 1 Then RawPrinterHelper.FullCut(STR_IMPRESORA)
         Catch ex As Exception
-
+            MsgBox("NO SE HA PODIDO IMPRIMIR EL TICKET: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Module
