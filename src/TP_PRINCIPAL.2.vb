@@ -96,6 +96,10 @@ Partial Public Class TP_PRINCIPAL
     End Sub
 
     Public Sub CARGAR_COMBOS()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf CARGAR_COMBOS))
+            Exit Sub
+        End If
         For i As Integer = 1 To LID_NUMERO_EMPLEADOS
             Empleado.Items.Add(i.ToString)
         Next
@@ -103,6 +107,10 @@ Partial Public Class TP_PRINCIPAL
 
 
     Public Sub CARGAR_FAMILIAS()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf CARGAR_FAMILIAS))
+            Exit Sub
+        End If
 
         Dim STR_SQL As String = ""
 
@@ -138,6 +146,7 @@ Partial Public Class TP_PRINCIPAL
             ws = Nothing
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             RefreshMyList(LW_FAMILIAS, templist)
             TXT_BUSCAR.Enabled = True
@@ -146,6 +155,10 @@ Partial Public Class TP_PRINCIPAL
     End Sub
 
     Public Sub CARGAR_CLIENTES()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf CARGAR_CLIENTES))
+            Exit Sub
+        End If
         ' CARGAR EL COMBO DE CLIENTES
         BLN_CARGAR_COMBOS = False
         LLENAR_COMBO_CLIENTES(CMB_CLIENTE, INT_ACCIONES.AÑADIR, False)
@@ -154,24 +167,32 @@ Partial Public Class TP_PRINCIPAL
     End Sub
 
     Public Sub RECARGAR_IVA()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf RECARGAR_IVA))
+            Exit Sub
+        End If
 
         Dim STR_SQL As String = ""
 
-        ' CARGAR EL COMBO DE IVAS
-        Iva.Items.Clear()
-        STR_SQL = "SELECT * FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0" & " AND ID_USUARIO = " & LID_LOGIN
-        Dim ws As New SoldaVioWs.Services
-        ws.Url = STR_SERVIDOR & "/Services.asmx"
-        Dim dtIvas As DataTable
-        Dim drIvas As DataTableReader
-        dtIvas = ws.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
-        drIvas = dtIvas.CreateDataReader
-        While drIvas.Read
-            Iva.Items.Add(drIvas("DESCRIPCION").ToString)
-        End While
-        drIvas.Close()
-        ws.Dispose()
-        ws = Nothing
+        Try
+            ' CARGAR EL COMBO DE IVAS
+            Iva.Items.Clear()
+            STR_SQL = "SELECT * FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0" & " AND ID_USUARIO = " & LID_LOGIN
+            Dim ws As New SoldaVioWs.Services
+            ws.Url = STR_SERVIDOR & "/Services.asmx"
+            Dim dtIvas As DataTable
+            Dim drIvas As DataTableReader
+            dtIvas = ws.DB_DATATABLE(STR_SQL, STR_TOKEN, STR_BD)
+            drIvas = dtIvas.CreateDataReader
+            While drIvas.Read
+                Iva.Items.Add(drIvas("DESCRIPCION").ToString)
+            End While
+            drIvas.Close()
+            ws.Dispose()
+            ws = Nothing
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub CARGAR_BOTONES_ACCESO(Optional ByVal STR_FAMILIA As String = "")
@@ -181,6 +202,9 @@ Partial Public Class TP_PRINCIPAL
         Dim i As Integer = 1
 
         Try
+            For Each BTN_AUX As Button In New Button() {BTN_ACCESO_1, BTN_ACCESO_2, BTN_ACCESO_3, BTN_ACCESO_4, BTN_ACCESO_5, BTN_ACCESO_6, BTN_ACCESO_7, BTN_ACCESO_8, BTN_ACCESO_9, BTN_ACCESO_10, BTN_ACCESO_11, BTN_ACCESO_12, BTN_ACCESO_13, BTN_ACCESO_14, BTN_ACCESO_15, BTN_ACCESO_16, BTN_ACCESO_17, BTN_ACCESO_18, BTN_ACCESO_19, BTN_ACCESO_20}
+                If BTN_AUX.BackgroundImage IsNot Nothing Then BTN_AUX.BackgroundImage.Dispose()
+            Next
             BTN_ACCESO_1.BackgroundImage = My.Resources.botones._1
             BTN_ACCESO_1.Text = ""
             BTN_ACCESO_1.Tag = ""
@@ -338,6 +362,8 @@ Partial Public Class TP_PRINCIPAL
                         Boton = BTN_ACCESO_19
                     Case 20
                         Boton = BTN_ACCESO_20
+                    Case Else
+                        Exit While
                 End Select
 
                 i += 1
@@ -350,19 +376,24 @@ Partial Public Class TP_PRINCIPAL
                 Boton.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
                 Boton.ForeColor = Color.Black
                 If STR_IMAGEN_REF <> "" And System.IO.File.Exists(STR_IMAGEN_REF) Then
-                    Boton.BackgroundImage = Image.FromFile(STR_IMAGEN_REF)
+                    Using IMG_FICHERO As Image = Image.FromFile(STR_IMAGEN_REF)
+                        Boton.BackgroundImage = New Bitmap(IMG_FICHERO)
+                    End Using
                 Else
                     Boton.BackgroundImage = My.Resources.Iconos.button
+                    Dim FNT_ANTERIOR As Font = Boton.Font
                     If DR_ART("NOMBRE").ToString.Length < 10 Then
                         Boton.Font = New Font(Boton.Font.FontFamily, 8, FontStyle.Regular, GraphicsUnit.Point)
                     Else
                         Boton.Font = New Font(Boton.Font.FontFamily, 7, FontStyle.Regular, GraphicsUnit.Point)
                     End If
+                    If Boton.Parent IsNot Nothing AndAlso FNT_ANTERIOR IsNot Boton.Parent.Font Then FNT_ANTERIOR.Dispose()
                     Boton.Text = DR_ART("NOMBRE").ToString
                 End If
             End While
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -408,6 +439,7 @@ Partial Public Class TP_PRINCIPAL
                 ws = Nothing
 
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
             CALCULAR_TOTALES()
         End If
