@@ -43,6 +43,9 @@ Partial Public Class TP_PRINCIPAL
                 objDT11.Dispose()
                 objDT11 = Nothing
             Catch ex As Exception
+                GRID_LINEAS("Referencia", GRID_LINEAS.CurrentRow.Index).Value = ""
+                MsgBox("ERROR OBTENIENDO LOS DATOS DE LA REFERENCIA ... " & ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
             End Try
             CALCULAR_TOTALES()
         End If
@@ -115,6 +118,7 @@ Partial Public Class TP_PRINCIPAL
                         End If
                         Dim LID_IVA As Int64 = LNG_SCALAR(STR_SQL, "", "")
                         Dim DBL_IVA As Double = DBL_SCALAR("SELECT VALOR FROM TBL_AUX_TIPO_IVA WHERE ID = " & LID_IVA)
+                        Dim OBJ_REF_ANTERIOR As Object = GRID_LINEAS("id_referencia", GRID_LINEAS.CurrentRow.Index).Value
                         GRID_LINEAS("id_referencia", GRID_LINEAS.CurrentRow.Index).Value = LID_REF
                         If LID_REF > 0 Then
 
@@ -146,6 +150,9 @@ Partial Public Class TP_PRINCIPAL
                                 objDT11.Dispose()
                                 objDT11 = Nothing
                             Catch ex As Exception
+                                GRID_LINEAS("id_referencia", GRID_LINEAS.CurrentRow.Index).Value = OBJ_REF_ANTERIOR
+                                MsgBox("ERROR OBTENIENDO LOS DATOS DE LA REFERENCIA ... " & ex.Message, MsgBoxStyle.Exclamation)
+                                Exit Sub
                             End Try
 
                         End If
@@ -213,7 +220,7 @@ Partial Public Class TP_PRINCIPAL
     End Sub
 
     Private Sub GRID_LINEAS_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
-        MyBase.Dispose()
+        e.Cancel = True
     End Sub
 
     Private Sub CMD_LIMPIAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_LIMPIAR.Click
@@ -344,6 +351,7 @@ Partial Public Class TP_PRINCIPAL
         STR_SQL += SQL_FORMATO(TXT_TOTAL.Text, 2, 2) & ")"
         If SQL_QUERY(STR_SQL, "", "") = False Then
             MsgBox("ERROR ARCHIVANDO LOS DATOS DE LOS TOTALES DE LA FACTURA ...", MsgBoxStyle.Exclamation)
+            DESHACER_FACTURA(LID_LOCAL)
             Return False
         End If
 
@@ -368,6 +376,7 @@ Partial Public Class TP_PRINCIPAL
             STR_SQL += SQL_FORMATO(GRID_LINEAS.Item(8, FILA).Value.ToString, 7, 2) & ",0)"
             If SQL_QUERY(STR_SQL, "", "") = False Then
                 MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DE LA FACTURA ...", MsgBoxStyle.Exclamation)
+                DESHACER_FACTURA(LID_LOCAL)
                 Return False
             End If
         Next
@@ -375,5 +384,11 @@ Partial Public Class TP_PRINCIPAL
         If GUARDAR_PUNTOS() = False Then Return False
         Return True
     End Function
+
+    Private Sub DESHACER_FACTURA(ByVal LID_FACTURA As Int64)
+        SQL_QUERY("DELETE FROM TBL_FACTURAS_LINEAS WHERE ID_FACTURA = " & LID_FACTURA & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        SQL_QUERY("DELETE FROM TBL_FACTURAS_TOTALES WHERE ID_FACTURA = " & LID_FACTURA & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        SQL_QUERY("DELETE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & LID_FACTURA & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+    End Sub
 
 End Class
