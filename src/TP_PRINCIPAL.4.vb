@@ -91,8 +91,10 @@ Partial Public Class TP_PRINCIPAL
             ' precision CMD_AD_Click writes into it.
             STR_SQL = STR_SQL & SQL_FORMATO(GRID_LINEAS.Item(7, L).Value.ToString, 2, 3) & ","
             STR_SQL = STR_SQL & SQL_FORMATO(GRID_LINEAS.Item(8, L).Value.ToString, 7, 2) & ",0)"
-            ' A failure returns False at once, and the header and earlier lines stay inserted.
+            ' A failure removes the header and earlier lines, then returns False.
             If SQL_QUERY(STR_SQL, "", "") = False Then
+                SQL_QUERY("DELETE FROM TBL_DEUDAS_LINEAS WHERE ID_DEUDA = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+                SQL_QUERY("DELETE FROM TBL_DEUDAS WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
                 MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DE LA DEUDA ...", MsgBoxStyle.Exclamation)
                 Return False
             End If
@@ -235,6 +237,12 @@ Partial Public Class TP_PRINCIPAL
         If TXT_AD.Text.Contains("%") Then
             'DESCUENTO EN LINEAS
             TXT_AD.Text = TXT_AD.Text.Replace("%", "").Trim
+            If DBL_FILTRO(TXT_AD.Text) > 100 Then
+                MsgBox("EL DESCUENTO NO PUEDE VALER MAS DEL 100%", MsgBoxStyle.Exclamation, "ERROR")
+                TXT_AD.Focus()
+                TXT_AD.Text = ""
+                Exit Sub
+            End If
             For LI = 0 To GRID_LINEAS.Rows.Count - 2
                 GRID_LINEAS.Rows(LI).Cells.Item(7).Value = STR_FORMATO(TXT_AD.Text, 4, 2)
             Next
