@@ -29,7 +29,7 @@ Partial Public Class TP_PRINCIPAL
 
         ' RECOGEMOS LOS PUNTOS QUE TIENE ACTUALMENTE
         Dim LNG_PUNTOS_CLIENTE As Double
-        LNG_PUNTOS_CLIENTE = LNG_SCALAR("SELECT SUM(TOTAL) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 0 AND ID_CLIENTE = " & COMBO_FORMATO(CMB_CLIENTE) & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        LNG_PUNTOS_CLIENTE = LNG_SCALAR("SELECT SUM(TOTAL) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 0 AND ID_CLIENTE = " & COMBO_FORMATO(CMB_CLIENTE) & " AND ID_USUARIO = " & LID_LOGIN & " AND FECHA >= " & SQL_FORMATO(DateAdd(DateInterval.Day, (LNG_VALIDEZ * -1), Today()).ToShortDateString, 1, 2), "", "")
         If LNG_PUNTOS_CLIENTE = 0 Then
             MsgBox("NO DISPONE DE PUNTOS PARA CANJEAR")
             TXT_CANJEAR.Text = ""
@@ -103,6 +103,7 @@ Partial Public Class TP_PRINCIPAL
             End If
 
         Catch ex As System.Exception
+            MsgBox("ERROR ACTUALIZANDO LAS LINEAS DE PUNTOS")
         Finally
             TXT_CANJEAR.Text = ""
             TXT_CANJEAR.Focus()
