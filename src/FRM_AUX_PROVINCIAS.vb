@@ -8,6 +8,7 @@ Public Class FRM_AUX_PROVINCIAS
         If Not BLN_SEG(6) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then
             CMD_ELIMINAR.Enabled = False

@@ -14,6 +14,7 @@ Public Class FRM_CLIENTES_CUMPLEAÑOS
         If BLN_SEG(8) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         Select Case INT_TIPO_SMS

@@ -10,6 +10,7 @@ Public Class FRM_CLIENTES_MEDIDAS
         If BLN_SEG(2) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
             Me.CMD_ELIMINAR.Enabled = False

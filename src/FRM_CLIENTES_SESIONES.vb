@@ -18,6 +18,7 @@ Public Class FRM_CLIENTES_SESIONES
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) Then
             CMD_ELIMINAR.Enabled = False

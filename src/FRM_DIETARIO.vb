@@ -65,6 +65,7 @@ Public Class FRM_DIETARIO
         If BLN_SEG(1) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
             MulticitaToolStripMenuItem.Enabled = False

@@ -19,6 +19,7 @@ Public Class FRM_DIETARIO_AVISOS
         If BLN_SEG(9) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         Select Case INT_TIPO_SMS

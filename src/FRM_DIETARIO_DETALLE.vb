@@ -19,6 +19,7 @@ Public Class FRM_DIETARIO_DETALLE
         If BLN_SEG(1) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then

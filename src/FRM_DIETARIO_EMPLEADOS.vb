@@ -12,6 +12,7 @@ Public Class FRM_DIETARIO_EMPLEADOS
             'AVISAMOS DE QUE NO POSEE LICENCIA PARA ACCEDER A DIETARIO
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         'SEGURIDAD DE DIETARIO EMPLEADOS INGRESAR
         If MOD_VARIABLES.BLN_SEG(27) = True Then

@@ -10,6 +10,7 @@ Public Class FRM_DIETARIO_MULTICITA
         If BLN_SEG(INT_BLNSEG.DIETARIO) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.", MsgBoxStyle.OkOnly)
             Me.Dispose()
+            Exit Sub
         End If
 
         'Revisar permisos '--------------------------------------------------------------------------------------------------------------------------------------------

@@ -19,6 +19,7 @@ Public Class FRM_GASTOS_DETALLE
         If BLN_SEG(21) = False And LID_IMPAGO = 0 And LID_BONO = 0 Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then

@@ -55,6 +55,7 @@ Public Class FRM_IMPAGADOS_DETALLE
         If Not BLN_SEG(20) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then

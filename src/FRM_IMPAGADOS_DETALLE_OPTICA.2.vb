@@ -61,6 +61,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         If BLN_SEG(20) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         ' BLN_SEG(27) turns off save, delete and print; BLN_SEG(28) only delete.

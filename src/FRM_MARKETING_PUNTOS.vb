@@ -13,6 +13,7 @@ Public Class FRM_MARKETING_PUNTOS
         If BLN_SEG(10) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
             Me.CMD_GUARDAR.Enabled = False

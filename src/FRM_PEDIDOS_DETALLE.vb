@@ -59,6 +59,7 @@ Public Class FRM_PEDIDOS_DETALLE
         If BLN_SEG(12) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then

@@ -17,6 +17,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
         If BLN_SEG(17) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
         If BLN_SEG(27) = True Then
             CMD_ELIMINAR.Enabled = False

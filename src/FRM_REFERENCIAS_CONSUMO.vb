@@ -7,6 +7,7 @@ Public Class FRM_REFERENCIAS_CONSUMO
         If Not BLN_SEG(5) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             MyClass.Dispose()
+            Exit Sub
         End If
         ' With BLN_SEG(27) set, the form can be viewed but not changed.
         If BLN_SEG(27) Then CMD_LIMPIAR.Enabled = False : CMD_ACTUALIZAR.Enabled = False : CMD_AÑADIR.Enabled = False

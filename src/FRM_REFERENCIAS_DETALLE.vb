@@ -12,6 +12,7 @@ Public Class FRM_REFERENCIAS_DETALLE
         If Not BLN_SEG(4) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then

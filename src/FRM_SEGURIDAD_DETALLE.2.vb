@@ -6,6 +6,7 @@ Partial Public Class FRM_SEGURIDAD_DETALLE
         If BLN_SEG(0) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         ASIGNAR_COLOR_FORM(Me)

@@ -14,6 +14,7 @@ Public Class FRM_VENCIMIENTOS_CUOTAS
         If BLN_SEG(14) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) = True Then

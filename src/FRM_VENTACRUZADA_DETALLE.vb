@@ -11,6 +11,7 @@ Public Class FRM_VENTACRUZADA_DETALLE
         If BLN_SEG(11) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
+            Exit Sub
         End If
 
         If BLN_SEG(27) Then
