@@ -248,6 +248,8 @@ Partial Public Class FRM_CLIENTES_DETALLE
                 Me.TXT_CODIGO_POSTAL.Focus()
                 Exit Function
             End If
+        ElseIf Me.TXT_PROVINCIA.Text = "" And Me.TXT_POBLACION.Text = "" And Me.TXT_CODIGO_POSTAL.Text = "" Then
+            LID_POBLACION = 0
         End If
 
         VALIDAR_CONTROLES = True
