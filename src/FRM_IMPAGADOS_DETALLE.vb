@@ -1188,6 +1188,12 @@ Public Class FRM_IMPAGADOS_DETALLE
         '//DESCUENTO EN PORCENTAJE
         If TXT_AD.Text.Contains("%") Then
             TXT_AD.Text = TXT_AD.Text.Replace("%", "").Trim
+            If DBL_FILTRO(TXT_AD.Text) > 100 Then
+                MsgBox("EL DESCUENTO NO PUEDE VALER MAS DEL 100%", MsgBoxStyle.Exclamation, "ERROR")
+                TXT_AD.Focus()
+                TXT_AD.Text = ""
+                Exit Sub
+            End If
 
             '//MANDAR LA CANTIDAD POR LA QUE SE QUIERE DESCONTAR A TODAS LAS LINEAS
             For N As Integer = 0 To GRID_LINEAS.Rows.Count - 2

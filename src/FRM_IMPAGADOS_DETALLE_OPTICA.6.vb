@@ -171,6 +171,12 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         ' line as is.
         If TXT_AD.Text.Contains("%") Then ' DESCUENTO PORCENTUAL
             TXT_AD.Text = TXT_AD.Text.Replace("%", "").Trim
+            If DBL_FILTRO(TXT_AD.Text) > 100 Then
+                MsgBox("EL DESCUENTO NO PUEDE VALER MAS DEL 100%", MsgBoxStyle.Exclamation, "ERROR")
+                TXT_AD.Focus()
+                TXT_AD.Text = ""
+                Exit Sub
+            End If
             ' Every loop here stops one short of the last row and treats that row as the empty
             ' entry row. Cell 7 receives the discount percentage.
             For I As Integer = 0 To GRID_LINEAS.Rows.Count - 2

@@ -1132,6 +1132,12 @@ Public Class FRM_PRESUPUESTOS_DETALLE
         If TXT_AD.Text.Contains("%") = True Then
 
             TXT_AD.Text = TXT_AD.Text.Replace("%", "").Trim
+            If DBL_FILTRO(TXT_AD.Text) > 100 Then
+                MsgBox("EL DESCUENTO NO PUEDE VALER MAS DEL 100%", MsgBoxStyle.Exclamation, "ERROR")
+                TXT_AD.Focus()
+                TXT_AD.Text = ""
+                Exit Sub
+            End If
 
 
             For CONT As Integer = 0 To GRID_LINEAS.Rows.Count - 2
