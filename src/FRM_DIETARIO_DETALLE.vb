@@ -598,7 +598,7 @@ Public Class FRM_DIETARIO_DETALLE
     End Sub
 
     Private Sub GRID_LINEAS_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
-        Me.Dispose()
+        e.ThrowException = False
     End Sub
 
     Private Sub GRID_LINEAS_EDITINGCONTROLSHOWING(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles GRID_LINEAS.EditingControlShowing

@@ -1351,7 +1351,7 @@ Public Class FRM_IMPAGADOS_DETALLE
     End Sub
 
     Private Sub GRID_LINEAS_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles GRID_LINEAS.DataError
-        Me.Dispose()
+        e.ThrowException = False
     End Sub
 
 End Class
