@@ -2,6 +2,11 @@ Public Class FRM_CLIENTES
     Dim LID_LOCAL As Long
     Private tmrTimeNew As New System.Windows.Forms.Timer()
 
+    Private Sub FRM_CLIENTES_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     Private Sub FRM_CLIENTES_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub

@@ -4,6 +4,11 @@ Public Class FRM_FACTURAS_T
     Private BOOL_CARGADO As Boolean = False
     Private tmrTimeNew As New Timer
 
+    Private Sub FRM_FACTURAS_T_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     Private Sub FRM_FACTURAS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub

@@ -7,6 +7,11 @@ Public Class FRM_REFERENCIAS
     Dim BLN_IMPORTANDO As Boolean = False
 
     Private tmrTimeNew As New Windows.Forms.Timer()
+
+    Private Sub FRM_REFERENCIAS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
     Private Sub FRM_REFERENCIAS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub

@@ -72,6 +72,11 @@ Public Class FRM_REFERENCIAS_BONOS
 
     Dim tmrTimeNew As New Timer
 
+    Private Sub FRM_REFERENCIAS_BONOS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
+
     Private Sub tmrTimeNew_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Stops the timer first so one pause causes exactly one reload.
         tmrTimeNew.Stop()

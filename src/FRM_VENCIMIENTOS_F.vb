@@ -115,6 +115,11 @@ Public Class FRM_VENCIMIENTOS_F
         End Try
     End Sub
     Dim tmrTimeNew As New Timer
+
+    Private Sub FRM_VENCIMIENTOS_F_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmrTimeNew.Stop()
+        tmrTimeNew.Dispose()
+    End Sub
     Dim BOOL_CARGADO As Boolean = False
     Private Sub tmrTimeNew_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
         tmrTimeNew.Stop()
