@@ -9,7 +9,7 @@ Public Class FRM_IMPAGADOS_DETALLE
     '//INTERCEPTAR MOVIMIENTOS
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         Dim STR_SQL As String = ""
-        If INT_ACCION <> MOD_VARIABLES.INT_ACCIONES.MODIFICAR Or LID_LOCAL = 0 Then Exit Function
+        If INT_ACCION <> MOD_VARIABLES.INT_ACCIONES.MODIFICAR Or LID_LOCAL = 0 Then Return MyBase.ProcessCmdKey(msg, keyData)
 
         Select Case msg.WParam.ToInt32()
             Case Keys.PageUp
@@ -18,7 +18,7 @@ Public Class FRM_IMPAGADOS_DETALLE
                 STR_SQL = "SELECT TOP 1 ID FROM TBL_DEUDAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"
                 Dim LID_REGISTRO As Long = LNG_SCALAR(STR_SQL, "", "")
 
-                If LID_REGISTRO < LID_LOCAL And LID_REGISTRO > 0 Then CARGAR(LID_REGISTRO)
+                If LID_REGISTRO < LID_LOCAL And LID_REGISTRO > 0 Then LID_LOCAL = LID_REGISTRO : CARGAR_LINEAS(LID_LOCAL) : CARGAR(LID_LOCAL)
 
                 'IGNORAR EL MOVIMIENTO
                 Return True
@@ -29,7 +29,7 @@ Public Class FRM_IMPAGADOS_DETALLE
                 STR_SQL = "SELECT TOP 1 ID FROM TBL_DEUDAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID"
                 Dim LID_REGISTRO As Long = LNG_SCALAR(STR_SQL, "", "")
 
-                If LID_REGISTRO > LID_LOCAL And LID_REGISTRO > 0 Then CARGAR(LID_REGISTRO)
+                If LID_REGISTRO > LID_LOCAL And LID_REGISTRO > 0 Then LID_LOCAL = LID_REGISTRO : CARGAR_LINEAS(LID_LOCAL) : CARGAR(LID_LOCAL)
 
                 'IGNORAR EL MOVIMIENTO
                 Return True
@@ -204,6 +204,9 @@ Public Class FRM_IMPAGADOS_DETALLE
                     LBL_TICKET.Visible = True
                     LBL_TICKET.Tag = LID_TICKET
                     LBL_TICKET.Text = "Ticket creado: " & STR_TICKET
+                Else
+                    LBL_TICKET.Visible = False
+                    LBL_TICKET.Tag = ""
                 End If
             Loop
             ODR.Close()
@@ -601,6 +604,7 @@ Public Class FRM_IMPAGADOS_DETALLE
 
                         If Not SQL_QUERY(STR_SQL, "", "") Then
                             MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DE LA DEUDA ...", MsgBoxStyle.Exclamation)
+                            INT_ACCION = MOD_VARIABLES.INT_ACCIONES.MODIFICAR
                             Return False
                         End If
                     Next
