@@ -19,7 +19,7 @@ Public Class FRM_CLIENTES_PIEL
          Select Case (msg.WParam.ToInt32())
             'REPAG
             Case &H21
-               STR_SQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_DIAGNOSTICO WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"
+               STR_SQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_DIAGNOSTICO WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0 ORDER BY ID DESC"
                Dim I_ID_ANT As Long = LNG_SCALAR(STR_SQL, "", "")
                If I_ID_ANT < LID_LOCAL And I_ID_ANT > 0 Then
                   CARGAR(I_ID_ANT)
@@ -27,7 +27,7 @@ Public Class FRM_CLIENTES_PIEL
                Return True
             'AV PAG
             Case &H22
-               STR_SQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_DIAGNOSTICO WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID"
+               STR_SQL = "SELECT TOP 1 ID FROM TBL_CLIENTES_DIAGNOSTICO WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0 ORDER BY ID"
                Dim I_ID_SIG As Long = LNG_SCALAR(STR_SQL, "", "")
                If I_ID_SIG > LID_LOCAL And I_ID_SIG > 0 Then
                   CARGAR(I_ID_SIG)

@@ -18,7 +18,7 @@ Public Class FRM_CLIENTES_lentillas
             Case Keys.PageUp
                 ' The previous record is the nearest lower ID with the same customer and the same
                 ' logged-in user. ORDER BY ID DESC with TOP 1 picks the closest one.
-                STR_SELECT = "SELECT TOP 1 ID FROM TBL_CLIENTES_LENTILLAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID DESC"
+                STR_SELECT = "SELECT TOP 1 ID FROM TBL_CLIENTES_LENTILLAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0 ORDER BY ID DESC"
                 Dim LID_ANTERIOR As Long = LNG_SCALAR(STR_SELECT, "", "")
                 ' A record is loaded only for a positive ID below the current one. When there is
                 ' no earlier record the form stays as it is.
@@ -29,7 +29,7 @@ Public Class FRM_CLIENTES_lentillas
             Case Keys.PageDown
                 ' This mirrors Page Up: the nearest higher ID for the same customer and user,
                 ' ascending.
-                STR_SELECT = "SELECT TOP 1 ID FROM TBL_CLIENTES_LENTILLAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " ORDER BY ID"
+                STR_SELECT = "SELECT TOP 1 ID FROM TBL_CLIENTES_LENTILLAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0 ORDER BY ID"
                 Dim LID_SIGUIENTE As Long = LNG_SCALAR(STR_SELECT, "", "")
                 If LID_SIGUIENTE > LID_LOCAL And LID_SIGUIENTE > 0 Then CARGAR(LID_SIGUIENTE)
                 Return True

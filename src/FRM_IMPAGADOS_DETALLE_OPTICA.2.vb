@@ -16,7 +16,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
             ' Only debts of the same client and user are paged through, in ID order.
             Case 33 ' Re pág
                 ' ANTERIOR
-                STR_SQL = "SELECT TOP 1 ID FROM TBL_DEUDAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN
+                STR_SQL = "SELECT TOP 1 ID FROM TBL_DEUDAS WHERE ID < " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0"
                 STR_SQL &= " ORDER BY ID DESC"
 
                 LID_NUEVO = LNG_SCALAR(STR_SQL, "", "")
@@ -32,7 +32,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                 Return True
             Case 34 ' Av pág
                 ' SIGUIENTE
-                STR_SQL = "SELECT TOP 1 ID FROM TBL_DEUDAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN
+                STR_SQL = "SELECT TOP 1 ID FROM TBL_DEUDAS WHERE ID > " & LID_LOCAL & " AND ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN & " AND ELIMINADO = 0"
                 STR_SQL &= " ORDER BY ID"
 
                 LID_NUEVO = LNG_SCALAR(STR_SQL, "", "")
