@@ -6,9 +6,9 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         Dim STR_SQL As String = ""
         Dim LID_NUEVO As Long
 
-        ' Paging works only when INT_ACCION is 1 and a debt is loaded; otherwise Exit Function
-        ' returns False without reaching the base handler.
-        If INT_ACCION <> 1 Or LID_LOCAL = 0 Then Exit Function
+        ' Paging works only when INT_ACCION is 1 and a debt is loaded; otherwise the key goes to
+        ' the base handler.
+        If INT_ACCION <> 1 Or LID_LOCAL = 0 Then Return MyBase.ProcessCmdKey(msg, keyData)
 
         ' WParam carries the virtual-key code: 33 is Page Up, 34 Page Down. Both return True so
         ' the key goes no further, even when no neighbour is found.
