@@ -97,7 +97,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
     Private Sub GRID_TICKETS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_TICKETS.CellFormatting
         Try
-            If LNG_FILTRO(Me.GRID_TICKETS.Item(4, e.RowIndex).Value) < 0 Then e.CellStyle.ForeColor = Color.Red
+            If DBL_FILTRO(Me.GRID_TICKETS.Item(4, e.RowIndex).Value) < 0 Then e.CellStyle.ForeColor = Color.Red
         Catch ex As Exception
         End Try
     End Sub

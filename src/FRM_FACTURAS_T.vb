@@ -106,7 +106,7 @@ Public Class FRM_FACTURAS_T
 
     Private Sub GRID_FACTURAS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_FACTURAS.CellFormatting
         Try
-            If LNG_FILTRO(GRID_FACTURAS.Item(8, e.RowIndex).Value) < 0 Then
+            If DBL_FILTRO(GRID_FACTURAS.Item(8, e.RowIndex).Value) < 0 Then
                 e.CellStyle.ForeColor = Color.Red
             Else
                 e.CellStyle.ForeColor = Color.Black
