@@ -101,7 +101,7 @@ Public Class FRM_CLIENTES_OPTOMETRIA
                 End If
                 TXT_ALTURA_UE.Text = STR_FORMATO(dr("ALTURA_UE").ToString.Trim, 6, 2)
                 TXT_ALTURA_UD.Text = STR_FORMATO(dr("ALTURA_UD").ToString.Trim, 6, 2)
-                Dim BLNAUX = CBool(dr("GR_PROPIA").ToString.Trim)
+                Dim BLNAUX = dr("GR_PROPIA") IsNot System.DBNull.Value AndAlso CBool(dr("GR_PROPIA").ToString.Trim)
                 If BLNAUX = False Then
                     RB_AJENA.Checked = True
                 ElseIf BLNAUX = BLNPROPIA Then
