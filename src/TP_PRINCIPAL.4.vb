@@ -134,6 +134,7 @@ Partial Public Class TP_PRINCIPAL
         STR_SQL = STR_SQL & SQL_FORMATO(TXT_IVA.Text, 2, 2) & ","
         STR_SQL = STR_SQL & SQL_FORMATO(TXT_TOTAL.Text, 2, 2) & ")"
         If SQL_QUERY(STR_SQL, "", "") = False Then
+            SQL_QUERY("DELETE FROM TBL_PRESUPUESTOS_CABECERAS WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
             MsgBox("ERROR ARCHIVANDO LOS DATOS DE LOS TOTALES DEL PRESUPUESTO ...", MsgBoxStyle.Exclamation)
             Return False
         End If
@@ -154,6 +155,9 @@ Partial Public Class TP_PRINCIPAL
             STR_SQL = STR_SQL & SQL_FORMATO(GRID_LINEAS.Item(7, l).Value.ToString, 2, 3) & ","
             STR_SQL = STR_SQL & SQL_FORMATO(GRID_LINEAS.Item(8, l).Value.ToString, 7, 2) & ",0)"
             If SQL_QUERY(STR_SQL, "", "") = False Then
+                SQL_QUERY("DELETE FROM TBL_PRESUPUESTOS_LINEAS WHERE ID_PRESUPUESTO = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+                SQL_QUERY("DELETE FROM TBL_PRESUPUESTOS_TOTALES WHERE ID_PRESUPUESTO = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+                SQL_QUERY("DELETE FROM TBL_PRESUPUESTOS_CABECERAS WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
                 MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DEL PRESUPUESTO ...", MsgBoxStyle.Exclamation)
                 Return False
             End If
