@@ -306,6 +306,10 @@ Public Class JobsReferenciasTests
                                                                     End Sub)
                                              s.CMD_IMPRIMIR.PerformClick()
                                              s.CMD_ACTUALIZAR.PerformClick()
+                                             ' one more LACA scanned and regularised again: only that unit moves
+                                             s.TXT_CBARRAS.Text = "0000001"
+                                             Evento(s, "TXT_CBARRAS_KeyDown", New KeyEventArgs(Keys.Enter))
+                                             s.CMD_ACTUALIZAR.PerformClick()
                                              s.CMD_LIMPIAR.PerformClick()
                                              s.CMD_SALIR.PerformClick()
                                          End Sub)
@@ -320,7 +324,7 @@ Public Class JobsReferenciasTests
         Assert.Equal({STR_FORMATO(22, 2, 2), STR_FORMATO(4, 2, 2), STR_FORMATO(-18, 2, 2)}, totales)
         Assert.Equal(2, informe)
         Ui.Run(Sub()
-                   Assert.Equal(2L, Stock(a))
+                   Assert.Equal(3L, Stock(a))
                    Assert.Equal(0L, Stock(b))
                    Assert.Equal(0L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_REFERENCIAS_STOCK WHERE ID_USUARIO = " & LID_LOGIN))
                End Sub)
@@ -516,6 +520,9 @@ Public Class JobsReferenciasTests
                         t.CMD_GUARDAR.PerformClick()
                         stocks = {t.TXT_STOCK1.Text, t.TXT_STOCK2.Text}
                         historial = t.GRID_VENDIDAS.Rows.Count
+                        ' a transfer taken back from the history returns the units to the source
+                        Ui.OnMessage(Function(m) DialogResult.Yes)
+                        DobleClick(t.GRID_VENDIDAS)
                         t.CMD_SALIR.PerformClick()
                     End Sub)
                 d.CMD_TRASPASAR.PerformClick()
@@ -536,10 +543,10 @@ Public Class JobsReferenciasTests
             LID_GRUPO = 0 : BLN_REFERENCIAS = False
         End Try
         ' refused: the same centre on both sides, then no quantity
-        Assert.Equal({"NO PUEDE SELECCIONAR EL MISMO CENTRO PARA REALIZAR LOS TRASPASOS", "DEBE INTRODUCIR LA CANTIDAD A TRASPASAR"}, Ui.Messages.ToArray())
+        Assert.Equal({"NO PUEDE SELECCIONAR EL MISMO CENTRO PARA REALIZAR LOS TRASPASOS", "DEBE INTRODUCIR LA CANTIDAD A TRASPASAR", "¿ESTA SEGURO QUE DESEA ELIMINAR LA LINEA DE TRASPASO?"}, Ui.Messages.ToArray())
         Assert.Equal({"7", "3"}, stocks)
         Assert.Equal(1, historial)
-        Assert.Equal({"CENTRO NORTE=7", "CENTRO SUR=3"}, centros)
+        Assert.Equal({"CENTRO NORTE=10", "CENTRO SUR=0"}, centros)
     End Sub
     <Fact>
     Public Sub BonoTypeWithItsProductsIsSavedListedAndDeleted()
