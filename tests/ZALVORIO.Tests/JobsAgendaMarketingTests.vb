@@ -398,6 +398,21 @@ Public Class JobsAgendaMarketingTests
         Assert.Equal(2L, LNG_SCALAR("SELECT EMPLEADOS FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN))
         Assert.Equal("SAN ESTEBAN", STR_SCALAR("SELECT DESCRIPCION FROM CS_DIETARIO_FESTIVOS WHERE MONTH(FECHA) = 12 AND DAY(FECHA) = 26 AND ID_USUARIO = " & LID_LOGIN))
         Assert.Equal(CLng(Weekday(Today, FirstDayOfWeek.Sunday)), LNG_SCALAR("SELECT DIA FROM TBL_DIETARIO_HORARIO WHERE DISPONIBLE = 1 AND EMPLEADO = 1 AND ID_USUARIO = " & LID_LOGIN))
+
+        ' the same hour of work moved an hour later: the agenda's hours move with it
+        Cuando(Of FRM_DIETARIO_EMPLEADOS)(Sub(e)
+                                              e.DTP_INICIO1HORA.Value = Today.AddHours(10)
+                                              e.DTP_FINAL2HORA.Value = Today.AddHours(11)
+                                              e.CMD_GUARDAR.PerformClick()
+                                          End Sub)
+        Ui.Run(Sub()
+                   Dim main = TestSession.Principal()
+                   main.CMD_DIETARIO.PerformClick()
+                   Forms.FRM_DIETARIO.EmpleadosToolStripMenuItem.PerformClick()
+                   Forms.FRM_DIETARIO.CMD_SALIR.PerformClick()
+                   main.Dispose()
+               End Sub)
+        Assert.Equal("10:00", STR_SCALAR("SELECT MIN(HORA) FROM TBL_DIETARIO_HORAS WHERE ID_USUARIO = " & LID_LOGIN))
     End Sub
 
     ' Three weekly 15-minute appointments at 10:00 on Mondays with employee 2, as the agenda's
@@ -464,6 +479,11 @@ Public Class JobsAgendaMarketingTests
                                        f.CHK_DEFECTO.Checked = iva.EndsWith("1")
                                        f.CMD_GUARDAR.PerformClick()
                                    Next
+                                   ' the 10 % rate edited to the value of the 21 % one
+                                   f.GRID_IVA.CurrentCell = f.GRID_IVA.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("DESCRIPCION").Value.ToString = "10 %").Cells("DESCRIPCION")
+                                   GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.GRID_IVA, {EventArgs.Empty})
+                                   f.TXT_VALOR.Text = "21"
+                                   f.CMD_GUARDAR.PerformClick()
                                    f.CMD_SALIR.PerformClick()
                                End Sub)
         Ui.Run(Sub()
@@ -472,7 +492,7 @@ Public Class JobsAgendaMarketingTests
                    main.Dispose()
                End Sub)
 
-        Assert.Equal({"DEBE MARCAR 1 REGISTRO COMO DEFECTO", "YA HAY 1 REGISTROS MARCADOS COMO DEFECTO, DESMARQUELO PARA PODER MARCAR OTRO", "YA EXISTE 1 REGISTRO CON ESTE VALOR"}, Ui.Messages.ToArray())
+        Assert.Equal({"DEBE MARCAR 1 REGISTRO COMO DEFECTO", "YA HAY 1 REGISTROS MARCADOS COMO DEFECTO, DESMARQUELO PARA PODER MARCAR OTRO", "YA EXISTE 1 REGISTRO CON ESTE VALOR", "YA EXISTE 1 REGISTRO CON ESTE VALOR"}, Ui.Messages.ToArray())
         Assert.Equal("10 %|0;21 %|1", String.Join(";", {10, 21}.Select(Function(v) STR_SCALAR("SELECT DESCRIPCION + '|' + CAST(CAST(DEFECTO AS INT) AS NVARCHAR) FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND VALOR = " & v & " AND ID_USUARIO = " & LID_LOGIN))))
         Assert.Equal(LNG_SCALAR("SELECT ID FROM TBL_AUX_TIPO_IVA WHERE VALOR = 21 AND ID_USUARIO = " & LID_LOGIN), LID_IVA_DEFECTO)
     End Sub
