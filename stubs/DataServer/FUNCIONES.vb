@@ -79,6 +79,37 @@ Module FUNCIONES
         End Function
     End Class
 
+    'SUM COMO LA DE SQL SERVER SOBRE MONEY Y DECIMAL: LOS IMPORTES SE SUMAN EN DECIMAL (0,1 + 4,1 + 3,3 DA 7,5
+    'EXACTO, NO 7,4999...); LOS ENTEROS DAN UN ENTERO Y SIN VALORES DA NULL
+    <SqliteFunction(Name:="SUM", Arguments:=1, FuncType:=FunctionType.Aggregate)>
+    Public Class F_SUM
+        Inherits SqliteFunction
+        Private Class SUMA
+            Public TOTAL As Decimal
+            Public ALGUNO, DECIMALES As Boolean
+        End Class
+        Public Overrides Sub [Step](ByVal ARGS() As Object, ByVal PASO As Integer, ByRef CONTEXTO As Object)
+            If CONTEXTO Is Nothing Then CONTEXTO = New SUMA
+            Dim S As SUMA = DirectCast(CONTEXTO, SUMA)
+            If TypeOf ARGS(0) Is DBNull Then Return
+            S.ALGUNO = True
+            If TypeOf ARGS(0) Is Long Then
+                S.TOTAL += CLng(ARGS(0))
+            Else
+                Dim V As Double
+                If Not Double.TryParse(Convert.ToString(ARGS(0), CultureInfo.InvariantCulture), NumberStyles.Float, CultureInfo.InvariantCulture, V) Then V = 0
+                S.TOTAL += CDec(V)
+                S.DECIMALES = True
+            End If
+        End Sub
+        Public Overrides Function Final(ByVal CONTEXTO As Object) As Object
+            Dim S As SUMA = TryCast(CONTEXTO, SUMA)
+            If S Is Nothing OrElse Not S.ALGUNO Then Return DBNull.Value
+            If S.DECIMALES Then Return CDbl(S.TOTAL)
+            Return CLng(S.TOTAL)
+        End Function
+    End Class
+
     <SqliteFunction(Name:="YEAR", Arguments:=1, FuncType:=FunctionType.Scalar)>
     Public Class F_YEAR
         Inherits SqliteFunction
