@@ -134,6 +134,10 @@ Public Class JobsVentasTests
                 Teclear(f.GRID_LINEAS, 2, "MS03")
                 Assert.Equal({"ACONDICIONADOR|1", "MASCARILLA|1", "|"}, f.GRID_LINEAS.Rows.Cast(Of DataGridViewRow).Skip(1).Select(Function(r) r.Cells(3).Value & "|" & r.Cells(4).Value).ToArray())
                 Assert.Equal(STR_FORMATO("19,5", 3, 2), f.TXT_TOTAL.Text)
+                ' a discount of more than 100 % on every line is refused
+                f.TXT_AD.Text = "150%"
+                f.CMD_AD.PerformClick()
+                Assert.Equal(STR_FORMATO("19,5", 3, 2), f.TXT_TOTAL.Text)
                 Ui.OnShown(Of FRM_COBROS)(Sub(c)
                                               Importe(c.TXT_METALICO, "20")
                                               cambio = c.TXT_CAMBIO.Text
@@ -198,12 +202,17 @@ Public Class JobsVentasTests
                    f.LW_FAMILIAS.FocusedItem = f.LW_FAMILIAS.Items(0)
                    Clic(f.LW_FAMILIAS)
                    f.BTN_ACCESO_1.PerformClick()
+                   ' the 7,50 paid in cash, card and voucher: nothing is left unpaid
                    Ui.OnShown(Of FRM_COBROS)(Sub(c)
-                                                 Importe(c.TXT_METALICO, "10")
+                                                 Importe(c.TXT_METALICO, "0,1")
+                                                 Importe(c.TXT_TARJETA, "4,1")
+                                                 Importe(c.TXT_VALE, "3,3")
                                                  c.CMD_CONTINUAR.PerformClick()
                                              End Sub)
                    f.CMD_FACTURAR.PerformClick()
                    ticket = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)
+                   Assert.DoesNotContain(Ui.Messages, Function(m) m.Contains("IMPAGADOS"))
+                   Assert.Equal(3L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_COBROS WHERE ID_FACTURA = " & ticket))
                    Forms.FRM_PRINCIPAL.Dispose()
                    Forms.FRM_COBROS.Dispose()
                End Sub)
@@ -219,12 +228,19 @@ Public Class JobsVentasTests
                                                            d.CMD_SALIR.PerformClick()
                                                        End Sub)
                    GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t.GRID_FACTURAS, {EventArgs.Empty})
+                   ' the ticket, already invoiced, passed to invoice again from the list
+                   Ui.OnMessage(Function(m) DialogResult.Yes)
+                   t.GRID_FACTURAS.Rows(0).Selected = True
+                   t.CMD_FACTURAS.PerformClick()
                    t.CMD_SALIR.PerformClick()
                    main.Dispose()
                End Sub)
 
         Assert.Equal("MARIA LOPEZ", mostrado)
-        Assert.Equal({"FACTURA CREADA CORRECTAMENTE A PARTIR DEL TICKET"}, Ui.Messages.Skip(antes).ToArray())
-        Ui.Run(Sub() Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM TBL_FACTURAS_CABECERAS WHERE TIPO = 1 AND ID_TICKET = " & ticket & " AND ID_USUARIO = " & LID_LOGIN)))
+        Assert.Equal({"FACTURA CREADA CORRECTAMENTE A PARTIR DEL TICKET", "SE HAN ENCONTRADO 1 TICKETS PARA PASAR A FACTURA, ¿ESTA COMPLETAMENTE SEGURO DE CONTINUAR?", "PROCESO FINALIZADO CORRECTAMENTE"}, Ui.Messages.Skip(antes).ToArray())
+        Ui.Run(Sub()
+                   Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_FACTURAS_CABECERAS WHERE TIPO = 1 AND ELIMINADO = 0 AND ID_TICKET = " & ticket))
+                   Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM TBL_FACTURAS_CABECERAS WHERE TIPO = 1 AND ID_TICKET = " & ticket & " AND ID_USUARIO = " & LID_LOGIN))
+               End Sub)
     End Sub
 End Class
