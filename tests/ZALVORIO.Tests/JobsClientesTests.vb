@@ -438,6 +438,7 @@ Public Class JobsClientesTests
     <Fact>
     Public Sub PointsRedeemedFromTheCardAreListedAndTheRedemptionCancelled()
         TestSession.Login()
+        Ui.Messages.Clear()
         Dim cliente As Long
         Ui.Run(Sub()
                    cliente = JobsClientesTests.Cliente("00001", "EVA", "SANZ")
@@ -447,12 +448,17 @@ Public Class JobsClientesTests
                    Dim ticket = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE ID_USUARIO = " & LID_LOGIN)
                    SQL_QUERY("INSERT INTO TBL_FACTURAS_TOTALES (ID_USUARIO, ID_FACTURA, SUMA, TOTAL) VALUES (" & LID_LOGIN & "," & ticket & ",50,50)")
                    SQL_QUERY("INSERT INTO TBL_CLIENTES_PUNTOS (ID_USUARIO, ID_FACTURA, FECHA, PUNTOS, PUNTOS_USADOS, USADOS, CANJEO, ELIMINADO) VALUES (" & LID_LOGIN & "," & ticket & "," & SQL_FORMATO(Today.ToShortDateString, 1) & ",100,0,0,0,0)")
+                   ' and 100 points of the same ticket earned more than a year ago, out of their validity
+                   SQL_QUERY("INSERT INTO TBL_CLIENTES_PUNTOS (ID_USUARIO, ID_FACTURA, FECHA, PUNTOS, PUNTOS_USADOS, USADOS, CANJEO, ELIMINADO) VALUES (" & LID_LOGIN & "," & ticket & "," & SQL_FORMATO(Today.AddDays(-400).ToShortDateString, 1) & ",100,0,0,0,0)")
                End Sub)
         BLN_PUNTOS = True : LNG_VALIDEZ = 365
         Dim canjeados = "", anulados = ""
         Cuando(Of FRM_CLIENTES_DETALLE)(Sub(d)
                                             d.TAB_FICHAS.SelectedTab = d.TP_PUNTOS
                                             Application.DoEvents()
+                                            ' more than the valid points is refused
+                                            d.TXT_PUNTOS.Text = "150"
+                                            Evento(d.CMD_CANJEAR, "OnClick")
                                             d.TXT_PUNTOS.Text = "30"
                                             Evento(d.CMD_CANJEAR, "OnClick")
                                             canjeados = d.GRID_PUNTOS.Rows.Count & "|" & d.GRID_PUNTOS.Item(3, 0).Value.ToString & "|" & d.TXT_TOTAL_PUNTOS.Text
@@ -463,6 +469,7 @@ Public Class JobsClientesTests
                                             d.CMD_SALIR.PerformClick()
                                         End Sub)
         Ui.Run(Sub() Forms.FRM_CLIENTES_DETALLE.Ficha(1, cliente))
+        Assert.Equal("NO PUEDE CANJEAR MAS PUNTOS DE LOS QUE TIENE EL CLIENTE ACTUALMENTE", Ui.Messages.First())
         Assert.Equal("2|-30|70", canjeados)
         Assert.Equal("1|100", anulados)
     End Sub
