@@ -10,11 +10,11 @@ fi
 # --- the forms' fonts: Wine's Tahoma (fonts-wine), which the forms name, in fontconfig's path ---
 mkdir -p /usr/local/share/fonts
 if [ ! -e /usr/local/share/fonts/wine ]; then ln -s /usr/share/wine/fonts /usr/local/share/fonts/wine && fc-cache -f >/dev/null; fi
-# --- printer (issue 8) ---
+# --- printer ---
 # CUPS with a cups-pdf queue "PDF" as the default printer: each job becomes a PDF in ~/PDF.
 pgrep -x cupsd >/dev/null || cupsd
 for i in $(seq 40); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done
 lpadmin -p PDF -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd -E 2>/dev/null
 lpadmin -d PDF
-# --- certificate (issue 9) ---
+# --- certificate ---
 bash stubs/certificado.sh

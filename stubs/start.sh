@@ -6,13 +6,13 @@ cd "$(dirname "$0")/.."
 DATA=${ZALVORIO_STUBS_DATA:-/tmp/zalvorio-stubs}
 mkdir -p "$DATA"
 export MONO_IOMAP=all LANG=es_ES.UTF-8
-# --- data server (issue 3) ---
+# --- data server ---
 if ! (exec 3<>/dev/tcp/127.0.0.1/52971) 2>/dev/null; then
   rm -rf "$DATA/db"
   nohup mono stubs/DataServer/bin/Debug/net48/DataServer.exe "$DATA/db" 52971 >> "$DATA/dataserver.log" 2>&1 &
   for i in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/52971) 2>/dev/null && break; sleep 0.2; done
 fi
-# --- SMS, SMTP (issue 9) ---
+# --- SMS, SMTP ---
 bash stubs/certificado.sh "$DATA"
 [ -f "$DATA/cuentas_sms.txt" ] || echo "zalvorio|zalvorio|500" > "$DATA/cuentas_sms.txt"
 [ -f "$DATA/cuentas_pushbullet.txt" ] || echo "o.zalvorio|ujzalvorio|sjzalvorio|Movil de la tienda" > "$DATA/cuentas_pushbullet.txt"

@@ -1,4 +1,4 @@
-' The two analysis screens of FRM_MAIN's menu (issue 7), opened the way the menu opens them
+' The two analysis screens of FRM_MAIN's menu, opened the way the menu opens them
 ' (CARGAR_PANTALLA, as MDI children of FRM_MAIN), on data saved first: two employees, two months.
 Public Class AnalisisTests
     Private Const AÑO As Integer = 2023

@@ -1,5 +1,5 @@
 ' The cash movement form (FRM_GASTOS_DETALLE) and the appointment reminders (FRM_DIETARIO_AVISOS)
-' of issue 6, opened the way the program opens them.
+' opened the way the program opens them.
 Public Class GastosAvisosTests
 
     Private Shared Sub Guardar(sql As String)

@@ -1,4 +1,4 @@
-' The agenda, marketing and company jobs (J, K and L of the job list): each driven through the
+' The agenda, marketing and company jobs: each driven through the
 ' program's own forms as its menus and buttons open them, against the stand-ins of stubs/.
 Imports System.IO
 Imports System.Reflection

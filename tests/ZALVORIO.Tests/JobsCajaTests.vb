@@ -1,4 +1,4 @@
-' Budgets, debts and customer orders, expenses and the till total (jobs F, G and H), through the
+' Budgets, debts and customer orders, expenses and the till total, through the
 ' program's own screens: the menus of the main window, their buttons and the forms they open.
 Imports System.IO
 

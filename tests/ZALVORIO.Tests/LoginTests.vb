@@ -1,4 +1,4 @@
-' The login (issue 4): FRM_LOGIN as HACER_LOGIN shows it, against the login database ERP_SOLDAVIO
+' The login: FRM_LOGIN as HACER_LOGIN shows it, against the login database ERP_SOLDAVIO
 ' of the stand-in server, whose demo account is user centro, password centro (tenant 1).
 Public Class LoginTests
     Private Shared ReadOnly Property Forms As Global.ZALVORIO.My.MyProject.MyForms
