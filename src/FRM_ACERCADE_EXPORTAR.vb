@@ -57,7 +57,7 @@ Public Class FRM_ACERCADE_EXPORTAR
         dialog.Close()
     End Sub
 
-    Private Sub FRM_SINCRONIZAR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_ACERCADE_EXPORTAR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ProgressBar1.Minimum = 0
         ProgressBar1.Maximum = SyncProgressBarMax
     End Sub

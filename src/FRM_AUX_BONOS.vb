@@ -4,7 +4,7 @@ Public Class FRM_AUX_BONOS
     Dim LID_LOCAL As Long
 #End Region
 
-    Private Sub FRM_GASTOS_DETALLE_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FRM_AUX_BONOS_Load(sender As Object, e As EventArgs) Handles Me.Load
         ASIGNAR_COLOR_FORM(Me)
         If BLN_SEG(4) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

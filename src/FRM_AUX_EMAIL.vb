@@ -4,7 +4,7 @@ Public Class FRM_AUX_EMAIL
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_EMAIL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_AUX_EMAIL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
     End Sub
 
@@ -19,7 +19,7 @@ Public Class FRM_AUX_EMAIL
         FRM_SMS_CONFIGURACION.ShowDialog()
     End Sub
 
-    Private Sub CMD_ENVIAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_ENVIAR_2.Click
+    Private Sub CMD_ENVIAR_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_ENVIAR_2.Click
 
         'SE ENVIA A CONTINUACION EL EMAIL
         Dim STR_DESTINO1, STR_DESTINO2 As String

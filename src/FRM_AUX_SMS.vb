@@ -4,7 +4,7 @@ Public Class FRM_AUX_SMS
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_SMS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FRM_AUX_SMS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Call ASIGNAR_COLOR_FORM(Me)
 

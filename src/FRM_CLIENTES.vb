@@ -222,7 +222,7 @@ Public Class FRM_CLIENTES
 
     End Sub
 
-    Private Sub ListadoPorCPToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListadoPorCPToolStripMenuItem.Click
+    Private Sub ListadoPorCPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListadoPorCPToolStripMenuItem.Click
 
         IMPRIMIR_LISTADO_FECHAS("CLIENTES_CP")
 
@@ -234,13 +234,13 @@ Public Class FRM_CLIENTES
 
     End Sub
 
-    Private Sub ListadoDeClientesToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListadoDeClientesToolStripMenuItem.Click
+    Private Sub ListadoDeClientesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListadoDeClientesToolStripMenuItem.Click
 
         FRM_REPORTS.Ficha("LISTADO CLIENTES.RPT", "")
 
     End Sub
 
-    Private Sub ExportarEmailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarEmailsCSVToolStripMenuItem.Click
+    Private Sub ExportarEmailsCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarEmailsCSVToolStripMenuItem.Click
 
         Dim STR_SQL As String = ""
         Dim STR_DEST As String = ""
@@ -318,7 +318,7 @@ Public Class FRM_CLIENTES
 
     End Sub
 
-    Private Sub ExportarClientesACSVGoogleContactsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarClientesACSVGoogleContactsToolStripMenuItem1.Click
+    Private Sub ExportarClientesACSVGoogleContactsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarClientesACSVGoogleContactsToolStripMenuItem1.Click
 
         Dim STR_DEST As String = ""
         'DIALOGO PARA SELECCIONAR UNA RUTA DONDE PONER EL DOCUMENTO
@@ -419,7 +419,7 @@ Public Class FRM_CLIENTES
         FRM_VENTACRUZADA.ShowDialog()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
 
         Dim prrMovimiento As Process
         Try

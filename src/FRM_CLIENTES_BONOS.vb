@@ -8,7 +8,7 @@ Public Class FRM_CLIENTES_BONOS
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
-    Private Sub FRM_CLIENTES_COLOR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_CLIENTES_BONOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

@@ -8,7 +8,7 @@ Public Class FRM_CLIENTES_CUMPLEAÑOS
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_SMS_CONFIGURACION_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_CLIENTES_CUMPLEAÑOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
         If BLN_SEG(8) = False Then

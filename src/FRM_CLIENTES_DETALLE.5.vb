@@ -74,7 +74,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
 
 #Region "OPTOMETRIA"
-    Private Sub CMD_OPTOPMETRIA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_OPTOMETRIA.Click
+    Private Sub CMD_OPTOMETRIA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_OPTOMETRIA.Click
         If VALIDAR_CONTROLES() = False Then Exit Sub
         If GUARDAR() = False Then Exit Sub
 

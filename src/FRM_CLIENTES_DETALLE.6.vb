@@ -289,7 +289,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
     Private Sub TimerEventHandler(ByVal obj As Object, ByVal ergs As EventArgs)
         CARGAR_DOCUMENTOS()
     End Sub
-    Private Sub TBL_CLIENTES_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TAB_FICHAS.SelectedIndexChanged
+    Private Sub TAB_FICHAS_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TAB_FICHAS.SelectedIndexChanged
         Static MAIN_TIMER As System.Windows.Forms.Timer = Nothing
         If MAIN_TIMER Is Nothing Then
             MAIN_TIMER = New System.Windows.Forms.Timer
@@ -337,7 +337,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
             End If
             TXT_BUSCAR.Text = STR_DIRECTORIO_CLIENTE
             System.Diagnostics.Process.Start(TXT_BUSCAR.Text)
-            TBL_CLIENTES_SelectedIndexChanged(sender, e)
+            TAB_FICHAS_SelectedIndexChanged(sender, e)
         End If
     End Sub
 

@@ -321,7 +321,7 @@ Public Class FRM_CLIENTES_OPTOMETRIA
     End Sub
 #End Region
 #Region "cargar varios"
-    Private Sub FRM_CLIENTES_COLOR_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_CLIENTES_OPTOMETRIA_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

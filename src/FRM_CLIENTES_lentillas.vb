@@ -45,7 +45,7 @@ Public Class FRM_CLIENTES_lentillas
     ''' Without permission 2 the form is disposed. Permission 27 is view-only, and it also turns off
     ''' printing because both print options save first. Permission 28 turns off delete only.
     ''' </summary>
-    Private Sub FRM_CLIENTES_COLOR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_CLIENTES_lentillas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(2) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

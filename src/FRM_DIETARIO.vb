@@ -796,7 +796,7 @@ Public Class FRM_DIETARIO
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
         CMD_VIDEO.Click
 
         Try

@@ -37,7 +37,7 @@ Public Class FRM_DIETARIO_DETALLE
         End If
     End Sub
 
-    Private Sub ComboBox1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CMB_CLIENTE.MouseClick
+    Private Sub CMB_CLIENTE_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CMB_CLIENTE.MouseClick
         Static dt_fecha As Date = "01/01/1900"
 
         If dt_fecha.Date = "01/01/1900" Then

@@ -3,7 +3,7 @@ Public Class FRM_DIETARIO_EMPLEADOS
     Private INT_ACCION As Integer = 0   'ACCION A REALIZAR (NUEVA GUARDA O ACTUALIZACION) (STD = 0)
     '      MODIFICA ID
 
-    Private Sub FRM_AUX_IVA_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_DIETARIO_EMPLEADOS_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         'ASIGNAMOS COLOR AL FORM
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 

@@ -6,7 +6,7 @@ Public Class FRM_DIETARIO_FESTIVOS
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_DIETARIO_DETALLE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_DIETARIO_FESTIVOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If BLN_SEG(1) = False Or BLN_SEG(6) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. " & _
             "Disculpe las molestias.") : Me.Dispose() : Exit Sub

@@ -4,7 +4,7 @@ Public Class FRM_DIETARIO_MULTICITA
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_DIETARIO_DETALLE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_DIETARIO_MULTICITA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
         If BLN_SEG(INT_BLNSEG.DIETARIO) = False Then
@@ -30,7 +30,7 @@ Public Class FRM_DIETARIO_MULTICITA
 
     End Sub
 
-    Private Sub ComboBox1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CMB_CLIENTE.MouseClick
+    Private Sub CMB_CLIENTE_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CMB_CLIENTE.MouseClick
         ' The static date keeps its value between clicks. The 1900 value means no click has been
         ' seen yet, so the first click only records its time.
         Static DTM_ULTIMO_METODO As Date = "01/01/1900"

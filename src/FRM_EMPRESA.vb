@@ -426,7 +426,7 @@ Public Class FRM_EMPRESA
         FRM_AUX_POBLACIONES.ShowDialog()
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim miproceso As New Process
             miproceso.StartInfo.FileName = "https://videos.example/ayuda-empresa"

@@ -17,7 +17,7 @@ Public Class FRM_EMPRESA_ALTA
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
-    Private Sub FRM_EMPRESA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FRM_EMPRESA_ALTA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ASIGNAR_COLOR_FORM(Me)
 
         'Llenamos los combos

@@ -10,7 +10,7 @@ Public Class FRM_FACTURAS_ABONO
         End Get
     End Property
 
-    Private Sub FRM_REFERENCIAS_IMPRIMIR_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FRM_FACTURAS_ABONO_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
     End Sub
  
@@ -93,7 +93,7 @@ Public Class FRM_FACTURAS_ABONO
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CMD_CONTINUAR.Click
+    Private Sub CMD_CONTINUAR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CMD_CONTINUAR.Click
 
         Dim BLN_CONTINUE As Boolean = False
         Dim STR_SELECCIONADOS As String = ""
@@ -133,7 +133,7 @@ Public Class FRM_FACTURAS_ABONO
 
     End Sub
 
-    Private Sub CMD_AÑADIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
+    Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
 

@@ -3,7 +3,7 @@ Public Class FRM_FACTURAS_F
     Dim LID_TIPO As Long = 2
     Dim BOOL_CARGADO As Boolean = False
     Private tmrTimeNew As New Timer
-    Private Sub FRM_FACTURAS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FRM_FACTURAS_F_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
@@ -11,7 +11,7 @@ Public Class FRM_FACTURAS_F
         Dispose()
     End Sub
 
-    Private Sub FRM_FACTURAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_FACTURAS_F_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If BLN_SEG(19) = False Then
             'ERROR DE SEGURIDAD

@@ -9,7 +9,7 @@ Public Class FRM_FACTURAS_T
         tmrTimeNew.Dispose()
     End Sub
 
-    Private Sub FRM_FACTURAS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FRM_FACTURAS_T_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
@@ -28,7 +28,7 @@ Public Class FRM_FACTURAS_T
         End Try
     End Sub
 
-    Private Sub FRM_FACTURAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_FACTURAS_T_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(18) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

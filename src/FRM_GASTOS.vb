@@ -29,7 +29,7 @@ Public Class FRM_GASTOS
     ''' <summary>
     ''' Runs on every repaint of the form, so the first row never stays highlighted by default.
     ''' </summary>
-    Private Sub FRM_ARREGLOS_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub FRM_GASTOS_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         If Me.GRID_GASTOS.RowCount > 0 Then
             Me.GRID_GASTOS.Rows(0).Selected = False
         End If
@@ -207,7 +207,7 @@ Public Class FRM_GASTOS
 
     End Sub
 
-    Private Sub GRID_TICKETS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_GASTOS.CellFormatting
+    Private Sub GRID_GASTOS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_GASTOS.CellFormatting
         '****************************************************
         'HACEMOS METODO PARA GESTIONAR LOS COLORES DE LOS GASTOS
         '****************************************************
@@ -302,7 +302,7 @@ Public Class FRM_GASTOS
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim PROC As New Process()
             PROC.StartInfo.FileName = "https://ayuda.example/video/gastos"

@@ -3,7 +3,7 @@ Public Class FRM_IMPAGADOS
     Dim SQL_FORM As String
     'FILTROS PARA LOS DESPLEGABLES
     Dim BOOL_CARGADO As Boolean = False 'ESTA VARIABLE SE USA PARA CONTROLAR QUE NO SE DISPARE EL EVENTO DE CARGAR COSAS EN EL GRID CUANDO SE ESTAN HACIENDO FILTRADOS
-    Private Sub FRM_GASTOS_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
+    Private Sub FRM_IMPAGADOS_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         If FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
@@ -19,7 +19,7 @@ Public Class FRM_IMPAGADOS
         LLENAR_GRID_GASTOS(TXT_BUSCAR.Text)
         TXT_BUSCAR.Focus()
     End Sub
-    Private Sub FRM_GASTOS_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub FRM_IMPAGADOS_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Dim STR_SQL As String = ""
         ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(20) Then
@@ -360,7 +360,7 @@ Public Class FRM_IMPAGADOS
         Return True
     End Function
 
-    Private Sub ToolStripButton3_Click(sender As System.Object, e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(sender As System.Object, e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim p As New Process()
             p.StartInfo.FileName = "https://youtu.be/JrnZ58X5rH8"

@@ -48,7 +48,7 @@ Public Class FRM_IMPAGADOS_DETALLE
     Dim LID_FACTURA As Long = 0
     Dim BLN_COMBOS As Boolean = False
 
-    Private Sub FRM_GASTOS_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_IMPAGADOS_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '//CARGAR COLORES DEL FORMULARIO
         ASIGNAR_COLOR_FORM(Me)
 

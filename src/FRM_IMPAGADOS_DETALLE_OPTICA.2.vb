@@ -50,7 +50,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Private Sub FRM_GASTOS_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_IMPAGADOS_DETALLE_OPTICA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' CARGAR and CARGAR_COMBOS run on worker threads and write to controls; with the check on,
         ' the debugger raises InvalidOperationException for those calls.

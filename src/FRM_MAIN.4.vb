@@ -1,19 +1,18 @@
 Partial Public Class FRM_MAIN
     Inherits System.Windows.Forms.Form
 
-    Private Sub CMD_PRECIOS_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_COMPRAS.ButtonClick
+    Private Sub CMD_COMPRAS_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_COMPRAS.ButtonClick
         ' Clicking the main part of the split button opens its drop-down list, the same as
-        ' clicking the arrow. The handler name does not match the button; the Handles clause
-        ' decides which button it serves.
+        ' clicking the arrow.
         CMD_COMPRAS.ShowDropDown()
     End Sub
 
-    Private Sub CMD_CLIENTES_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_TABLAS.ButtonClick
+    Private Sub CMD_TABLAS_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_TABLAS.ButtonClick
         ' Same as the purchases button: a click on the button body opens the tables drop-down.
         CMD_TABLAS.ShowDropDown()
     End Sub
 
-    Private Sub CMD_PROVEEDORES_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VENTAS.ButtonClick
+    Private Sub CMD_VENTAS_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VENTAS.ButtonClick
         ' Same as the other split buttons: a click on the button body opens the sales drop-down.
         CMD_VENTAS.ShowDropDown()
     End Sub

@@ -5,7 +5,7 @@ Public Class FRM_PEDIDOS
     Dim LID_LOCAL As Long
     Dim tmrTimeNew As New Timer
     Dim BOOL_CARGADO As Boolean = False
-    Private Sub FRM_GASTOS_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub FRM_PEDIDOS_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If Me.FormBorderStyle <> System.Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
     End Sub
 
@@ -31,7 +31,7 @@ Public Class FRM_PEDIDOS
         End Try
     End Sub
 
-    Private Sub FRM_GASTOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_PEDIDOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         ' When BLN_SEG(12) is False the form is disposed. When BLN_SEG(27) is True, creating
         ' orders and due records is disabled.
@@ -121,7 +121,7 @@ Public Class FRM_PEDIDOS
         Next
         TXT_IMPORTE.Text = STR_FORMATO(dec_importe.ToString, 3, 2)
     End Sub
-    Private Sub GRID_GASTOS_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GRID_PEDIDOS.DoubleClick
+    Private Sub GRID_PEDIDOS_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GRID_PEDIDOS.DoubleClick
         Try
             Dim intFila As Long
             Dim intScroll As Integer
@@ -307,7 +307,7 @@ Public Class FRM_PEDIDOS
         Return True
     End Function
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim myProcess As New System.Diagnostics.Process
             myProcess.StartInfo.FileName = "https://video.example/ayuda-pedidos"

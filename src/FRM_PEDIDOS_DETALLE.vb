@@ -54,7 +54,7 @@ Public Class FRM_PEDIDOS_DETALLE
         BLN_COMBOS = True
     End Sub
 
-    Private Sub FRM_GASTOS_DETALLE_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FRM_PEDIDOS_DETALLE_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If BLN_SEG(12) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
@@ -793,7 +793,7 @@ Public Class FRM_PEDIDOS_DETALLE
         GRID_LINEAS_CellEndEdit(sender, e)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CMD_VENCIMIENTO.Click
+    Private Sub CMD_VENCIMIENTO_Click(sender As Object, e As EventArgs) Handles CMD_VENCIMIENTO.Click
 
         If VALIDAR_CONTROLES() Then
             If GUARDAR() Then

@@ -211,7 +211,7 @@ Public Class FRM_PRESUPUESTOS
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim RUNP As New System.Diagnostics.Process
             RUNP.StartInfo.FileName = "https://videos.example/ayuda-presupuestos"

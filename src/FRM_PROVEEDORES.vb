@@ -93,7 +93,7 @@ Public Class FRM_PROVEEDORES
         End Try
     End Sub
 
-    Private Sub GRID_CLIENTES_DoubleClick(sender As Object, e As EventArgs) Handles GRID_PROVEEDORES.DoubleClick
+    Private Sub GRID_PROVEEDORES_DoubleClick(sender As Object, e As EventArgs) Handles GRID_PROVEEDORES.DoubleClick
         '************************************************************************************
         'FUNCIóN de DOBLE CLICK para MODIFICAR PROVEEDORES
         '************************************************************************************
@@ -138,7 +138,7 @@ Public Class FRM_PROVEEDORES
         tmrTimeNew.Start()
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
         '************************************************************************************
         'ABRIMOS EL VIDEO DE AYUDA
         '************************************************************************************

@@ -194,7 +194,7 @@ Public Class FRM_REFERENCIAS
         tmrTimeNew.Stop()
         tmrTimeNew.Start()
     End Sub
-    Private Sub CMB_TEMPORADA_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMB_GRUPO.SelectedIndexChanged
+    Private Sub CMB_GRUPO_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMB_GRUPO.SelectedIndexChanged
         If BLN_CARGADO = False Then Exit Sub
         LLENAR_GRID_REFERENCIAS(TXT_BUSCAR.Text)
         SaveSetting("ZALVORIO", "SEGURIDAD", "GRUPO", CMB_GRUPO.Text)
@@ -293,7 +293,7 @@ Public Class FRM_REFERENCIAS
     Private Sub ImportarListadoDeReferenciasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarListadoDeReferenciasToolStripMenuItem.Click
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim STR_RUTA As String = ""
             Dim objProcess As New Process()
@@ -305,7 +305,7 @@ Public Class FRM_REFERENCIAS
         End Try
     End Sub
 
-    Private Sub ExportarInventarioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarStockToolStripMenuItem.Click
+    Private Sub ExportarStockToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportarStockToolStripMenuItem.Click
         Dim STR_RUTA As String = ""
         Dim SFD As SaveFileDialog = New SaveFileDialog()
         SFD.Filter = "Archivo de texto (*.csv)|*.csv"
@@ -367,7 +367,7 @@ Public Class FRM_REFERENCIAS
         MsgBox("EXPORTACION FINALIZADA CORRECTAMENTE")
     End Sub
 
-    Private Sub ImportarInventarioToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarStockToolStripMenuItem.Click
+    Private Sub ImportarStockToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportarStockToolStripMenuItem.Click
         Dim STR_SQL As String = ""
         Dim STR_RUTA As String = ""
         Dim OFD As OpenFileDialog = New OpenFileDialog()

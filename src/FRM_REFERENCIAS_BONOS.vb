@@ -2,7 +2,7 @@ Public Class FRM_REFERENCIAS_BONOS
 
     Private LID_LOCAL As Long
 
-    Private Sub FRM_REFERENCIAS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FRM_REFERENCIAS_BONOS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
@@ -16,7 +16,7 @@ Public Class FRM_REFERENCIAS_BONOS
         TXT_BUSCAR.Focus()
     End Sub
 
-    Private Sub FRM_REFERENCIAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_REFERENCIAS_BONOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(4) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
@@ -92,7 +92,7 @@ Public Class FRM_REFERENCIAS_BONOS
         tmrTimeNew.Start()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim myProcess As New System.Diagnostics.Process
             myProcess.StartInfo.FileName = "https://youtu.be/VIDEO_ID"

@@ -1,7 +1,7 @@
 Public Class FRM_REFERENCIAS_CONSUMO
     Dim LID_REFERENCIA As Long = 0
 
-    Private Sub FRM_REFERENCIAS_IMPRIMIR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_REFERENCIAS_CONSUMO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
         If Not BLN_SEG(5) Then

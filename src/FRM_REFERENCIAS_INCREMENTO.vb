@@ -1,6 +1,6 @@
 Public Class FRM_REFERENCIAS_INCREMENTO
 
-    Private Sub FRM_REFERECIAS_IVA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_REFERENCIAS_INCREMENTO_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim STR_SQL As String = ""
         ASIGNAR_COLOR_FORM(Me)
         If Not BLN_SEG(4) Or Not BLN_SEG(6) Then

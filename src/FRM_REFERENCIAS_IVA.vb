@@ -1,6 +1,6 @@
 Public Class FRM_REFERENCIAS_IVA
 
-    Private Sub FRM_REFERECIAS_IVA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FRM_REFERENCIAS_IVA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim STR_SQL As String = ""
 
         ASIGNAR_COLOR_FORM(Me)

@@ -3,7 +3,7 @@ Imports System.Drawing.Imaging
 Imports System.Drawing
 Public Class FRM_REFERENCIAS_STOCK
 
-    Private Sub FRM_REFERENCIAS_IMPRIMIR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_REFERENCIAS_STOCK_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '-----------------------------------------------------------------------------------------------------------------------------------
         'CARGA DEL MODULO PRINCIPAL
         '-----------------------------------------------------------------------------------------------------------------------------------

@@ -5,7 +5,7 @@
 Public Class FRM_REFERENCIAS_TRASPASAR
     Private LID_REFERENCIA As Long
 
-    Private Sub PRINCIPAL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_REFERENCIAS_TRASPASAR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '//ASIGNAMOS EL COLOR DE FONDO A LOS FORMULARIOS 
         Call MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
     End Sub

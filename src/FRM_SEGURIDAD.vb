@@ -1,6 +1,6 @@
 Public Class FRM_SEGURIDAD
 
-    Private Sub FRM_ENFERMERIA_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub FRM_SEGURIDAD_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Runs on every repaint so no row stays highlighted, including the first row the grid
         ' selects after loading.
         If GRID.RowCount > 0 Then GRID.Rows(0).Selected = False
@@ -25,7 +25,7 @@ Public Class FRM_SEGURIDAD
             Return cp
         End Get
     End Property
-    Private Sub FRM_SELECCION_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FRM_SEGURIDAD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         If BLN_SEG(0) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

@@ -368,7 +368,7 @@ BORRAR:
     End Sub
 
 
-    Private Sub TXT_PASSWORD_CONF_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TXT_CONFIRMAR.KeyDown
+    Private Sub TXT_CONFIRMAR_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TXT_CONFIRMAR.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 If CMD_GUARDAR.Enabled Then CMD_GUARDAR_Click(sender, e)

@@ -7,7 +7,7 @@ Public Class FRM_SELECCION
         End Get
     End Property
 
-    Private Sub FRM_ENFERMERIA_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub FRM_SELECCION_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         If GRID.RowCount > 0 Then
             ' Runs on every repaint, so the first row never stays highlighted.
             GRID.Rows(0).Selected = False

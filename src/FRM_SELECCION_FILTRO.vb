@@ -9,13 +9,13 @@ Public Class FRM_SELECCION_FILTRO
     ''' <summary>
     ''' ACEPTAR reads CurrentRow, so clearing this highlight leaves the returned ID unchanged.
     ''' </summary>
-    Private Sub FRM_ENFERMERIA_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub FRM_SELECCION_FILTRO_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         If GRID.RowCount > 0 Then
             GRID.Rows(0).Selected = False
         End If
     End Sub
 
-    Private Sub FRM_SELECCION_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_SELECCION_FILTRO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         tmrTimeNew.Interval = 1000
         AddHandler tmrTimeNew.Tick, AddressOf tmrTimeNew_Tick

@@ -52,7 +52,7 @@ Public Class FRM_SMS
 
     End Sub
 
-    Private Sub FRM_FACTURAS_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub FRM_SMS_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         If FormBorderStyle <> FormBorderStyle.None Then FormBorderStyle = FormBorderStyle.None
     End Sub
 
@@ -406,7 +406,7 @@ Public Class FRM_SMS
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CMD_EXPORTAR.Click
+    Private Sub CMD_EXPORTAR_Click(sender As Object, e As EventArgs) Handles CMD_EXPORTAR.Click
 
         Dim STR_SQL As String = ""
         Dim STR_ARCHIVO As String = ""
@@ -484,7 +484,7 @@ Public Class FRM_SMS
         FRM_ACERCADE.ShowDialog()
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(sender As Object, e As EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim SYSPROCESS As New Process
             SYSPROCESS.StartInfo.FileName = "https://youtu.be/VIDEO_ID"

@@ -309,7 +309,7 @@ Public Class FRM_SMS_CONFIGURACION
         End Select
     End Sub
 
-    Private Sub Label5_Click(sender As Object, e As EventArgs) Handles LBL_TOKEN.Click
+    Private Sub LBL_TOKEN_Click(sender As Object, e As EventArgs) Handles LBL_TOKEN.Click
         Try
             Dim MIPROCESO As New System.Diagnostics.Process
 
@@ -323,7 +323,7 @@ Public Class FRM_SMS_CONFIGURACION
         End Try
     End Sub
 
-    Private Sub Label4_Click(sender As Object, e As EventArgs) Handles LBL_DEVICE.Click
+    Private Sub LBL_DEVICE_Click(sender As Object, e As EventArgs) Handles LBL_DEVICE.Click
         Try
             Dim MIPROCESO As New System.Diagnostics.Process
 
@@ -337,7 +337,7 @@ Public Class FRM_SMS_CONFIGURACION
         End Try
     End Sub
 
-    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles LBL_USER.Click
+    Private Sub LBL_USER_Click(sender As Object, e As EventArgs) Handles LBL_USER.Click
         Try
             Dim MIPROCESO As New System.Diagnostics.Process
 
@@ -351,7 +351,7 @@ Public Class FRM_SMS_CONFIGURACION
         End Try
     End Sub
 
-    Private Sub TXT_MENSAJE_TextChanged(sender As Object, e As EventArgs) Handles TXT_MATERIAL_RECIBIDO.TextChanged
+    Private Sub TXT_MATERIAL_RECIBIDO_TextChanged(sender As Object, e As EventArgs) Handles TXT_MATERIAL_RECIBIDO.TextChanged
         LBL_CARACTERES.Text = "Quedan " & 160 - TXT_MATERIAL_RECIBIDO.Text.Length() & " caracteres"
     End Sub
 End Class

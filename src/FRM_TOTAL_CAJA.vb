@@ -7,7 +7,7 @@ Public Class FRM_TOTAL_CAJA
     Dim LID_TIPO As Long = 0
     Dim LID_FPAGO As Long = 0
 
-    Private Sub FRM_CAJA_ARQUEO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_TOTAL_CAJA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ASIGNAR_COLOR_FORM(Me)
 
@@ -553,7 +553,7 @@ Public Class FRM_TOTAL_CAJA
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
 
         Try
             Dim PROCESS As New Process()

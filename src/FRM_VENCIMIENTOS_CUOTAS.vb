@@ -8,7 +8,7 @@ Public Class FRM_VENCIMIENTOS_CUOTAS
         Dispose()
     End Sub
 
-    Private Sub FRM_PROVEEDORES_DETALLE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_VENCIMIENTOS_CUOTAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call ASIGNAR_COLOR_FORM(Me)
 
         If BLN_SEG(14) = False Then

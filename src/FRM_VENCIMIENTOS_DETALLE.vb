@@ -784,7 +784,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
 
     '################################################################################################################################
     'PARA BORRAR UNA CUOTA DE PAGO
-    Private Sub GRID_VISITAS_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GRID_VTO.CellClick
+    Private Sub GRID_VTO_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GRID_VTO.CellClick
 
         Dim STR_SQL As String = ""
 
@@ -813,7 +813,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
 
     '################################################################################################################################
     '## BOTON PARA DUPLICAR UN VENCIMIENTO 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_DUPLICAR.Click
+    Private Sub CMD_DUPLICAR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_DUPLICAR.Click
 
         If Not VALIDAR_CONTROLES() Then
             Exit Sub

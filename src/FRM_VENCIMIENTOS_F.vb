@@ -1,12 +1,12 @@
 Public Class FRM_VENCIMIENTOS_F
     Dim LID_LOCAL As Long
-    Private Sub FRM_VENCIMIENTOS_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub FRM_VENCIMIENTOS_F_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         If GRID_VENCIMIENTOS.RowCount > 0 Then
             GRID_VENCIMIENTOS.Rows(0).Selected = False
         End If
     End Sub
 
-    Private Sub FRM_VENCIMIENTOS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FRM_VENCIMIENTOS_F_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
@@ -38,7 +38,7 @@ Public Class FRM_VENCIMIENTOS_F
     End Sub
 
 
-    Private Sub FRM_VENCIMIENTOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_VENCIMIENTOS_F_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If BLN_SEG(13) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
         If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
@@ -131,7 +131,7 @@ Public Class FRM_VENCIMIENTOS_F
         tmrTimeNew.Start()
     End Sub
 
-    Private Sub GRID_GASTOS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_VENCIMIENTOS.CellFormatting
+    Private Sub GRID_VENCIMIENTOS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_VENCIMIENTOS.CellFormatting
         Try
             If GRID_VENCIMIENTOS.Item(9, e.RowIndex).Value = -1 Then
                 e.CellStyle.BackColor = Color.LightGreen
@@ -231,7 +231,7 @@ Public Class FRM_VENCIMIENTOS_F
         LLENAR_GRID_VENCIMIENTOS()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim PROC_VIDEO As New Process
             PROC_VIDEO.StartInfo.FileName = "https://videos.example/ayuda-vencimientos"

@@ -7,12 +7,12 @@ Public Class FRM_VENCIMIENTOS_V
     Private tmrTimeNew As New Timer
     Private BOOL_CARGADO As Boolean = False
 
-    Private Sub FRM_VENCIMIENTOS_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub FRM_VENCIMIENTOS_V_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Clears the selection the grid gives its first row by default.
         If GRID_VENCIMIENTOS.RowCount > 0 Then GRID_VENCIMIENTOS.Rows(0).Selected = False
     End Sub
 
-    Private Sub FRM_VENCIMIENTOS_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FRM_VENCIMIENTOS_V_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.None Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
     End Sub
 
@@ -20,7 +20,7 @@ Public Class FRM_VENCIMIENTOS_V
         Me.Dispose()
     End Sub
 
-    Private Sub FRM_VENCIMIENTOS_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub FRM_VENCIMIENTOS_V_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         tmrTimeNew.Stop()
         tmrTimeNew.Dispose()
     End Sub
@@ -35,7 +35,7 @@ Public Class FRM_VENCIMIENTOS_V
         End Try
     End Sub
 
-    Private Sub FRM_VENCIMIENTOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FRM_VENCIMIENTOS_V_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Call ASIGNAR_COLOR_FORM(Me)
 
@@ -183,7 +183,7 @@ Public Class FRM_VENCIMIENTOS_V
         LLENAR_GRID_VENCIMIENTOS(TXT_BUSCAR.Text)
     End Sub
 
-    Private Sub GRID_GASTOS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_VENCIMIENTOS.CellFormatting
+    Private Sub GRID_VENCIMIENTOS_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles GRID_VENCIMIENTOS.CellFormatting
         Try
             ' Column indexes follow the SELECT order in LLENAR_GRID_VENCIMIENTOS: 10 is ID_PAGADO
             ' and 6 is ID_PENDIENTE, so reordering that SELECT changes which cells colour the row.
@@ -198,7 +198,7 @@ Public Class FRM_VENCIMIENTOS_V
         End Try
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim oComando As New Process
             oComando.StartInfo.FileName = "https://youtu.be/oAaNNKUeZ0k"

@@ -4,7 +4,7 @@ Public Class FRM_VENTACRUZADA
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub FRM_ARREGLOS_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub FRM_VENTACRUZADA_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         ' Clears the first row's selection after each repaint so no campaign appears selected.
         If GRID_VENTA_CRUZADA.RowCount > 0 Then GRID_VENTA_CRUZADA.Rows(0).Selected = False
 
@@ -20,7 +20,7 @@ Public Class FRM_VENTACRUZADA
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub FRM_GASTOS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FRM_VENTACRUZADA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ASIGNAR_COLOR_FORM(Me)
 
         If BLN_SEG(11) = False Then
@@ -66,7 +66,7 @@ Public Class FRM_VENTACRUZADA
         LLENAR_GRID(GRID_VENTA_CRUZADA, SQL, True, "", "")
     End Sub
 
-    Private Sub GRID_GASTOS_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GRID_VENTA_CRUZADA.DoubleClick
+    Private Sub GRID_VENTA_CRUZADA_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GRID_VENTA_CRUZADA.DoubleClick
         Try
             If GRID_VENTA_CRUZADA.Rows.Count < 1 Then
                 Exit Sub
@@ -156,7 +156,7 @@ Public Class FRM_VENTACRUZADA
         End If
     End Function
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
+    Private Sub CMD_VIDEO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_VIDEO.Click
         Try
             Dim Pro As New Process
             Dim url As String = "https://youtu.be/TtLdNAQTao4"

@@ -6,7 +6,7 @@ Public Class FRM_VENTACRUZADA_DETALLE
     Private Sub CMD_SALIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_SALIR.Click
         Me.Dispose()
     End Sub
-    Private Sub FRM_SMS_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FRM_VENTACRUZADA_DETALLE_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
         If BLN_SEG(11) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")

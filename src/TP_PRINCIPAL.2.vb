@@ -32,7 +32,7 @@ Partial Public Class TP_PRINCIPAL
         End If
     End Sub
 
-    Private Sub FRM_PRINCIPAL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TP_PRINCIPAL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         APLICAR_CONFIGURACION_PUNTOS()
 
