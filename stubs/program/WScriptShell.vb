@@ -1,4 +1,4 @@
-' Stand-in for the Windows Script Host object "WScript.Shell" that FRM_MAIN.2.vb (CreateShortCut) makes through
+' Stand-in for the Windows Script Host object "WScript.Shell" that FRM_MAIN.LOGIN.vb (CreateShortCut) makes through
 ' CreateObject. There is no COM here: only CreateShortcut and the members of the shortcut that the program sets.
 ' Save writes the shortcut as a desktop entry (text) at the path asked for.
 Imports System.Runtime.InteropServices
