@@ -4,7 +4,7 @@ Public Class FRM_ACERCADE
 
         LBL_LOGIN.Text = "Su id de usuario es el: " & LID_LOGIN & "-" & OBTENER_SERIAL()
 
-        CMD_COMPRAR.Enabled = BLN_SEG(0)
+        CMD_COMPRAR.Enabled = BLN_SEG(INT_BLNSEG.ADMIN)
 
         'COMPROBAMOS LA FECHA DE CADUCIDAD
         Dim FECHA_CADUCIDAD As String

@@ -6,17 +6,17 @@ Public Class FRM_AUX_BONOS
 
     Private Sub FRM_AUX_BONOS_Load(sender As Object, e As EventArgs) Handles Me.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(4) = False Then
+        If BLN_SEG(INT_BLNSEG.REFERENCIAS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
         End If
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
 

@@ -9,19 +9,19 @@ Public Class FRM_AUX_IVA
     Private Sub FRM_AUX_IVA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(6) Then
+        If Not BLN_SEG(INT_BLNSEG.AUXILIARES) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        ' With BLN_SEG(27) set, the form opens read-only.
-        If BLN_SEG(27) Then
+        ' With BLN_SEG(INT_BLNSEG.SOLOLECTURA) set, the form opens read-only.
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
             CMD_NUEVO.Enabled = False
         End If
-        ' BLN_SEG(28) keeps Eliminar disabled here and in every place it is re-enabled.
-        If BLN_SEG(28) Then
+        ' BLN_SEG(INT_BLNSEG.ELIMINARADMIN) keeps Eliminar disabled here and in every place it is re-enabled.
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
         LIMPIAR()
@@ -46,8 +46,8 @@ Public Class FRM_AUX_IVA
             LID_LOCAL = LNG_FILTRO(GRID_IVA.CurrentRow.Cells("ID").Value)       'El FILTRO LO USO COMO CONVERSOR A LNG, YA QUE EL CELLS NOS DEVUELVE UN STR.
             If LID_LOCAL = 0 Then Exit Sub
             INT_ACCION = 1                                                      'EDITAR
-            If Not BLN_SEG(28) And Not BLN_SEG(27) Then CMD_ELIMINAR.Enabled = True
-            CMD_GUARDAR.Enabled = Not BLN_SEG(27)
+            If Not BLN_SEG(INT_BLNSEG.ELIMINARADMIN) And Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then CMD_ELIMINAR.Enabled = True
+            CMD_GUARDAR.Enabled = Not BLN_SEG(INT_BLNSEG.SOLOLECTURA)
             TXT_VALOR.Text = STR_SCALAR("SELECT VALOR FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL)
             TXT_DESCRIPCION.Text = STR_SCALAR("SELECT DESCRIPCION FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL)
             CHK_DEFECTO.Checked = CBool(STR_SCALAR("SELECT DEFECTO FROM TBL_AUX_TIPO_IVA WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL))
@@ -59,7 +59,7 @@ Public Class FRM_AUX_IVA
     Private Sub CMD_NUEVO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_NUEVO.Click
         LIMPIAR()
         INT_ACCION = 2                                      'NUEVO REGISTRO
-        If Not BLN_SEG(28) Then CMD_ELIMINAR.Enabled = True
+        If Not BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = True
         CMD_GUARDAR.Enabled = True
         TXT_VALOR.Focus()
     End Sub

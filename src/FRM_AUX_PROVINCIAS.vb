@@ -5,17 +5,17 @@ Public Class FRM_AUX_PROVINCIAS
     Private Sub FRM_AUX_PROVINCIAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(6) Then
+        If Not BLN_SEG(INT_BLNSEG.AUXILIARES) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
             CMD_NUEVO.Enabled = False
         End If
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
         LIMPIAR()
@@ -31,8 +31,8 @@ Public Class FRM_AUX_PROVINCIAS
             LID_LOCAL = LNG_FILTRO(GRID_PROVINCIAS.CurrentRow.Cells("ID").Value)
             If LID_LOCAL = 0 Then Exit Sub
             INT_ACCION = 1                                                      'EDITAR
-            If Not BLN_SEG(28) And Not BLN_SEG(27) Then CMD_ELIMINAR.Enabled = True
-            If Not BLN_SEG(27) Then CMD_GUARDAR.Enabled = True
+            If Not BLN_SEG(INT_BLNSEG.ELIMINARADMIN) And Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then CMD_ELIMINAR.Enabled = True
+            If Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then CMD_GUARDAR.Enabled = True
             TXT_PROVINCIA.Text = STR_SCALAR("SELECT PROVINCIA FROM TBL_AUX_PROVINCIAS WHERE ELIMINADO = 0 AND ID_USUARIO  = " & LID_LOGIN & " AND ID = " & LID_LOCAL)
         Catch ex As Exception
 
@@ -42,7 +42,7 @@ Public Class FRM_AUX_PROVINCIAS
     Private Sub CMD_NUEVO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_NUEVO.Click
         LIMPIAR()
         INT_ACCION = 2                                      'NUEVO REGISTRO
-        If Not BLN_SEG(28) Then CMD_ELIMINAR.Enabled = True
+        If Not BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = True
         CMD_GUARDAR.Enabled = True
         TXT_PROVINCIA.Focus()
     End Sub

@@ -10,7 +10,7 @@ Public Class FRM_AUX_SMS
 
         ' Either failing check closes the dialog and ends Load, so the
         ' credit line below is skipped.
-        If BLN_SEG(32) = False Or BLN_SEG(31) = True Then
+        If BLN_SEG(INT_BLNSEG.ENVIARPROMO) = False Or BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub

@@ -21,20 +21,20 @@ Public Class FRM_CLIENTES
 
 
         'CONTROL DE SEGURIDAD
-        If Not BLN_SEG(2) Then
+        If Not BLN_SEG(INT_BLNSEG.CLIENTES) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             'MODIFICAR CLIENTES 
             Me.CMD_NUEVO.Enabled = False
             ToolStripButton1.Enabled = False
             CMD_CUMPLEAÑOS.Enabled = False
         End If
 
-        If BLN_SEG(31) Then
+        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) Then
             'CONSULTAR INFORMACION PERSONAL DE LOS CLIENTES
             ExportarClientesACSVGoogleContactsToolStripMenuItem1.Enabled = False
             ExportarEmailsCSVToolStripMenuItem.Enabled = False
@@ -44,10 +44,10 @@ Public Class FRM_CLIENTES
         End If
 
         'SECCION PUNTOS
-        ProgramaDePuntosToolStripMenuItem.Enabled = BLN_SEG(10)
+        ProgramaDePuntosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.PUNTOS)
 
         'SECCION VENTA CRUZADA
-        VentaCruzadaToolStripMenuItem.Enabled = BLN_SEG(11)
+        VentaCruzadaToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.VENTACRUZADA)
 
         Call LLENAR_GRID_CLIENTES()
         Me.TXT_BUSCAR.Focus()
@@ -71,7 +71,7 @@ Public Class FRM_CLIENTES
             STR_SQL = STR_SQL & " TOP 100 "
         End If
 
-        Select Case BLN_SEG(31)
+        Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
             Case False
                 STR_SQL = STR_SQL & " ID, CODIGO, DNI, NOM AS NOMBRE, FECHA_NACIMIENTO AS FECHA_NAC, TELEFONO, MOVIL, EMAIL "
             Case BLN_OCULTAR_DATOS

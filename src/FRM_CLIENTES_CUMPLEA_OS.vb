@@ -11,7 +11,7 @@ Public Class FRM_CLIENTES_CUMPLEAÑOS
     Private Sub FRM_CLIENTES_CUMPLEAÑOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(8) = False Then
+        If BLN_SEG(INT_BLNSEG.ENVIARCUMPLE) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
@@ -32,11 +32,11 @@ Public Class FRM_CLIENTES_CUMPLEAÑOS
 
         End Select
 
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             Me.CMD_GUARDAR.Enabled = False
         End If
 
-        If BLN_SEG(31) = True Then
+        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
             Me.ToolStripButton1.Enabled = False
         End If
 
@@ -60,14 +60,14 @@ Public Class FRM_CLIENTES_CUMPLEAÑOS
 
         Select Case INT_TIPO_SMS
             Case 0, 1, 2
-                Select Case BLN_SEG(31)
+                Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
                     Case False
                         STR_SELECT = " SELECT ID, CODIGO, NOM, FECHA_NACIMIENTO, MOVIL AS ID_MOVIL, NOMBRE AS ID_NOMBRE, MOVIL "
                     Case True
                         STR_SELECT = " SELECT ID, CODIGO, NOM, FECHA_NACIMIENTO, MOVIL AS ID_MOVIL, NOMBRE AS ID_NOMBRE, '******' AS MOVIL "
                 End Select
             Case 3
-                Select Case BLN_SEG(31)
+                Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
                     Case False
                         STR_SELECT = " SELECT ID, CODIGO, NOM, FECHA_NACIMIENTO, EMAIL AS ID_EMAIL, NOMBRE AS ID_NOMBRE, EMAIL "
                     Case True

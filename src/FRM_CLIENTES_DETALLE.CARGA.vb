@@ -54,7 +54,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(2) Then
+        If Not BLN_SEG(INT_BLNSEG.CLIENTES) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
@@ -68,11 +68,11 @@ Partial Public Class FRM_CLIENTES_DETALLE
                 CMD_ENVIAR_SMS.Text = "Enviar EMAIL"
         End Select
 
-        CMD_PERSONALIZAR.Enabled = BLN_SEG(0)
+        CMD_PERSONALIZAR.Enabled = BLN_SEG(INT_BLNSEG.ADMIN)
 
         ' This right makes the record read-only by disabling every action that changes data or
         ' sends messages.
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
 
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
@@ -92,13 +92,13 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
         End If
 
-        If BLN_SEG(28) = True Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
             CMD_ELIMINAR.Enabled = False
         End If
 
         ' Contact details are hidden only when editing, so a new client's contact data can still
         ' be entered. Observations then move up into the freed space and grow to 270 pixels.
-        If BLN_SEG(31) = True And INT_ACCION = 1 Then
+        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True And INT_ACCION = 1 Then
             Label12.Visible = False
             Label9.Visible = False
             Label10.Visible = False

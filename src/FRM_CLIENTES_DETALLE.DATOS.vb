@@ -3,7 +3,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
     Private Sub REDIMENSIONAR_FICHAS()
 
-        If BLN_SEG(10) = False Or BLN_PUNTOS = False Then TAB_FICHAS.TabPages.Remove(TP_PUNTOS)
+        If BLN_SEG(INT_BLNSEG.PUNTOS) = False Or BLN_PUNTOS = False Then TAB_FICHAS.TabPages.Remove(TP_PUNTOS)
         Select Case LID_ACTIVIDAD
             Case 2
                 TAB_FICHAS.TabPages.Remove(TP_COLOR)
@@ -17,7 +17,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
                 GRID_MEDIDAS.Height = 376
                 GRID_LASER.Height = 376
                 GRID_EXPLORACION.Height = 376
-                If BLN_SEG(10) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(2)
+                If BLN_SEG(INT_BLNSEG.PUNTOS) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(2)
                 GRID_DOCUMENTOS.Height = 344
             Case 11
                 TAB_FICHAS.TabPages.Remove(TP_OPTOMETRIA)
@@ -31,7 +31,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
                 GRID_MEDIDAS.Height = 376
                 GRID_LASER.Height = 376
                 GRID_EXPLORACION.Height = 376
-                If BLN_SEG(10) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(2)
+                If BLN_SEG(INT_BLNSEG.PUNTOS) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(2)
                 GRID_DOCUMENTOS.Height = 344
             Case 3 'OPTICA - TALLER
                 TP_DEUDAS.Text = "Encargos"
@@ -47,7 +47,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
                 GRID_BONOS.Height = 376
                 GRID_OPTOMETRIA.Height = 376
                 GRID_LENTILLAS.Height = 376
-                If BLN_SEG(10) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(2)
+                If BLN_SEG(INT_BLNSEG.PUNTOS) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(2)
                 GRID_DOCUMENTOS.Height = 344
             Case Else
                 If LID_ACTIVIDAD = 1 Then
@@ -65,7 +65,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
                 GRID_DOCUMENTOS.Height = 435
                 GRID_DEUDAS.Height = 397
                 GRID_BONOS.Height = 397
-                If BLN_SEG(10) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(1)
+                If BLN_SEG(INT_BLNSEG.PUNTOS) = True And BLN_PUNTOS = True Then REDIMENSIONAR_PUNTOS(1)
                 GRID_DOCUMENTOS.Height = 365
         End Select
 

@@ -3,7 +3,7 @@ Partial Public Class FRM_CLIENTES_DETALLE
 
     Private Sub CARGAR_COMBOS()
 
-        If BLN_SEG(10) = True And BLN_PUNTOS = True Then
+        If BLN_SEG(INT_BLNSEG.PUNTOS) = True And BLN_PUNTOS = True Then
             ACTIVAR_PUNTOS(BLN_PUNTOS_CLIENTE)
             CARGAR_GRID_PUNTOS(LID_LOCAL)
         End If

@@ -13,11 +13,11 @@ Public Class FRM_CLIENTES_LASER
         ASIGNAR_COLOR_FORM(Me)
 
         '//SI EL USUARIO NO TIENE ACCESO A LA VTNA SE CIERRA
-        If BLN_SEG(2) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
+        If BLN_SEG(INT_BLNSEG.CLIENTES) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
 
         '//CONTROL DE ACCESO
-        If BLN_SEG(27) = True Then Me.CMD_ELIMINAR.Enabled = False : Me.CMD_GUARDAR.Enabled = False
-        If BLN_SEG(28) = True Then Me.CMD_ELIMINAR.Enabled = False
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then Me.CMD_ELIMINAR.Enabled = False : Me.CMD_GUARDAR.Enabled = False
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then Me.CMD_ELIMINAR.Enabled = False
 
     End Sub
 
@@ -90,7 +90,7 @@ Public Class FRM_CLIENTES_LASER
     End Sub
 
     Private Sub CARGAR(ByVal LID As Long)
-        Me.CMD_GUARDAR.Enabled = Not BLN_SEG(27)
+        Me.CMD_GUARDAR.Enabled = Not BLN_SEG(INT_BLNSEG.SOLOLECTURA)
 
         '//CARGAMOS DATOS
 

@@ -7,16 +7,16 @@ Public Class FRM_CLIENTES_MEDIDAS
         ASIGNAR_COLOR_FORM(Me)
 
         'SEGURIDAD
-        If BLN_SEG(2) = False Then
+        If BLN_SEG(INT_BLNSEG.CLIENTES) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             Me.CMD_ELIMINAR.Enabled = False
             Me.CMD_GUARDAR.Enabled = False
         End If
-        If BLN_SEG(28) = True Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
             Me.CMD_ELIMINAR.Enabled = False
         End If
     End Sub
@@ -98,7 +98,7 @@ Public Class FRM_CLIENTES_MEDIDAS
         TXT_PESO2.Text = ""
     End Sub
     Private Sub CARGAR(ByVal LID As Long)
-        Me.CMD_GUARDAR.Enabled = Not BLN_SEG(27)
+        Me.CMD_GUARDAR.Enabled = Not BLN_SEG(INT_BLNSEG.SOLOLECTURA)
         Dim sSQL As String = ""
         LID_LOCAL = LID
         sSQL = "SELECT * FROM TBL_CLIENTES_MEDIDAS WHERE ID = " & LID & " AND ID_USUARIO = " & LID_LOGIN

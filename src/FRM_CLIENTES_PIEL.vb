@@ -45,17 +45,17 @@ Public Class FRM_CLIENTES_PIEL
       'ASIGNAR COLOR AL FORMULARIO
       ASIGNAR_COLOR_FORM(Me)
 
-      If BLN_SEG(2) = False Then
+      If BLN_SEG(INT_BLNSEG.CLIENTES) = False Then
          MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
          Me.Dispose()
          Exit Sub
       End If
-      If BLN_SEG(27) = True Then
+      If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
          CMD_ELIMINAR.Enabled = False
          CMD_GUARDAR.Enabled = False
       End If
       'SEGUIRIDAD PARA BORRAR
-      If BLN_SEG(28) = True Then
+      If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
          CMD_ELIMINAR.Enabled = False
       End If
    End Sub
@@ -128,7 +128,7 @@ Public Class FRM_CLIENTES_PIEL
    End Sub
 
    Private Sub CARGAR(ByVal LID As Long)
-      CMD_GUARDAR.Enabled = Not BLN_SEG(27)
+      CMD_GUARDAR.Enabled = Not BLN_SEG(INT_BLNSEG.SOLOLECTURA)
       Dim STR_SQL As String
       STR_SQL = ""
 

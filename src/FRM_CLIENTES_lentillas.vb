@@ -47,17 +47,17 @@ Public Class FRM_CLIENTES_lentillas
     ''' </summary>
     Private Sub FRM_CLIENTES_lentillas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(2) Then
+        If Not BLN_SEG(INT_BLNSEG.CLIENTES) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then 'SOLO VER
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then 'SOLO VER
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
         End If
-        If BLN_SEG(28) Then CMD_ELIMINAR.Enabled = False 'NO ELIMINAR
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = False 'NO ELIMINAR
     End Sub
     ''' <summary>
     ''' sACCION is 1 to edit record LID or 2 to create a new record for ID_CLIENTE. The employee

@@ -6,7 +6,7 @@ Public Class FRM_CONFIGURACION
 
     Private Sub FRM_CONFIGURACION_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Call ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(0) = False Then
+        If BLN_SEG(INT_BLNSEG.ADMIN) = False Then
             Call MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.", MsgBoxStyle.OkOnly)
             Me.Dispose()
             Exit Sub

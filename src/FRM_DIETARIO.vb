@@ -62,12 +62,12 @@ Public Class FRM_DIETARIO
         MyBase.Load
 
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(1) = False Then
+        If BLN_SEG(INT_BLNSEG.DIETARIO) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             MulticitaToolStripMenuItem.Enabled = False
             CMD_AGREGAR_UBICACION.Enabled = False
             CMD_NUEVA_CITA.Enabled = False
@@ -305,7 +305,7 @@ Public Class FRM_DIETARIO
                 Dim STR_NOM As String = DTR_DIETARIO.Item("NOM").ToString
                 Dim STR_ACRONIMO As String = DTR_DIETARIO.Item("ACRONIMO").ToString
                 Dim STR_TELF As String = DTR_DIETARIO.Item("TELF").ToString
-                If BLN_SEG(31) Then
+                If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) Then
                     STR_TELF = "******"
                 End If
                 Dim STR_TOOLTIP As String = "CLIENTE: " + STR_NOM + ControlChars.NewLine

@@ -16,7 +16,7 @@ Public Class FRM_DIETARIO_AVISOS
     Private Sub FRM_DIETARIO_AVISOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(9) = False Then
+        If BLN_SEG(INT_BLNSEG.ENVIARCITAS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
@@ -33,7 +33,7 @@ Public Class FRM_DIETARIO_AVISOS
                 Me.LBL_CARACTERES.Visible = False
         End Select
 
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             Me.CMD_GUARDAR.Enabled = False
         End If
 
@@ -51,7 +51,7 @@ Public Class FRM_DIETARIO_AVISOS
     Private Function CARGAR_GRID_CITAS(ByVal FECHA As Date) As Integer
         Dim STR_CONTACTO As String = If(INT_TIPO_SMS = 3, "EMAIL", "MOVIL")
         Dim STR_SQL As String = " SELECT ID, FECHA, HORA, NOM, DESCRIPCION, " & STR_CONTACTO & " AS ID_CONTACTO, NOMBRE AS ID_NOMBRE, "
-        If BLN_SEG(31) = True Then
+        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
             STR_SQL &= " '******' AS " & STR_CONTACTO
         Else
             STR_SQL &= STR_CONTACTO

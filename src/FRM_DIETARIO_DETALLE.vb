@@ -16,13 +16,13 @@ Public Class FRM_DIETARIO_DETALLE
     Private Sub FRM_DIETARIO_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(1) = False Then
+        If BLN_SEG(INT_BLNSEG.DIETARIO) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
 
@@ -32,7 +32,7 @@ Public Class FRM_DIETARIO_DETALLE
             Button1.Enabled = False
         End If
 
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
     End Sub
@@ -518,7 +518,7 @@ Public Class FRM_DIETARIO_DETALLE
                 'OCULTAR DATOS DE CLIENTE
                 Dim bln_seg_oc_detalles_cliente As Boolean = True
 
-                Select Case BLN_SEG(31)
+                Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
                     Case False
                         STR_SQL = " SELECT ID, NOM AS NOMBRE, TELEFONO, MOVIL, EMAIL "
                     Case bln_seg_oc_detalles_cliente

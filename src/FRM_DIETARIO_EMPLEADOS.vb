@@ -8,14 +8,14 @@ Public Class FRM_DIETARIO_EMPLEADOS
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 
         'SEGURIDAD DEL DIETARIO
-        If MOD_VARIABLES.BLN_SEG(1) = False Or MOD_VARIABLES.BLN_SEG(6) = False Then
+        If MOD_VARIABLES.BLN_SEG(INT_BLNSEG.DIETARIO) = False Or MOD_VARIABLES.BLN_SEG(INT_BLNSEG.AUXILIARES) = False Then
             'AVISAMOS DE QUE NO POSEE LICENCIA PARA ACCEDER A DIETARIO
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
         'SEGURIDAD DE DIETARIO EMPLEADOS INGRESAR
-        If MOD_VARIABLES.BLN_SEG(27) = True Then
+        If MOD_VARIABLES.BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             ' When flag 27 is set, saving and adding holidays are disabled.
             CMD_GUARDAR.Enabled = False
             CMD_NUEVO_TICKET.Enabled = False

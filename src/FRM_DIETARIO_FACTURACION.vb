@@ -19,7 +19,7 @@ Public Class FRM_DIETARIO_FACTURACION
         ' COMPROBAMOS SI TENEMOS ACCESO AL RENDIMIENTO DE LOS EMPLEADOS
         '*****************************************************************
         ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(24) Then
+        If Not BLN_SEG(INT_BLNSEG.RENDIMIENTO) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub

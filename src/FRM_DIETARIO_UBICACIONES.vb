@@ -8,13 +8,13 @@ Public Class FRM_DIETARIO_UBICACIONES
 
     Private Sub FRM_DIETARIO_UBICACIONES_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(1) = False Or BLN_SEG(6) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. " & _
+        If BLN_SEG(INT_BLNSEG.DIETARIO) = False Or BLN_SEG(INT_BLNSEG.AUXILIARES) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. " & _
             "Disculpe las molestias.") : Me.Dispose() : Exit Sub
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_GUARDAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
         End If
-        If BLN_SEG(28) = True Then CMD_ELIMINAR.Enabled = False
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then CMD_ELIMINAR.Enabled = False
     End Sub
 
     Sub Ficha(ByVal sACCION As Integer, Optional ByVal LID As Long = 0)

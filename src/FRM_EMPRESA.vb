@@ -20,8 +20,8 @@ Public Class FRM_EMPRESA
             CARGAR()
 
             TXT_USUARIO.Enabled = False
-            TXT_CONTRASEÑA.Enabled = BLN_SEG(0)
-            If BLN_SEG(27) Then
+            TXT_CONTRASEÑA.Enabled = BLN_SEG(INT_BLNSEG.ADMIN)
+            If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
                 CMD_GUARDAR.Enabled = False
             End If
         End If

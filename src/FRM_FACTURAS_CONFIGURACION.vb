@@ -7,12 +7,12 @@ Public Class FRM_FACTURAS_CONFIGURACION
 
     Private Sub FRM_FACTURAS_CONFIGURACION_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Call ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(16) = False Then
+        If BLN_SEG(INT_BLNSEG.CONFIGIMPRESORA) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_GUARDAR.Enabled = False
         End If
 

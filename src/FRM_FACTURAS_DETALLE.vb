@@ -13,12 +13,12 @@ Public Class FRM_FACTURAS_DETALLE
     Private Sub FRM_FACTURAS_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_GUARDAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
         End If
-        If BLN_SEG(28) Then CMD_ELIMINAR.Enabled = False
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = False
 
         Select Case LID_ACTIVIDAD
             Case 3 'Optica
@@ -210,9 +210,9 @@ Public Class FRM_FACTURAS_DETALLE
 
         End Try
 
-        If Not BLN_SEG(27) Then
+        If Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_GUARDAR.Enabled = True
-            If Not BLN_SEG(28) Then CMD_ELIMINAR.Enabled = True
+            If Not BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = True
             CMD_IMPRIMIR.Enabled = True
         End If
 
@@ -222,7 +222,7 @@ Public Class FRM_FACTURAS_DETALLE
     Private Sub CARGAR_LINEAS(Optional ByVal LID As Long = 0)
         If LID = 0 Then LID = LID_LOCAL
         Dim STR_SQL As String = ""
-        If BLN_SEG(27) = False Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = False Then
             CMD_GUARDAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False

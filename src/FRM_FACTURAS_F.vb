@@ -13,22 +13,22 @@ Public Class FRM_FACTURAS_F
 
     Private Sub FRM_FACTURAS_F_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(19) = False Then
+        If BLN_SEG(INT_BLNSEG.FACTURAS) = False Then
             'ERROR DE SEGURIDAD
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             'NO REENUMERAR/ELIMINAR POR DIA HOY
             CMD_REENUMERAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
         End If
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             'NO ELIMINAR NADA JAMAS
             CMD_ELIMINAR.Enabled = False
         End If
-        If BLN_SEG(30) Then
+        If BLN_SEG(INT_BLNSEG.VERSOLOHOY) Then
             'NO MODIFICA FECHAS
             GroupBox1.Enabled = False
         End If
@@ -59,7 +59,7 @@ Public Class FRM_FACTURAS_F
         STRSELECT = STRSELECT & " LEFT JOIN TBL_AUX_TIPO_DOCUMENTO B ON A.TIPO = B.ID "
         STRSELECT = STRSELECT & " WHERE A.TIPO = 1 AND ID_USUARIO = " & LID_LOGIN
 
-        If BLN_SEG(30) = True Then
+        If BLN_SEG(INT_BLNSEG.VERSOLOHOY) = True Then
             'SI SOLO PUEDE VER EL DIA DE HOY
             STRSELECT = STRSELECT & " AND A.FECHA = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)
         End If

@@ -30,20 +30,20 @@ Public Class FRM_FACTURAS_T
 
     Private Sub FRM_FACTURAS_T_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(18) Then
+        If Not BLN_SEG(INT_BLNSEG.TICKETS) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_REENUMERAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
             CMD_NUEVO.Enabled = False
             CMD_FACTURAS.Enabled = False
         End If
-        If BLN_SEG(28) Then CMD_ELIMINAR.Enabled = False
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = False
 
-        If BLN_SEG(30) Then GroupBox1.Enabled = False
+        If BLN_SEG(INT_BLNSEG.VERSOLOHOY) Then GroupBox1.Enabled = False
         Dim STR_QUERY As String = ""
         STR_QUERY = "SELECT 0 AS ID, 'TODOS' AS MES FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN & " UNION SELECT * FROM TBL_AUX_MESES"
         LLENAR_COMBO(CMB_MES, STR_QUERY, "MES", "ID")
@@ -71,7 +71,7 @@ Public Class FRM_FACTURAS_T
         STR_QUERY &= " LEFT JOIN TBL_AUX_TIPO_DOCUMENTO B ON A.TIPO = B.ID "
         STR_QUERY &= " LEFT JOIN (SELECT MAX(ID) AS ID, ID_TICKET FROM TBL_FACTURAS_CABECERAS WHERE ELIMINADO = 0 AND TIPO = 1 GROUP BY ID_TICKET) C ON A.ID = C.ID_TICKET "
         STR_QUERY &= " WHERE A.TIPO = 2 AND ID_USUARIO = " & LID_LOGIN
-        If BLN_SEG(30) Then STR_QUERY &= " AND A.FECHA = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)
+        If BLN_SEG(INT_BLNSEG.VERSOLOHOY) Then STR_QUERY &= " AND A.FECHA = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)
 
         If STR_BUSQUEDA <> "" Then
             If STR_BUSQUEDA.Length = 2 And IsNumeric(STR_BUSQUEDA) Then

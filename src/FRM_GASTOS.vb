@@ -78,16 +78,16 @@ Public Class FRM_GASTOS
         '*****************************************************************
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(21) = False Then
+        If BLN_SEG(INT_BLNSEG.GASTOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
 
         End If
 
-        ' With BLN_SEG(27) set, new entries and the opening balance are blocked. Opening an entry
+        ' With BLN_SEG(INT_BLNSEG.SOLOLECTURA) set, new entries and the opening balance are blocked. Opening an entry
         ' by double-click still works.
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             ToolStripButton1.Enabled = False
             CMD_NUEVO.Enabled = False
         End If

@@ -16,20 +16,20 @@ Public Class FRM_GASTOS_DETALLE
         ASIGNAR_COLOR_FORM(Me)
 
         ' Payments of a debt or a bono come from those screens, which check their own access.
-        If BLN_SEG(21) = False And LID_IMPAGO = 0 And LID_BONO = 0 Then
+        If BLN_SEG(INT_BLNSEG.GASTOS) = False And LID_IMPAGO = 0 And LID_BONO = 0 Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             '//No puede hacer gastos
             CMD_GUARDAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
         End If
 
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
     End Sub

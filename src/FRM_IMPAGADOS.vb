@@ -22,12 +22,12 @@ Public Class FRM_IMPAGADOS
     Private Sub FRM_IMPAGADOS_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Dim STR_SQL As String = ""
         ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(20) Then
+        If Not BLN_SEG(INT_BLNSEG.DEUDAS) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then '27: ACCEDER A SOLO LECTURA
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then '27: ACCEDER A SOLO LECTURA
             CMD_NUEVO.Enabled = False
             CMD_FACTURAS.Enabled = False
         End If

@@ -52,20 +52,20 @@ Public Class FRM_IMPAGADOS_DETALLE
         '//CARGAR COLORES DEL FORMULARIO
         ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(20) Then
+        If Not BLN_SEG(INT_BLNSEG.DEUDAS) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             '//No puede hacer gastos
             CMD_GUARDAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
         End If
 
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
     End Sub
@@ -219,11 +219,11 @@ Public Class FRM_IMPAGADOS_DETALLE
         Catch ex As Exception
         End Try
 
-        If Not BLN_SEG(27) Then
+        If Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             '//Puede hacer pagos
             CMD_GUARDAR.Enabled = True
 
-            If Not BLN_SEG(28) Then
+            If Not BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
                 '//Puede eliminar
                 CMD_ELIMINAR.Enabled = True
             End If
@@ -255,7 +255,7 @@ Public Class FRM_IMPAGADOS_DETALLE
         Dim SQL As String = ""
 
         Try
-            If Not BLN_SEG(27) Then
+            If Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
                 CMD_GUARDAR.Enabled = False
                 CMD_ELIMINAR.Enabled = False
                 CMD_IMPRIMIR.Enabled = False
@@ -1081,7 +1081,7 @@ Public Class FRM_IMPAGADOS_DETALLE
                             CALCULAR_TOTALES()
                         End If
                     Case 5
-                        If BLN_SEG(26) Then Exit Sub
+                        If BLN_SEG(INT_BLNSEG.OCULTARPVC) Then Exit Sub
 
                         Dim SQL As String = "SELECT ID FROM TBL_REFERENCIAS WHERE CODIGO = " & SQL_FORMATO(GRID_LINEAS("Referencia", GRID_LINEAS.CurrentRow.Index).Value, 6, 2)
                         If LID_GRUPO > 0 And BLN_REFERENCIAS Then
@@ -1290,7 +1290,7 @@ Public Class FRM_IMPAGADOS_DETALLE
         Select Case e.KeyCode
             Case Keys.F2
                 Dim StrSQL As String = ""
-                Select Case BLN_SEG(31)
+                Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
                     Case False
                         StrSQL = " SELECT ID, AP AS NOMBRE, TELEFONO, MOVIL, EMAIL "
                     Case blnOpcion

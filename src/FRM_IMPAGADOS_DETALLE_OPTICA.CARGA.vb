@@ -58,20 +58,20 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         ' Colores
         Call ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(20) = False Then
+        If BLN_SEG(INT_BLNSEG.DEUDAS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        ' BLN_SEG(27) turns off save, delete and print; BLN_SEG(28) only delete.
-        If BLN_SEG(27) = True Then
+        ' BLN_SEG(INT_BLNSEG.SOLOLECTURA) turns off save, delete and print; BLN_SEG(INT_BLNSEG.ELIMINARADMIN) only delete.
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_GUARDAR.Enabled = False
             CMD_ELIMINAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
         End If
 
-        If BLN_SEG(28) = True Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
             CMD_ELIMINAR.Enabled = False
         End If
     End Sub
@@ -289,9 +289,9 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
 
         ' Undoes the disabling at the start of CARGAR_LINEAS under the same permission rule as the
         ' Load handler; it is skipped when the load above fails.
-        If BLN_SEG(27) = False Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = False Then
             CMD_GUARDAR.Enabled = True
-            If BLN_SEG(28) = False Then CMD_ELIMINAR.Enabled = True
+            If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = False Then CMD_ELIMINAR.Enabled = True
             CMD_IMPRIMIR.Enabled = True
         End If
     End Sub
@@ -326,7 +326,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
 
         Try
             ' Buttons stay off while lines and header load; CARGAR turns them back on.
-            If BLN_SEG(27) = False Then
+            If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = False Then
                 CMD_GUARDAR.Enabled = False
                 CMD_ELIMINAR.Enabled = False
                 CMD_IMPRIMIR.Enabled = False

@@ -63,8 +63,8 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                             CALCULAR_TOTALES()
                         End If
                     Case 5
-                        ' When BLN_SEG(26) is True, F2 on column 5 shows nothing.
-                        If BLN_SEG(26) = True Then Exit Sub
+                        ' When BLN_SEG(INT_BLNSEG.OCULTARPVC) is True, F2 on column 5 shows nothing.
+                        If BLN_SEG(INT_BLNSEG.OCULTARPVC) = True Then Exit Sub
                         ' This lookup goes by the code shown in the line, not by id_referencia.
                         Dim STR_SQL As String = "SELECT ID FROM TBL_REFERENCIAS WHERE CODIGO = " & SQL_FORMATO(GRID_LINEAS.Item("Referencia", GRID_LINEAS.CurrentRow.Index).Value, 6, 2)
                         If LID_GRUPO > 0 And BLN_REFERENCIAS Then
@@ -264,9 +264,9 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
         Select Case e.KeyCode
             Case Keys.F2
                 Dim STR_SQL As String = ""
-                Select Case BLN_SEG(31)
+                Select Case BLN_SEG(INT_BLNSEG.DATOSCLIENTES)
                     Case False
-                        ' When BLN_SEG(31) is True, the contact columns are masked in the search
+                        ' When BLN_SEG(INT_BLNSEG.DATOSCLIENTES) is True, the contact columns are masked in the search
                         ' list.
                         STR_SQL = " SELECT ID, AP AS NOMBRE, TELEFONO, MOVIL, EMAIL "
                     Case True

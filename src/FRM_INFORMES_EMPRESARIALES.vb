@@ -19,7 +19,7 @@ Public Class FRM_INFORMES_EMPRESARIALES
         ' COMPROBAMOS SI TENEMOS ACCESO AL ANALISIS DE NEGOCIO
         '*****************************************************************
         ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(25) Then
+        If Not BLN_SEG(INT_BLNSEG.ANALISIS) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub

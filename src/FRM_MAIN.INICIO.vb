@@ -48,7 +48,7 @@ Partial Public Class FRM_MAIN
         Dim lngCumple As Long
         '---------------------------------------AVISAR SI HAY CLIENTES QUE CUMPLEN AÑOS HOY ----------------------------
 
-        If BLN_SEG(8) And BLN_SEG(2) And Not BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.ENVIARCUMPLE) And BLN_SEG(INT_BLNSEG.CLIENTES) And Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             sSql = " UPDATE TBL_CLIENTES SET ENVIAR = 1 "
             sSql = sSql & " WHERE ID_USUARIO = " & LID_LOGIN
             sSql = sSql & " AND (MONTH(FECHA_NACIMIENTO) <> " & Today.Month & " OR DAY(FECHA_NACIMIENTO) <> " & Today.Day & ")"
@@ -68,7 +68,7 @@ Partial Public Class FRM_MAIN
         End If
         '-------------------------------------------------AVISAR SI TENGO CITAS PARA HOY ---------------------------------------
         Dim lngCitas As Long
-        If BLN_SEG(9) And BLN_SEG(1) And Not BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.ENVIARCITAS) And BLN_SEG(INT_BLNSEG.DIETARIO) And Not BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             sSql = "SELECT COUNT(*) FROM CS_DIETARIO_ENVIO "
             sSql = sSql & " WHERE ID_USUARIO = " & LID_LOGIN
             sSql = sSql & " AND FECHA_ENVIO = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)
@@ -181,39 +181,39 @@ Partial Public Class FRM_MAIN
     'CONTROL DE SEGURIDAD
     Private Sub APLICAR_SEGURIDAD()
         'CONTROL DE SEGURIDAD
-        SeguridadToolStripMenuItem.Enabled = BLN_SEG(0)
-        CMD_DIETARIO.Enabled = BLN_SEG(1)
-        ClientesToolStripMenuItem.Enabled = BLN_SEG(2)
-        ProveedoresToolStripMenuItem.Enabled = BLN_SEG(3)
-        PreciosReferenciasToolStripMenuItem.Enabled = BLN_SEG(4)
-        BonosToolStripMenuItem.Enabled = BLN_SEG(4)
-        TablasAuxiliaresToolStripMenuItem.Enabled = BLN_SEG(6)
-        PedidosProveedorToolStripMenuItem.Enabled = BLN_SEG(12)
-        FacturasProveedorToolStripMenuItem.Enabled = BLN_SEG(13)
-        VencimientosToolStripMenuItem.Enabled = BLN_SEG(14)
-        DatosDeLaEmpresaToolStripMenuItem.Enabled = BLN_SEG(15)
-        ConfigurarImpresoraToolStripMenuItem.Enabled = BLN_SEG(16)
-        ConfigurarParametrosGeneralesToolStripMenuItem.Enabled = BLN_SEG(0)
-        PresupuestosToolStripMenuItem.Enabled = BLN_SEG(17)
-        TicketsToolStripMenuItem.Enabled = BLN_SEG(18)
-        FacturasToolStripMenuItem.Enabled = BLN_SEG(19)
-        DeudasToolStripMenuItem.Enabled = BLN_SEG(20)
-        GastosMovimientosToolStripMenuItem.Enabled = BLN_SEG(21)
-        CMD_TOTAL_CAJA.Enabled = BLN_SEG(22)
-        ListadoDePreciosToolStripMenuItem.Enabled = BLN_SEG(23)
-        VentasYComprasToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDeTicketsToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDeFacturasToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDeFacturasDeProveedorToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDeVencimientosToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDeGastosMovimientosToolStripMenuItem.Enabled = BLN_SEG(23)
-        FacturacionPorEmpleadoToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDePresupuestosToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoDeDeudasEncargosToolStripMenuItem.Enabled = BLN_SEG(23)
-        ListadoPedidosProveedorToolStripMenuItem.Enabled = BLN_SEG(23)
-        RendimientoDeLosEmpleadosToolStripMenuItem.Enabled = BLN_SEG(24)
-        AnalisisDeNegocioToolStripMenuItem.Enabled = BLN_SEG(25)
-        CMD_SMS.Enabled = BLN_SEG(32)
+        SeguridadToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.ADMIN)
+        CMD_DIETARIO.Enabled = BLN_SEG(INT_BLNSEG.DIETARIO)
+        ClientesToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.CLIENTES)
+        ProveedoresToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.PROVEEDORES)
+        PreciosReferenciasToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.REFERENCIAS)
+        BonosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.REFERENCIAS)
+        TablasAuxiliaresToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.AUXILIARES)
+        PedidosProveedorToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.PEDIDOS)
+        FacturasProveedorToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.FACPROVEEDOR)
+        VencimientosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.VENCIMIENTOS)
+        DatosDeLaEmpresaToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.DATOSEMPRESA)
+        ConfigurarImpresoraToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.CONFIGIMPRESORA)
+        ConfigurarParametrosGeneralesToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.ADMIN)
+        PresupuestosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.PRESUPUESTOS)
+        TicketsToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.TICKETS)
+        FacturasToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.FACTURAS)
+        DeudasToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.DEUDAS)
+        GastosMovimientosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.GASTOS)
+        CMD_TOTAL_CAJA.Enabled = BLN_SEG(INT_BLNSEG.TOTALCAJA)
+        ListadoDePreciosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        VentasYComprasToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDeTicketsToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDeFacturasToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDeFacturasDeProveedorToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDeVencimientosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDeGastosMovimientosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        FacturacionPorEmpleadoToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDePresupuestosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoDeDeudasEncargosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        ListadoPedidosProveedorToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.LISTADOS)
+        RendimientoDeLosEmpleadosToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.RENDIMIENTO)
+        AnalisisDeNegocioToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.ANALISIS)
+        CMD_SMS.Enabled = BLN_SEG(INT_BLNSEG.ENVIARPROMO)
     End Sub
     Private Sub SalirToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalirToolStripMenuItem.Click
         If FRM_PRINCIPAL.TAB_PRINCIPAL.TabPages.Count > 1 Then 'SI HAY MAS DE 1 TICKET REVISAR

@@ -10,12 +10,12 @@ Public Class FRM_MARKETING_PUNTOS
     Private Sub FRM_MARKETING_PUNTOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(10) = False Then
+        If BLN_SEG(INT_BLNSEG.PUNTOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             Me.CMD_GUARDAR.Enabled = False
         End If
 

@@ -33,14 +33,14 @@ Public Class FRM_PEDIDOS
 
     Private Sub FRM_PEDIDOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        ' When BLN_SEG(12) is False the form is disposed. When BLN_SEG(27) is True, creating
+        ' When BLN_SEG(INT_BLNSEG.PEDIDOS) is False the form is disposed. When BLN_SEG(INT_BLNSEG.SOLOLECTURA) is True, creating
         ' orders and due records is disabled.
-        If BLN_SEG(12) = False Then
+        If BLN_SEG(INT_BLNSEG.PEDIDOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             Me.CMD_VENCIMIENTO.Enabled = False
             Me.CMD_NUEVO.Enabled = False
         End If

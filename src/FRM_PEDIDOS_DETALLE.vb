@@ -56,19 +56,19 @@ Public Class FRM_PEDIDOS_DETALLE
 
     Private Sub FRM_PEDIDOS_DETALLE_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(12) = False Then
+        If BLN_SEG(INT_BLNSEG.PEDIDOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_GUARDAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
             CMD_ELIMINAR.Enabled = False
         End If
 
-        If BLN_SEG(28) Then CMD_ELIMINAR.Enabled = False
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then CMD_ELIMINAR.Enabled = False
     End Sub
 
     Public Sub Ficha(sACCION As Integer, Optional LID As Long = 0)

@@ -31,13 +31,13 @@ Public Class FRM_PRESUPUESTOS
 
         Call MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(17) = False Then
+        If BLN_SEG(INT_BLNSEG.PRESUPUESTOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.", MsgBoxStyle.OkOnly)
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then CMD_NUEVO.Enabled = False
 
         Try
             Dim STR_CONSULTA As String = ""

@@ -14,12 +14,12 @@ Public Class FRM_PRESUPUESTOS_DETALLE
         'ASIGNACION DE COLORES
         ASIGNAR_COLOR_FORM(Me)
         'SEGURIDAD
-        If BLN_SEG(17) = False Then
+        If BLN_SEG(INT_BLNSEG.PRESUPUESTOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
@@ -28,7 +28,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
             CMD_CREAR_TICKET.Enabled = False
             CMD_CREAR_ENCARGO.Enabled = False
         End If
-        If BLN_SEG(28) = True Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
             CMD_ELIMINAR.Enabled = False
         End If
 
@@ -180,9 +180,9 @@ Public Class FRM_PRESUPUESTOS_DETALLE
         End Try
 
         'autorizaciones
-        If BLN_SEG(27) = False Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = False Then
             'eliminar
-            If BLN_SEG(28) = False Then CMD_ELIMINAR.Enabled = True
+            If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = False Then CMD_ELIMINAR.Enabled = True
 
             CMD_GUARDAR.Enabled = True
             CMD_IMPRIMIR.Enabled = True
@@ -202,7 +202,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
         Dim STR_SQL As String = ""
 
         'DESHABILITO TODOS LOS BOTONES
-        If BLN_SEG(27) = False Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = False Then
 
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
@@ -1409,10 +1409,10 @@ Public Class FRM_PRESUPUESTOS_DETALLE
                 Dim LID_BUSCADO As Long
 
                 'busqueda de clientes sin identidad
-                If BLN_SEG(31) = False Then
+                If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = False Then
                     STR_SQL = " SELECT ID, AP AS NOMBRE, TELEFONO, MOVIL, EMAIL "
                 Else
-                    If BLN_SEG(31) = BLN_NO_PREVISUALIZAR_TELEFONOS Then
+                    If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = BLN_NO_PREVISUALIZAR_TELEFONOS Then
                         STR_SQL = " Select ID, AP As NOMBRE, '*******' AS TELEFONO, '*******' AS MOVIL, '*******' AS EMAIL "
                     End If
                 End If

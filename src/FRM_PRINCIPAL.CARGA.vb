@@ -49,7 +49,7 @@ Partial Public Class FRM_PRINCIPAL
 
         Call APLICAR_CONFIGURACION_PUNTOS()
 
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_FACTURAR.Enabled = False
             CMD_PRESUPUESTO.Enabled = False
             ToolStripButton1.Enabled = False
@@ -97,7 +97,7 @@ Partial Public Class FRM_PRINCIPAL
         Catch ex As Exception
 
         End Try
-        If BLN_PUNTOS = True And BLN_SEG(10) = True Then
+        If BLN_PUNTOS = True And BLN_SEG(INT_BLNSEG.PUNTOS) = True Then
             Label14.Visible = False
             Label1.Visible = False
             PNL_PUNTOS.Visible = True

@@ -315,9 +315,9 @@ Partial Public Class FRM_PRINCIPAL
         Dim STR_SQL As String = ""
         Select Case e.KeyCode
             Case Keys.F2
-                ' When BLN_SEG(31) is True, the phone, mobile and email columns are masked in the
+                ' When BLN_SEG(INT_BLNSEG.DATOSCLIENTES) is True, the phone, mobile and email columns are masked in the
                 ' search results.
-                If BLN_SEG(31) = True Then
+                If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
                     STR_SQL = " Select ID, NOM As NOMBRE, '*******' AS TELEFONO, '*******' AS MOVIL, '*******' AS EMAIL "
                 Else
                     STR_SQL = " SELECT ID, NOM AS NOMBRE, TELEFONO, MOVIL, EMAIL "
@@ -441,7 +441,7 @@ Partial Public Class FRM_PRINCIPAL
         If STR_NOMBRE = "" Or STR_NOMBRE.ToUpper = "TPV" Then Exit Sub
         STR_NOMBRE = STR_NOMBRE.ToUpper.Trim
 
-        If BLN_SEG(31) = True Then
+        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
             STR_SQL = " SELECT ID, NOM AS NOMBRE, '*******' AS TELEFONO, '*******' AS MOVIL, '*******' AS EMAIL "
         Else
             STR_SQL = " SELECT ID, NOM AS NOMBRE, TELEFONO, MOVIL, EMAIL "

@@ -39,14 +39,14 @@ Public Class FRM_PROVEEDORES
         '************************************************************************************
         '******************* SEGURIDAD **************************************************
         '************************************************************************************
-        If BLN_SEG(3) = False Then
+        If BLN_SEG(INT_BLNSEG.PROVEEDORES) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             ' Leaving here skips filling the grid and attaching the timer handler on a form that
             ' is already disposed.
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then CMD_NUEVO.Enabled = False
         '************************************************************************************
         'LLENAMOS EL GRID DE PROVEEDORES
         '************************************************************************************

@@ -33,27 +33,27 @@ Public Class FRM_REFERENCIAS
     End Sub
     Private Sub FRM_REFERENCIAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        ' Without BLN_SEG(4), the form shows the message and disposes itself.
-        If BLN_SEG(4) = False Then
+        ' Without BLN_SEG(INT_BLNSEG.REFERENCIAS), the form shows the message and disposes itself.
+        If BLN_SEG(INT_BLNSEG.REFERENCIAS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        ' BLN_SEG(27) disables creating, tools and deleting. BLN_SEG(28) disables deleting only.
-        If BLN_SEG(27) = True Then
+        ' BLN_SEG(INT_BLNSEG.SOLOLECTURA) disables creating, tools and deleting. BLN_SEG(INT_BLNSEG.ELIMINARADMIN) disables deleting only.
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_NUEVO.Enabled = False
             CMD_CONSUMO.Enabled = False
             CMD_ELIMINAR.Enabled = False
         End If
 
-        If BLN_SEG(28) = True Then CMD_ELIMINAR.Enabled = False
-        Me.RealizarInventarioToolStripMenuItem.Enabled = BLN_SEG(5)
-        Me.CambiarStockToolStripMenuItem.Enabled = BLN_SEG(5)
-        Me.ImprimirEtiquetasToolStripMenuItem.Enabled = BLN_SEG(5)
-        Me.ExportarStockToolStripMenuItem.Enabled = BLN_SEG(5)
-        Me.ImportarStockToolStripMenuItem.Enabled = BLN_SEG(5)
-        If BLN_SEG(6) = False Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then CMD_ELIMINAR.Enabled = False
+        Me.RealizarInventarioToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.STOCK)
+        Me.CambiarStockToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.STOCK)
+        Me.ImprimirEtiquetasToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.STOCK)
+        Me.ExportarStockToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.STOCK)
+        Me.ImportarStockToolStripMenuItem.Enabled = BLN_SEG(INT_BLNSEG.STOCK)
+        If BLN_SEG(INT_BLNSEG.AUXILIARES) = False Then
             Me.CambiarIVAToolStripMenuItem.Enabled = False
             Me.IncrementoDePreciosToolStripMenuItem.Enabled = False
         End If
@@ -66,10 +66,10 @@ Public Class FRM_REFERENCIAS
         ' Set only after the combo is filled and the saved group restored. SelectedIndexChanged
         ' fired meanwhile neither queries nor overwrites the saved setting.
         BLN_CARGADO = True
-        ' Importing a reference list is enabled only in group mode, and there BLN_SEG(0) controls
+        ' Importing a reference list is enabled only in group mode, and there BLN_SEG(INT_BLNSEG.ADMIN) controls
         ' the editing actions.
         If LID_GRUPO > 0 And BLN_REFERENCIAS = True Then
-            If BLN_SEG(0) = False Then
+            If BLN_SEG(INT_BLNSEG.ADMIN) = False Then
                 CMD_NUEVO.Enabled = False
                 CMD_ELIMINAR.Enabled = False
                 Me.CambiarIVAToolStripMenuItem.Enabled = False
@@ -239,8 +239,8 @@ Public Class FRM_REFERENCIAS
         If BLN_IMPORTANDO Then Exit Sub
         Select Case e.KeyCode
             Case Keys.F9
-                If BLN_SEG(26) = True Then Exit Sub
-                ' F9 toggles the PVC column unless BLN_SEG(26) is set. F10 toggles SSEG.
+                If BLN_SEG(INT_BLNSEG.OCULTARPVC) = True Then Exit Sub
+                ' F9 toggles the PVC column unless BLN_SEG(INT_BLNSEG.OCULTARPVC) is set. F10 toggles SSEG.
                 If BOOL_PVC = False Then
                     BOOL_PVC = True
                 Else

@@ -18,12 +18,12 @@ Public Class FRM_REFERENCIAS_BONOS
 
     Private Sub FRM_REFERENCIAS_BONOS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(4) Then
+        If Not BLN_SEG(INT_BLNSEG.REFERENCIAS) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then CMD_NUEVO.Enabled = False
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then CMD_NUEVO.Enabled = False
         LLENAR_GRID_REFERENCIAS()
         TXT_BUSCAR.Focus()
         tmrTimeNew.Interval = 1000

@@ -4,13 +4,13 @@ Public Class FRM_REFERENCIAS_CONSUMO
     Private Sub FRM_REFERENCIAS_CONSUMO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(5) Then
+        If Not BLN_SEG(INT_BLNSEG.STOCK) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             MyClass.Dispose()
             Exit Sub
         End If
-        ' With BLN_SEG(27) set, the form can be viewed but not changed.
-        If BLN_SEG(27) Then CMD_LIMPIAR.Enabled = False : CMD_ACTUALIZAR.Enabled = False : CMD_AÑADIR.Enabled = False
+        ' With BLN_SEG(INT_BLNSEG.SOLOLECTURA) set, the form can be viewed but not changed.
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then CMD_LIMPIAR.Enabled = False : CMD_ACTUALIZAR.Enabled = False : CMD_AÑADIR.Enabled = False
         TXT_REFERENCIA.AutoCompleteCustomSource = LISTA_REFERENCIAS
         TXT_REFERENCIA.AutoCompleteMode = AutoCompleteMode.SuggestAppend
         TXT_REFERENCIA.AutoCompleteSource = AutoCompleteSource.CustomSource

@@ -9,13 +9,13 @@ Public Class FRM_REFERENCIAS_DETALLE
     Private Sub FRM_REFERENCIAS_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(4) Then
+        If Not BLN_SEG(INT_BLNSEG.REFERENCIAS) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_INVENTARIO.Enabled = False
             CMD_TRASPASAR.Enabled = False
             CMD_GUARDAR.Enabled = False
@@ -23,11 +23,11 @@ Public Class FRM_REFERENCIAS_DETALLE
             Button1.Enabled = False
             Button4.Enabled = False
         End If
-        If BLN_SEG(26) Then
+        If BLN_SEG(INT_BLNSEG.OCULTARPVC) Then
             Label7.Visible = False
             TXT_PRECIO_COMPRA.Visible = False
         End If
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
 
@@ -50,7 +50,7 @@ Public Class FRM_REFERENCIAS_DETALLE
             GRID_SOLICITANTES.Width = 345
             GRID_VENDIDAS.Width = 385
 
-            If Not BLN_SEG(0) Then
+            If Not BLN_SEG(INT_BLNSEG.ADMIN) Then
                 CMD_ELIMINAR.Enabled = False
                 CMD_GUARDAR.Enabled = False
                 Button4.Enabled = False

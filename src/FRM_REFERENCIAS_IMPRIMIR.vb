@@ -5,14 +5,14 @@ Public Class FRM_REFERENCIAS_IMPRIMIR
         MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 
         'salimos si el usuario no tiene accceso
-        If (Not BLN_SEG(4)) Or (Not BLN_SEG(5)) Then
+        If (Not BLN_SEG(INT_BLNSEG.REFERENCIAS)) Or (Not BLN_SEG(INT_BLNSEG.STOCK)) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
         'bloqueamos botonera para demo
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_PERSONALIZAR.Enabled = False
             CMD_ESPACIOS.Enabled = False
             CMD_IMPRIMIR.Enabled = False

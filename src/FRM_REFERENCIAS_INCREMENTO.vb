@@ -3,12 +3,12 @@ Public Class FRM_REFERENCIAS_INCREMENTO
     Private Sub FRM_REFERENCIAS_INCREMENTO_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim STR_SQL As String = ""
         ASIGNAR_COLOR_FORM(Me)
-        If Not BLN_SEG(4) Or Not BLN_SEG(6) Then
+        If Not BLN_SEG(INT_BLNSEG.REFERENCIAS) Or Not BLN_SEG(INT_BLNSEG.AUXILIARES) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             Me.Button1.Enabled = False
             Me.Button2.Enabled = False
         End If

@@ -10,16 +10,16 @@ Public Class FRM_REFERENCIAS_INVENTARIO
     Private Sub FRM_REFERENCIAS_INVENTARIO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If Not BLN_SEG(5) Then
+        If Not BLN_SEG(INT_BLNSEG.STOCK) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
         End If
-        If BLN_SEG(28) Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) Then
             CMD_ELIMINAR.Enabled = False
         End If
     End Sub

@@ -4,14 +4,14 @@ Public Class FRM_REFERENCIAS_IVA
         Dim STR_SQL As String = ""
 
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(4) = False Or BLN_SEG(6) = False Then
+        If BLN_SEG(INT_BLNSEG.REFERENCIAS) = False Or BLN_SEG(INT_BLNSEG.AUXILIARES) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        ' With BLN_SEG(27) set, both buttons that change data are disabled and the screen only
+        ' With BLN_SEG(INT_BLNSEG.SOLOLECTURA) set, both buttons that change data are disabled and the screen only
         ' shows rates.
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_APLICAR_CAMBIOS.Enabled = False
             Button3.Enabled = False
         End If

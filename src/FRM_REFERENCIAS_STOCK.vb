@@ -11,13 +11,13 @@ Public Class FRM_REFERENCIAS_STOCK
         ASIGNAR_COLOR_FORM(Me)
 
         '                       SEGURIDADES DE USUARIO
-        If Not BLN_SEG(5) Then
+        If Not BLN_SEG(INT_BLNSEG.STOCK) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_LIMPIAR.Enabled = False
             CMD_CERRAR.Enabled = False
             CMD_ACTUALIZAR.Enabled = False

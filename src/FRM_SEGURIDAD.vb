@@ -27,7 +27,7 @@ Public Class FRM_SEGURIDAD
     End Property
     Private Sub FRM_SEGURIDAD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        If BLN_SEG(0) = False Then
+        If BLN_SEG(INT_BLNSEG.ADMIN) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub

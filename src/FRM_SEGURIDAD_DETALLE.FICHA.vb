@@ -3,7 +3,7 @@ Partial Public Class FRM_SEGURIDAD_DETALLE
 
     Private Sub FRM_SEGURIDAD_DETALLE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If BLN_SEG(0) = False Then
+        If BLN_SEG(INT_BLNSEG.ADMIN) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub

@@ -30,7 +30,7 @@ Public Class FRM_SMS
         End Select
 
 
-        If BLN_SEG(32) = False Or BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.ENVIARPROMO) = False Or BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
@@ -38,7 +38,7 @@ Public Class FRM_SMS
 
 
         'BOTON EXPORTAR SOLO SI DISPONE DE PERMISO EXPORTAR E IMPRIMIR 
-        If BLN_SEG(31) = True Then
+        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
             CMD_EXPORTAR.Enabled = False
         End If
 
@@ -154,7 +154,7 @@ Public Class FRM_SMS
 
                         Dim STR_MOVIL As String
                         STR_MOVIL = "******"
-                        If BLN_SEG(31) = False Then STR_MOVIL = DTR_DATOS("MOVIL").ToString
+                        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = False Then STR_MOVIL = DTR_DATOS("MOVIL").ToString
 
                         GRID_CLIENTES.Rows.Add(
                                 STR_FORMATO(DTR_DATOS("ID").ToString, 7, 2),
@@ -168,7 +168,7 @@ Public Class FRM_SMS
 
                         Dim STR_MOVIL As String
                         STR_MOVIL = "******"
-                        If BLN_SEG(31) = False Then STR_MOVIL = DTR_DATOS("CORREO").ToString
+                        If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = False Then STR_MOVIL = DTR_DATOS("CORREO").ToString
 
                         GRID_CLIENTES.Rows.Add(
                                 STR_FORMATO(DTR_DATOS("ID").ToString, 7, 2),

@@ -9,7 +9,7 @@ Public Class FRM_SMS_CONFIGURACION
     Private Sub FRM_SMS_CONFIGURACION_Load(sender As Object, e As EventArgs) Handles Me.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(7) = False Then
+        If BLN_SEG(INT_BLNSEG.CONFIGSMS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
@@ -47,9 +47,9 @@ Public Class FRM_SMS_CONFIGURACION
 
         Select Case INT_TIPO_SMS
             Case TIPO_SMS.PUSHBULLET, TIPO_SMS.GRATUITO, TIPO_SMS.PREMIUM
-                If BLN_SEG(31) = False Then
+                If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = False Then
                     STR_HISTORICO = "SELECT ID, FECHA, TELEFONO, MENSAJE, RESPUESTA, CONSUMO, ID_RESPUESTA, ID_BATCH "
-                ElseIf BLN_SEG(31) = True Then
+                ElseIf BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = True Then
                     STR_HISTORICO = "SELECT ID, FECHA, '******' AS TELEFONO , MENSAJE, RESPUESTA, CONSUMO, ID_RESPUESTA, ID_BATCH "
                 End If
 

@@ -11,16 +11,16 @@ Public Class FRM_TOTAL_CAJA
 
         ASIGNAR_COLOR_FORM(Me)
 
-        ' This screen requires BLN_SEG(22); without it the form is disposed.
-        If BLN_SEG(22) = False Then
+        ' This screen requires BLN_SEG(INT_BLNSEG.TOTALCAJA); without it the form is disposed.
+        If BLN_SEG(INT_BLNSEG.TOTALCAJA) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        ' With BLN_SEG(29), the dates and the search button are locked. Only today's range, set by
+        ' With BLN_SEG(INT_BLNSEG.CAJA2FECHAS), the dates and the search button are locked. Only today's range, set by
         ' LIMPIAR or the Hoy button, can be shown.
-        If BLN_SEG(29) = True Then 'EDITAR CAJA ANTERIOR 
+        If BLN_SEG(INT_BLNSEG.CAJA2FECHAS) = True Then 'EDITAR CAJA ANTERIOR 
             CMD_BUSCAR.Enabled = False
             MV_FECHA_INICIO.Enabled = False
             MV_FECHA_FIN.Enabled = False
@@ -134,9 +134,9 @@ Public Class FRM_TOTAL_CAJA
             TXT_TOTAL.Text = ""
             MsgBox("NO SE HA PODIDO CALCULAR EL TOTAL DE CAJA: " & ex.Message)
         Finally
-            ' The search button stays disabled after a search when BLN_SEG(29) is set, matching
+            ' The search button stays disabled after a search when BLN_SEG(INT_BLNSEG.CAJA2FECHAS) is set, matching
             ' the lock applied in Load.
-            If BLN_SEG(29) = False Then
+            If BLN_SEG(INT_BLNSEG.CAJA2FECHAS) = False Then
                 CMD_BUSCAR.Enabled = True
             End If
             CMD_HOY.Enabled = True

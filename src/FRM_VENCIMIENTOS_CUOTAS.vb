@@ -11,18 +11,18 @@ Public Class FRM_VENCIMIENTOS_CUOTAS
     Private Sub FRM_VENCIMIENTOS_CUOTAS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(14) = False Then
+        If BLN_SEG(INT_BLNSEG.VENCIMIENTOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
         End If
 
-        If BLN_SEG(28) = True Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
             CMD_ELIMINAR.Enabled = False
         End If
     End Sub

@@ -21,7 +21,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
 
         Call MOD_PANTALLAS.ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_ELIMINAR.Enabled = False
             CMD_GUARDAR.Enabled = False
             CMD_IMPRIMIR.Enabled = False
@@ -29,7 +29,7 @@ Public Class FRM_VENCIMIENTOS_DETALLE
             CMD_PROVEEDOR.Enabled = False
             CMD_DUPLICAR.Enabled = False
         End If
-        If BLN_SEG(28) = True Then
+        If BLN_SEG(INT_BLNSEG.ELIMINARADMIN) = True Then
             CMD_ELIMINAR.Enabled = False
         End If
 

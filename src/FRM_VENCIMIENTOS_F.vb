@@ -40,8 +40,8 @@ Public Class FRM_VENCIMIENTOS_F
 
     Private Sub FRM_VENCIMIENTOS_F_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(13) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
-        If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
+        If BLN_SEG(INT_BLNSEG.FACPROVEEDOR) = False Then MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.") : Me.Dispose() : Exit Sub
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then CMD_NUEVO.Enabled = False
         Dim STR_COMANDO As String
 
         Try

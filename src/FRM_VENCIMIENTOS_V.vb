@@ -39,12 +39,12 @@ Public Class FRM_VENCIMIENTOS_V
 
         Call ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(14) = False Then
+        If BLN_SEG(INT_BLNSEG.VENCIMIENTOS) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then CMD_NUEVO.Enabled = False
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then CMD_NUEVO.Enabled = False
 
         Try
             Dim strSQL As String = ""

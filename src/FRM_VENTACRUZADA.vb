@@ -23,12 +23,12 @@ Public Class FRM_VENTACRUZADA
     Private Sub FRM_VENTACRUZADA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ASIGNAR_COLOR_FORM(Me)
 
-        If BLN_SEG(11) = False Then
+        If BLN_SEG(INT_BLNSEG.VENTACRUZADA) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Dispose()
             Exit Sub
         End If
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
 
             CMD_NUEVO.Enabled = False
             CMD_GUARDAR.Enabled = True

@@ -8,13 +8,13 @@ Public Class FRM_VENTACRUZADA_DETALLE
     End Sub
     Private Sub FRM_VENTACRUZADA_DETALLE_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ASIGNAR_COLOR_FORM(Me)
-        If BLN_SEG(11) = False Then
+        If BLN_SEG(INT_BLNSEG.VENTACRUZADA) = False Then
             MsgBox("No tiene acceso para acceder a este apartado. Pongase en contacto con su administrador. Disculpe las molestias.")
             Me.Dispose()
             Exit Sub
         End If
 
-        If BLN_SEG(27) Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) Then
             CMD_GUARDAR.Enabled = False
         End If
     End Sub
@@ -68,7 +68,7 @@ Public Class FRM_VENTACRUZADA_DETALLE
         LID_LOCAL = LID
 
         LIMPIAR()
-        CMD_GUARDAR.Enabled = Not BLN_SEG(27)
+        CMD_GUARDAR.Enabled = Not BLN_SEG(INT_BLNSEG.SOLOLECTURA)
 
         'GRUPOS
         STR_SQL = "SELECT NULL AS GRUPO FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN

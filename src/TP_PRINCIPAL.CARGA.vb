@@ -36,7 +36,7 @@ Partial Public Class TP_PRINCIPAL
 
         APLICAR_CONFIGURACION_PUNTOS()
 
-        If BLN_SEG(27) = True Then
+        If BLN_SEG(INT_BLNSEG.SOLOLECTURA) = True Then
             CMD_FACTURAR.Enabled = False
             CMD_PRESUPUESTO.Enabled = False
         End If

@@ -322,12 +322,12 @@ Partial Public Class TP_PRINCIPAL
         Dim SQL As String = ""
         Select Case e.KeyCode
             Case Keys.F2
-                ' When BLN_SEG(31) is True, phone, mobile and email are masked. comparar_inicio is
+                ' When BLN_SEG(INT_BLNSEG.DATOSCLIENTES) is True, phone, mobile and email are masked. comparar_inicio is
                 ' always True, so the inner test is the same one.
-                If BLN_SEG(31) = False Then
+                If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = False Then
                     SQL = " SELECT ID, NOM AS NOMBRE, TELEFONO, MOVIL, EMAIL "
                 Else
-                    If BLN_SEG(31) = comparar_inicio Then
+                    If BLN_SEG(INT_BLNSEG.DATOSCLIENTES) = comparar_inicio Then
                         SQL = " SELECT ID, NOM AS NOMBRE, '*******' AS TELEFONO, '*******' AS MOVIL, '*******' AS EMAIL "
                     End If
                 End If
