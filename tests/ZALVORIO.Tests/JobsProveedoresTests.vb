@@ -90,14 +90,6 @@ Public Class JobsProveedoresTests
         grid.EndEdit()
     End Sub
 
-    ' The supplier and VAT lists of an order are filled by a thread of their own: the user waits for them.
-    Private Shared Sub Esperar(d As FRM_PEDIDOS_DETALLE)
-        Dim espera = Now.AddSeconds(20)
-        While (d.iva.Items.Count = 0 OrElse d.Recargo.Items.Count = 0) AndAlso Now < espera
-            Application.DoEvents()
-        End While
-    End Sub
-
     ' A sale (a ticket, TIPO 2) of one line, as the sale saves it.
     Private Shared Sub Venta(idRef As Long, cantidad As Integer, fecha As String, Optional cliente As Long = 0)
         Guardar("INSERT INTO TBL_FACTURAS_CABECERAS (ID_USUARIO, CLIENTE, DEUDA, ELIMINADO, FECHA, FPAGO, HORA, ID_PRESUPUESTO, ID_TICKET, NUMERO, OBSERVACIONES, TIPO) VALUES (" &
@@ -197,7 +189,6 @@ Public Class JobsProveedoresTests
                    Dim f = Forms.FRM_PEDIDOS
                    Assert.Same(main, f.MdiParent)
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
-                                                      Esperar(d)
                                                       d.CMB_PROVEEDOR.SelectedValue = CInt(idProv)
                                                       ' two codes typed into the new row, the first line then for 3 units, the
                                                       ' second with the 5,2 % surcharge of the account's list
@@ -217,7 +208,6 @@ Public Class JobsProveedoresTests
 
                    ' The goods arrive: the order is opened again, with its total, and its lines marked as delivered.
                    Cuando(Of FRM_PEDIDOS_DETALLE)(Sub(d)
-                                                      Esperar(d)
                                                       Assert.Equal("40,52 €", d.TXT_TOTAL.Text)
                                                       Escribir(d.GRID_LINEAS, 1, 5, "1")
                                                       Escribir(d.GRID_LINEAS, 0, 5, "3")
