@@ -484,7 +484,7 @@ Partial Public Class FRM_PRINCIPAL
 
         If SQL_QUERY(STR_QUERY, "", "") = False Then
 
-            SQL_QUERY("DELETE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+            DESHACER_FACTURA(LID_LOCAL)
             MsgBox("ERROR ARCHIVANDO LOS DATOS DE LOS TOTALES DE LA FACTURA ...", MsgBoxStyle.Exclamation)
 
             Return False
@@ -514,9 +514,7 @@ Partial Public Class FRM_PRINCIPAL
 
             If SQL_QUERY(STR_QUERY, "", "") = False Then
 
-                SQL_QUERY("DELETE FROM TBL_FACTURAS_LINEAS WHERE ID_FACTURA = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
-                SQL_QUERY("DELETE FROM TBL_FACTURAS_TOTALES WHERE ID_FACTURA = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
-                SQL_QUERY("DELETE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+                DESHACER_FACTURA(LID_LOCAL)
                 MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DE LA FACTURA ...", MsgBoxStyle.Exclamation)
 
                 Return False

@@ -27,6 +27,13 @@ Module MOD_ACCESO_DATOS
         End Try
     End Function
 
+    ' Takes out a sale document that failed half-way through its save: its lines, totals and header.
+    Public Sub DESHACER_FACTURA(ByVal LID_FACTURA As Int64)
+        SQL_QUERY("DELETE FROM TBL_FACTURAS_LINEAS WHERE ID_FACTURA = " & LID_FACTURA & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        SQL_QUERY("DELETE FROM TBL_FACTURAS_TOTALES WHERE ID_FACTURA = " & LID_FACTURA & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+        SQL_QUERY("DELETE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & LID_FACTURA & " AND ID_USUARIO = " & LID_LOGIN, "", "")
+    End Sub
+
     Public Function LNG_SCALAR(ByVal STR As String, Optional ByVal BD As String = "", Optional ByVal SERVIDOR As String = "") As Long
 
         Dim WS As Services
