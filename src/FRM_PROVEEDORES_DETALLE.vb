@@ -138,7 +138,7 @@ Public Class FRM_PROVEEDORES_DETALLE
     End Function
 
     Private Sub TXT_DNI_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TXT_DNI.KeyPress
-        If Not (e.KeyChar >= "0" And e.KeyChar <= "9") And Not (e.KeyChar >= "A" And e.KeyChar <= "Z") And Not (e.KeyChar >= "a" And e.KeyChar <= "o") And Not (e.KeyChar >= "p" And e.KeyChar <= "z") And Not (e.KeyChar = Chr(08)) And Not (e.KeyChar = ")") Then e.KeyChar = ""
+        If Not (e.KeyChar >= "0" And e.KeyChar <= "9") And Not (e.KeyChar >= "A" And e.KeyChar <= "Z") And Not (e.KeyChar >= "a" And e.KeyChar <= "z") And Not (e.KeyChar = Chr(08)) And Not (e.KeyChar = ")") Then e.KeyChar = ""
     End Sub
 
     Private Sub TXT_DNI_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TXT_DNI.Leave
