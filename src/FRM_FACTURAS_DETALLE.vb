@@ -1257,7 +1257,7 @@ Public Class FRM_FACTURAS_DETALLE
             Else
                 DBL_NETO = DBL_IMPORTE - DBL_DESCUENTO
 
-                Dim DBL_PORCENTAJE As Double = DBL_NETO / DBL_IMPORTE * 100
+                Dim DBL_PORCENTAJE As Double = DBL_DESCUENTO / DBL_IMPORTE * 100
                 If BLN_ES_TOTAL Then
                     For J As Integer = 0 To GRID_LINEAS.Rows.Count - 2
                         GRID_LINEAS.Rows.Item(J).Cells(7).Value = STR_FORMATO(DBL_PORCENTAJE.ToString, 4, 3)

@@ -1264,7 +1264,7 @@ Public Class FRM_IMPAGADOS_DETALLE
             'SI ES IGUAL LA DIFERENCIA SERA 0, POR LO QUE RECALCULA LOS PORCENTAJES
             'REGLA DE 3
             DBL_TOTAL = DBL_IMPORTE - DBL_DESCUENTO                                 'El total es igual al importe menos el descuento
-            Dim DBL_PORCENTAJE As Double = DBL_TOTAL / DBL_IMPORTE * 100            'dividimos el total entre el importe multiplicado por 100
+            Dim DBL_PORCENTAJE As Double = DBL_DESCUENTO / DBL_IMPORTE * 100        'dividimos el descuento entre el importe multiplicado por 100
             '//enviamos el valor del porcentaje a la tabla
             If BLNDESCUENTOLINEA Then
                 For N As Integer = 0 To GRID_LINEAS.Rows.Count - 2

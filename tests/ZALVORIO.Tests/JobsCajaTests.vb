@@ -201,12 +201,18 @@ Public Class JobsCajaTests
         Dim cliente = Cuenta()
         Dim id = Presupuesto(cliente)
         Dim abierto As Long
+        Dim descuento = ""
         Al(Of FRM_PRESUPUESTOS_DETALLE)(Sub(f)
                                                     Esperar(Function() f.GRID_LINEAS.RowCount = 2 AndAlso f.CMD_CREAR_TICKET.Enabled)
                                                     f.CMD_CREAR_TICKET.PerformClick()
                                                 End Sub)
         Al(Of FRM_FACTURAS_DETALLE)(Sub(f)
                                                 abierto = Ultimo("TBL_FACTURAS_CABECERAS")
+                                                ' 2,42 off the 24,20 of the whole ticket is a discount of 10 %
+                                                Ui.OnMessage(Function(m) DialogResult.Yes)
+                                                f.TXT_AD.Text = "2,42"
+                                                f.CMD_AD.PerformClick()
+                                                descuento = CStr(f.GRID_LINEAS.Item(7, 0).Value)
                                                 f.CMD_SALIR.PerformClick()
                                             End Sub)
         Correr(Sub() Forms.FRM_PRESUPUESTOS_DETALLE.Ficha(1, id))
@@ -218,6 +224,7 @@ Public Class JobsCajaTests
         Assert.Equal(cliente, LNG_SCALAR("SELECT CLIENTE FROM TBL_FACTURAS_CABECERAS WHERE ID = " & ticket))
         Assert.Equal(24.2, DBL_SCALAR("SELECT TOTAL FROM TBL_FACTURAS_TOTALES WHERE ID_FACTURA = " & ticket))
         Assert.Equal(2, LNG_SCALAR("SELECT CANTIDAD FROM TBL_FACTURAS_LINEAS WHERE DESCRIPCION = 'GAFAS GRADUADAS' AND ID_FACTURA = " & ticket))
+        Assert.Equal(STR_FORMATO("10", 4, 3), descuento)
     End Sub
 
     ' F2: "Crear Encargo" turns the budget into a customer order owed in full and opens it.
@@ -308,11 +315,16 @@ Public Class JobsCajaTests
     Public Sub UnCobroDesdeLaDeudaActualizaPagadoYPendiente()
         Dim cliente = Cuenta()
         Dim id = Deuda(cliente, "LENTILLAS", 100, 0)
-        Dim pendiente = ""
+        Dim pendiente = "", descuento = ""
         Al(Of FRM_IMPAGADOS_DETALLE)(Sub(f)
                                                  Esperar(Function() f.CMD_GUARDAR.Enabled)
                                                  f.CMD_RECIBO.PerformClick()
                                                  pendiente = f.TXT_PENDIENTE.Text
+                                                 ' 10 off the 100 of the whole debt is a discount of 10 %
+                                                 Ui.OnMessage(Function(m) DialogResult.Yes)
+                                                 f.TXT_AD.Text = "10"
+                                                 f.CMD_AD.PerformClick()
+                                                 descuento = CStr(f.GRID_LINEAS.Item(7, 0).Value)
                                                  f.CMD_SALIR.PerformClick()
                                              End Sub)
         Al(Of FRM_GASTOS_DETALLE)(Sub(f)
@@ -326,6 +338,7 @@ Public Class JobsCajaTests
         Assert.Equal(60.0, DBL_FILTRO(pendiente))
         Assert.Equal({40.0, 60.0, 0}, {DBL_SCALAR("SELECT PAGADO FROM TBL_DEUDAS WHERE ID = " & id), DBL_SCALAR("SELECT PENDIENTE FROM TBL_DEUDAS WHERE ID = " & id), DBL_SCALAR("SELECT COMPLETADO FROM TBL_DEUDAS WHERE ID = " & id)})
         Assert.Equal(2, LNG_SCALAR("SELECT FPAGO FROM TBL_GASTOS WHERE TIPO = 1 AND IMPAGO = " & id))
+        Assert.Equal(STR_FORMATO("10", 4, 3), descuento)
     End Sub
 
     ' G2: the debt's ticket (delivery note) shows its lines, what is paid and what is pending.
