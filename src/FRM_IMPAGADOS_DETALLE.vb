@@ -453,8 +453,8 @@ Public Class FRM_IMPAGADOS_DETALLE
                         End If
                     End If
                 End If
+                Me.Dispose()
             End If
-            Me.Dispose()
         End If
     End Sub
 

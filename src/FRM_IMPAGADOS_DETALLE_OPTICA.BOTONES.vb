@@ -36,9 +36,8 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                         End If
                     End If
                 End If
+                Me.Dispose()
             End If
-            ' The form closes after validation even when GUARDAR returns False.
-            Me.Dispose()
         End If
     End Sub
 
