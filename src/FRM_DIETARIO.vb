@@ -104,10 +104,10 @@ Public Class FRM_DIETARIO
 
         PINTAR_FESTIVOS()
 
-        PRECARGAR_DIETARIO()
-
         MC_CALENDARIO.SelectionStart = FECHA
         MC_CALENDARIO.SelectionEnd = FECHA
+
+        PRECARGAR_DIETARIO()
 
         CARGAR_DIETARIO(FECHA)
 

@@ -345,8 +345,8 @@ Public Class FRM_DIETARIO_DETALLE
 
                     STR_SQL = " INSERT INTO TBL_DIETARIO_REF (ID_USUARIO, ID_DIETARIO, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, ELIMINADO)"
                     STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & "," & LID_LOCAL & ","
-                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
-                    STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                    STR_SQL = STR_SQL & SQL_FORMATO(STR_FILTRO(Me.GRID_LINEAS.Item(1, I).Value), INT_FORMATOS.ENTERO, 2) & ","
+                    STR_SQL = STR_SQL & SQL_FORMATO(STR_FILTRO(Me.GRID_LINEAS.Item(2, I).Value), INT_FORMATOS.TEXTO, 2) & ","
                     STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
                     STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ",0)"
 
@@ -356,15 +356,16 @@ Public Class FRM_DIETARIO_DETALLE
                     End If
                 Next
             Case 1
-                Dim STR_IDS As String = ""
+                ' No line has ID 0, so with every line removed from the grid all stored lines are marked deleted.
+                Dim STR_IDS As String = "0,"
                 For I As Integer = 0 To Me.GRID_LINEAS.Rows.Count - 2
 
 
                     Dim LID_COD As Long = GRID_LINEAS.Rows(I).Cells(0).Value
                     If LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO_REF WHERE ID = " & LID_COD & " AND ID_DIETARIO = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN, "", "") > 0 Then
                         STR_SQL = " UPDATE TBL_DIETARIO_REF SET"
-                        STR_SQL = STR_SQL & " ID_REFERENCIA = " & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
-                        STR_SQL = STR_SQL & " COD_REFERENCIA = " & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                        STR_SQL = STR_SQL & " ID_REFERENCIA = " & SQL_FORMATO(STR_FILTRO(Me.GRID_LINEAS.Item(1, I).Value), INT_FORMATOS.ENTERO, 2) & ","
+                        STR_SQL = STR_SQL & " COD_REFERENCIA = " & SQL_FORMATO(STR_FILTRO(Me.GRID_LINEAS.Item(2, I).Value), INT_FORMATOS.TEXTO, 2) & ","
                         STR_SQL = STR_SQL & " DESCRIPCION = " & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
                         STR_SQL = STR_SQL & " CANTIDAD = " & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2)
                         STR_SQL = STR_SQL & " WHERE ID = " & LID_COD & " AND ID_USUARIO = " & LID_LOGIN
@@ -372,8 +373,8 @@ Public Class FRM_DIETARIO_DETALLE
                         LID_COD = OBTENER_ID("TBL_DIETARIO_REF", "ID")
                         STR_SQL = " INSERT INTO TBL_DIETARIO_REF (ID_USUARIO, ID_DIETARIO, ID_REFERENCIA, COD_REFERENCIA, DESCRIPCION, CANTIDAD, ELIMINADO)"
                         STR_SQL = STR_SQL & " VALUES (" & LID_LOGIN & "," & LID_LOCAL & ","
-                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(1, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ","
-                        STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(2, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
+                        STR_SQL = STR_SQL & SQL_FORMATO(STR_FILTRO(Me.GRID_LINEAS.Item(1, I).Value), INT_FORMATOS.ENTERO, 2) & ","
+                        STR_SQL = STR_SQL & SQL_FORMATO(STR_FILTRO(Me.GRID_LINEAS.Item(2, I).Value), INT_FORMATOS.TEXTO, 2) & ","
                         STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(3, I).Value.ToString, INT_FORMATOS.TEXTO, 2) & ","
                         STR_SQL = STR_SQL & SQL_FORMATO(Me.GRID_LINEAS.Item(4, I).Value.ToString, INT_FORMATOS.ENTERO, 2) & ",0)"
                     End If
@@ -770,8 +771,8 @@ Public Class FRM_DIETARIO_DETALLE
         Dim dbl_base_imp As Double = 0.0
 
         For I As Integer = 0 To Me.GRID_LINEAS.Rows.Count - 2
-            Dim LID_REFERENCIA As Long = LNG_FILTRO(Me.GRID_LINEAS.Item(1, I).Value.ToString)
-            Dim COD_REFERENCIA As String = Me.GRID_LINEAS.Item(2, I).Value.ToString
+            Dim LID_REFERENCIA As Long = LNG_FILTRO(Me.GRID_LINEAS.Item(1, I).Value)
+            Dim COD_REFERENCIA As String = STR_FILTRO(Me.GRID_LINEAS.Item(2, I).Value)
 
             STR_SQL = "SELECT IVA FROM TBL_REFERENCIAS WHERE ID = " & LID_REFERENCIA
             If LID_GRUPO > 0 And BLN_REFERENCIAS Then
@@ -809,6 +810,7 @@ Public Class FRM_DIETARIO_DETALLE
             STR_SQL = STR_SQL & LID_IVA & ",0, " & LNG_FILTRO(Me.CMB_EMPLEADO.Text) & " ,0)"
 
             If SQL_QUERY(STR_SQL, "", "") = False Then
+                DESHACER_FACTURA(LID_TICKET)
                 MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS LINEAS DE LA FACTURA ...", MsgBoxStyle.Exclamation)
                 Return False
             End If
@@ -828,6 +830,7 @@ Public Class FRM_DIETARIO_DETALLE
         STR_SQL = STR_SQL & SQL_FORMATO(dbl_suma.ToString, 2, 2) & ")"
 
         If SQL_QUERY(STR_SQL, "", "") = False Then
+            DESHACER_FACTURA(LID_TICKET)
             MsgBox("ERROR ARCHIVANDO LOS DATOS DE LOS TOTALES DEL TICKET ...", MsgBoxStyle.Exclamation)
             Return False
         End If
@@ -835,6 +838,7 @@ Public Class FRM_DIETARIO_DETALLE
         STR_SQL = "UPDATE TBL_DIETARIO SET ID_FACTURA = " & LID_TICKET & "  WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN
 
         If SQL_QUERY(STR_SQL, "", "") = False Then
+            DESHACER_FACTURA(LID_TICKET)
             MsgBox("ERROR ARCHIVANDO EL NUMERO DE FACTURA EN LA CITA DEL DIETARIO ...", MsgBoxStyle.Exclamation)
             Return False
         End If

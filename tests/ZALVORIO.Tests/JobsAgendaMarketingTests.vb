@@ -265,6 +265,13 @@ Public Class JobsAgendaMarketingTests
                                             d.TXT_DESCRIPCION.Text = "CORTE"
                                             d.CMB_TIEMPO.Text = "30"
                                             d.CMB_CLIENTE.SelectedIndex = d.CMB_CLIENTE.FindStringExact("ANA PEREZ")
+                                            ' a line typed with a description and no product
+                                            d.GRID_LINEAS.Focus()
+                                            d.GRID_LINEAS.CurrentCell = d.GRID_LINEAS.Rows(d.GRID_LINEAS.NewRowIndex).Cells(3)
+                                            d.GRID_LINEAS.BeginEdit(True)
+                                            d.GRID_LINEAS.EditingControl.Text = "TINTE RUBIO"
+                                            d.GRID_LINEAS.NotifyCurrentCellDirty(True)
+                                            d.GRID_LINEAS.EndEdit()
                                             d.CMD_GUARDAR.PerformClick()
                                         End Sub)
         Dim celdas As String() = Nothing
@@ -281,6 +288,17 @@ Public Class JobsAgendaMarketingTests
 
         Assert.Equal({"CORTE", "CTE: ANA PEREZ"}, celdas)
         Assert.Equal(idCliente, LNG_SCALAR("SELECT CLIENTE FROM CS_DIETARIO_RESERVAS WHERE TIEMPO = 30 AND FECHA = " & SQL_FORMATO(Today.ToShortDateString, 1, 2)))
+        Dim cita = Ultimo("TBL_DIETARIO")
+        Assert.Equal("TINTE RUBIO", STR_SCALAR("SELECT DESCRIPCION FROM TBL_DIETARIO_REF WHERE ELIMINADO = 0 AND ID_DIETARIO = " & cita))
+
+        ' the appointment reopened with its only line taken out: the stored line is marked deleted
+        Cuando(Of FRM_DIETARIO_DETALLE)(Sub(d)
+                                            d.GRID_LINEAS.Rows.RemoveAt(0)
+                                            d.CMD_GUARDAR.PerformClick()
+                                            If Not d.IsDisposed Then d.CMD_SALIR.PerformClick()
+                                        End Sub)
+        Ui.Run(Sub() Forms.FRM_DIETARIO_DETALLE.Ficha(1, cita))
+        Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO_REF WHERE ELIMINADO = 1 AND ID_DIETARIO = " & cita))
     End Sub
 
     <Fact>
@@ -395,6 +413,15 @@ Public Class JobsAgendaMarketingTests
         Assert.Equal(5, horas)
         Assert.True(negrita)
         Assert.True(disponible)
+        ' opened on the next day, the agenda shades the hours by that weekday's schedule, where employee 1 has none
+        Ui.Run(Sub()
+                   Dim main = TestSession.Principal()
+                   Forms.FRM_DIETARIO.Ficha(Today.AddDays(1))
+                   disponible = Forms.FRM_DIETARIO.GRID_DIETARIO.Item(1, 1).Style.BackColor = Drawing.Color.Gainsboro
+                   Forms.FRM_DIETARIO.CMD_SALIR.PerformClick()
+                   main.Dispose()
+               End Sub)
+        Assert.False(disponible)
         Assert.Equal(2L, LNG_SCALAR("SELECT EMPLEADOS FROM TBL_DATOS_CONTROL WHERE ID = " & LID_LOGIN))
         Assert.Equal("SAN ESTEBAN", STR_SCALAR("SELECT DESCRIPCION FROM CS_DIETARIO_FESTIVOS WHERE MONTH(FECHA) = 12 AND DAY(FECHA) = 26 AND ID_USUARIO = " & LID_LOGIN))
         Assert.Equal(CLng(Weekday(Today, FirstDayOfWeek.Sunday)), LNG_SCALAR("SELECT DIA FROM TBL_DIETARIO_HORARIO WHERE DISPONIBLE = 1 AND EMPLEADO = 1 AND ID_USUARIO = " & LID_LOGIN))
