@@ -523,7 +523,7 @@ Partial Public Class FRM_PRINCIPAL
 
         Next
 
-        If GUARDAR_PUNTOS() = False Then Return False
+        If GUARDAR_PUNTOS() = False Then DESHACER_FACTURA(LID_LOCAL) : Return False
 
         Return True
 

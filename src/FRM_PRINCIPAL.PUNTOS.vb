@@ -54,6 +54,7 @@ Partial Public Class FRM_PRINCIPAL
         If Not SQL_QUERY(strSQL, "", "") Then
             MsgBox("ERROR AÑADIENDO LINEA DE CANJEO")
         Else 'añadida correctamente la linea de canjeo
+            Dim lngCanjeo As Long = LNG_SCALAR("SELECT MAX(ID) FROM TBL_CLIENTES_PUNTOS WHERE CANJEO = 1 AND ID_FACTURA = " + COMBO_FORMATO(CMB_CLIENTE) + " AND ID_USUARIO = " & LID_LOGIN, "", "")
             Dim datFecha As Date = DateAdd(DateInterval.Day, LNG_VALIDEZ * -1, Today)
             strSQL = "SELECT * FROM CS_CLIENTES_PUNTOS WHERE ID_CLIENTE = " + COMBO_FORMATO(CMB_CLIENTE) + " AND CANJEO = 0 AND TOTAL > 0 AND ID_USUARIO = " & LID_LOGIN
             strSQL = strSQL + " AND FECHA >= " + SQL_FORMATO(datFecha.ToShortDateString, 1, 2)
@@ -91,10 +92,12 @@ Partial Public Class FRM_PRINCIPAL
                 WSTpv = Nothing
 
                 If Not SQL_QUERY(strSQL, "", "") Then
+                    SQL_QUERY("DELETE FROM TBL_CLIENTES_PUNTOS WHERE ID = " & lngCanjeo & " AND ID_USUARIO = " & LID_LOGIN, "", "")
                     MsgBox("ERROR ACTUALIZANDO LAS LINEAS DE PUNTOS")
                     Exit Sub
                 End If
             Catch ex As Exception
+                SQL_QUERY("DELETE FROM TBL_CLIENTES_PUNTOS WHERE ID = " & lngCanjeo & " AND ID_USUARIO = " & LID_LOGIN, "", "")
                 MsgBox("ERROR ACTUALIZANDO LAS LINEAS DE PUNTOS")
             Finally
                 TXT_CANJEAR.Text = ""

@@ -381,7 +381,7 @@ Partial Public Class TP_PRINCIPAL
             End If
         Next
 
-        If GUARDAR_PUNTOS() = False Then Return False
+        If GUARDAR_PUNTOS() = False Then DESHACER_FACTURA(LID_LOCAL) : Return False
         Return True
     End Function
 

@@ -45,12 +45,13 @@ Partial Public Class TP_PRINCIPAL
 
         SQL = "INSERT INTO TBL_CLIENTES_PUNTOS (ID_USUARIO, ID_FACTURA, FECHA, PUNTOS, PUNTOS_USADOS, USADOS, CANJEO, ELIMINADO) VALUES ("
         SQL = SQL & LID_LOGIN & "," & COMBO_FORMATO(CMB_CLIENTE) & "," & SQL_FORMATO(Today().ToShortDateString, 1, 2)
-        SQL = SQL & "," & (LNG_DESCONTAR * -1) & ",0,0,0,0)"
+        SQL = SQL & "," & (LNG_DESCONTAR * -1) & ",0,0,1,0)"
         ' GURADAMOS LOS PUNTOS CANJEADOS
         If SQL_QUERY(SQL, "", "") = False Then
             MsgBox("ERROR AÑADIENDO LINEA DE CANJEO")
             Exit Sub
         End If
+        Dim LNG_CANJEO As Long = LNG_SCALAR("SELECT MAX(ID) FROM TBL_CLIENTES_PUNTOS WHERE CANJEO = 1 AND ID_FACTURA = " & COMBO_FORMATO(CMB_CLIENTE) & " AND ID_USUARIO = " & LID_LOGIN, "", "")
 
 
         Dim DATFECHA_MIN As Date
@@ -98,11 +99,13 @@ Partial Public Class TP_PRINCIPAL
             WsTpv = Nothing
 
             If SQL_QUERY(SQL, "", "") = False Then
+                SQL_QUERY("DELETE FROM TBL_CLIENTES_PUNTOS WHERE ID = " & LNG_CANJEO & " AND ID_USUARIO = " & LID_LOGIN, "", "")
                 MsgBox("ERROR ACTUALIZANDO LAS LINEAS DE PUNTOS")
                 Exit Sub
             End If
 
         Catch ex As System.Exception
+            SQL_QUERY("DELETE FROM TBL_CLIENTES_PUNTOS WHERE ID = " & LNG_CANJEO & " AND ID_USUARIO = " & LID_LOGIN, "", "")
             MsgBox("ERROR ACTUALIZANDO LAS LINEAS DE PUNTOS")
         Finally
             TXT_CANJEAR.Text = ""

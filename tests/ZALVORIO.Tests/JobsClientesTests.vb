@@ -472,6 +472,23 @@ Public Class JobsClientesTests
         Assert.Equal("NO PUEDE CANJEAR MAS PUNTOS DE LOS QUE TIENE EL CLIENTE ACTUALMENTE", Ui.Messages.First())
         Assert.Equal("2|-30|70", canjeados)
         Assert.Equal("1|100", anulados)
+
+        ' 20 points redeemed on a ticket tab of the client, as the sales screen opens one: listed as her redemption
+        Dim restantes = ""
+        Ui.Run(Sub()
+                   LLENAR_COMBO_CLIENTES(New ComboBox, INT_ACCIONES.AÑADIR, True)
+                   Dim hoja As New Form
+                   Dim tp As New TP_PRINCIPAL With {.CLIENTE = cliente}
+                   hoja.Controls.Add(tp)
+                   hoja.Show()
+                   Esperar(Function() COMBO_FORMATO(tp.CMB_CLIENTE) = cliente.ToString)
+                   tp.TXT_CANJEAR.Text = "20"
+                   tp.CMD_CANJEAR.PerformClick()
+                   restantes = tp.TXT_PUNTOS.Text
+                   hoja.Dispose()
+               End Sub)
+        Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM CS_CLIENTES_PUNTOS WHERE CANJEO = 1 AND PUNTOS = -20 AND ID_CLIENTE = " & cliente))
+        Assert.Equal(STR_FORMATO("80", 7, 2), restantes)
     End Sub
 
     ' Answers the next save dialog (Mono's file dialog form) with the path.
