@@ -285,11 +285,13 @@ Public Class FRM_CLIENTES_BONOS
             MsgBox("Error ARCHIVANDO LOS DATOS DE LAS CABECERAS DEL TICKET ...", MsgBoxStyle.Exclamation)
             Return False
         End If
+        LID_TICKET = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE NUMERO = " & SQL_FORMATO(LNG_NUMERO_NUEVO, 6, 2) & " AND CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN, "", "")
         DBL_IVA = DBL_SCALAR("Select VALOR FROM TBL_AUX_TIPO_IVA WHERE ID = " & LID_IVA_DEFECTO & " AND ID_USUARIO = " & LID_LOGIN)
         STR_SQL = " INSERT INTO TBL_FACTURAS_LINEAS (ID_USUARIO, ID_FACTURA, DESCRIPCION, CANTIDAD, IVA, PRECIO, EMPLEADO) VALUES ("
         STR_SQL = STR_SQL & LID_LOGIN & "," & LID_TICKET & "," & SQL_FORMATO(CMB_BONO.Text, 6, 2) & ",1," & LID_IVA_DEFECTO & ","
         STR_SQL = STR_SQL & SQL_FORMATO(TXT_IMPORTE.Text, 2, 2) & "," & LID_EMPLEADO & ") "
         If Not SQL_QUERY(STR_SQL, "", "") Then
+            DESHACER_FACTURA(LID_TICKET)
             MsgBox("Error ARCHIVANDO LOS DATOS DE LAS LINEAS DEL TICKET ...", MsgBoxStyle.Exclamation)
             Return False
         End If
@@ -297,6 +299,7 @@ Public Class FRM_CLIENTES_BONOS
         STR_SQL = STR_SQL & " Select ID_USUARIO, " & LID_TICKET & ", ID_REFERENCIA, CODIGO, DESCRIPCION, CANTIDAD, " & LID_IVA_DEFECTO & ", 0, 1 FROM TBL_REFERENCIAS_SESIONES "
         STR_SQL = STR_SQL & " WHERE ID_VISITA In (Select ID FROM TBL_CLIENTES_BONOS_VISITAS WHERE ID_BONO = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN & ")"
         If Not SQL_QUERY(STR_SQL, "", "") Then
+            DESHACER_FACTURA(LID_TICKET)
             MsgBox("Error ARCHIVANDO LOS DATOS DE LAS LINEAS DEL TICKET ...", MsgBoxStyle.Exclamation)
             Return False
         End If
@@ -310,11 +313,13 @@ Public Class FRM_CLIENTES_BONOS
         STR_SQL = STR_SQL & SQL_FORMATO(DBL_IMP_IVA.ToString(), 2, 2) & ","
         STR_SQL = STR_SQL & SQL_FORMATO(DBL_COSTE.ToString(), 2, 2) & ")"
         If Not SQL_QUERY(STR_SQL, "", "") Then
+            DESHACER_FACTURA(LID_TICKET)
             MsgBox("Error ARCHIVANDO LOS DATOS DE LOS TOTALES DEL TICKET ...", MsgBoxStyle.Exclamation)
             Return False
         End If
         STR_SQL = "UPDATE TBL_CLIENTES_BONOS Set ID_FACTURA = " & LID_TICKET & " " & " WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN
         If Not SQL_QUERY(STR_SQL, "", "") Then
+            DESHACER_FACTURA(LID_TICKET)
             MsgBox("Error ARCHIVANDO EL NUMERO DE FACTURA EN EL BONO ...", MsgBoxStyle.Exclamation)
             Return False
         End If

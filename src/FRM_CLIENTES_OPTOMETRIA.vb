@@ -263,6 +263,7 @@ Public Class FRM_CLIENTES_OPTOMETRIA
             MsgBox("ERROR ACTUALIZANDO", MsgBoxStyle.Exclamation)
             Return False
         Else
+            If INT_ACCION = 2 Then LID_LOCAL = LNG_SCALAR("SELECT MAX(ID) FROM TBL_CLIENTES_OPTOMETRIA WHERE ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN, "", "")
             INT_ACCION = 1
             Return True
         End If

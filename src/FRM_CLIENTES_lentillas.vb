@@ -247,8 +247,8 @@ Public Class FRM_CLIENTES_lentillas
         End If
         Select Case INT_ACCION
             Case 2 'NUEVO
-                ' The INSERT lists no ID column. LID_LOCAL comes from OBTENER_ID, and printing
-                ' uses that ID after the save.
+                ' The INSERT lists no ID column. LID_LOCAL comes from OBTENER_ID and is read back
+                ' from the stored row after the save, and printing uses that ID.
                 LID_LOCAL = OBTENER_ID("TBL_CLIENTES_LENTILLAS", "ID")
                 STR_INSERT = " INSERT INTO TBL_CLIENTES_LENTILLAS (ID_CLIENTE, ID_USUARIO, EMPLEADO, MARCA, FECHA, DIAMETRO_UD, DIAMETRO_UE, GR_PROPIA,"
                 STR_INSERT &= " RADIO_UD, ESFERA_UD, CILINDRO_UD, EJE_UD, ZOPTICA_UD, ADICION_UD, AV_UD,"
@@ -344,6 +344,7 @@ Public Class FRM_CLIENTES_lentillas
         End If
         ' Once the insert succeeds, the form switches to edit mode. A later save (for example
         ' print, then Guardar) updates this row instead of inserting a second one.
+        If INT_ACCION = 2 Then LID_LOCAL = LNG_SCALAR("SELECT MAX(ID) FROM TBL_CLIENTES_LENTILLAS WHERE ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN, "", "")
         INT_ACCION = 1
         Return True
     End Function
