@@ -80,8 +80,7 @@ Public Class FRM_FACTURAS_DETALLE
 
                 If LID > 0 Then LID_CLIENTE = LID
 
-                Dim thCombos As New System.Threading.Thread(AddressOf CARGAR_COMBOS)
-                thCombos.Start()
+                CARGAR_COMBOS()
 
                 LIMPIAR()
                 TXT_NUMERO.Text = OBTENER_ID("(SELECT * FROM CS_FACTURAS_TICKET WHERE ELIMINADO = 0) AS A", "NUMERO").ToString.PadLeft(8, "0")

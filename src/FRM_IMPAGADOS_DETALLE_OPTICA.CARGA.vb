@@ -52,8 +52,8 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
 
     Private Sub FRM_IMPAGADOS_DETALLE_OPTICA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' CARGAR and CARGAR_COMBOS run on worker threads and write to controls; with the check on,
-        ' the debugger raises InvalidOperationException for those calls.
+        ' Turns off the debugger's cross-thread check for every form; this one loads CARGAR and
+        ' CARGAR_COMBOS on the UI thread.
         Control.CheckForIllegalCrossThreadCalls = False
         ' Colores
         Call ASIGNAR_COLOR_FORM(Me)
@@ -93,8 +93,7 @@ Partial Public Class FRM_IMPAGADOS_DETALLE_OPTICA
                 ' In add mode LID is a client ID, not a debt ID.
                 If LID > 0 Then LID_CLIENTE = LID
                 ' Combo de clientes
-                Dim Combos As New Thread(AddressOf CARGAR_COMBOS)
-                Combos.Start()
+                CARGAR_COMBOS()
 
                 LIMPIAR()
                 DTP_FECHA.Focus()
