@@ -252,6 +252,8 @@ Public Class FRM_REFERENCIAS_DETALLE
             ws.Dispose()
             ws = Nothing
         Catch ex As Exception
+            MsgBox("ERROR CARGANDO LA REFERENCIA", MsgBoxStyle.Exclamation)
+            CMD_GUARDAR.Enabled = False
         End Try
     End Sub
     Private Sub CARGAR_STOCK()
