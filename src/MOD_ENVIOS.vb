@@ -155,8 +155,8 @@ Module MOD_ENVIOS
         Try
             Dim request As System.Net.HttpWebRequest = CType(Net.WebRequest.Create(My.Settings.URL_PUSHBULLET & "ephemerals"), Net.HttpWebRequest)
             request.Method = "POST"
-            Dim postData As String = "{""push"": {""type"": ""messaging_extension_reply"", ""conversation_iden"": """ & Telefono
-            postData &= """, ""message"": """ & Mensaje
+            Dim postData As String = "{""push"": {""type"": ""messaging_extension_reply"", ""conversation_iden"": """ & Web.HttpUtility.JavaScriptStringEncode(Telefono)
+            postData &= """, ""message"": """ & Web.HttpUtility.JavaScriptStringEncode(Mensaje)
             postData &= """, ""package_name"": ""com.pushbullet.android"" , ""target_device_iden"": """
             postData &= STR_DEVICE_SMS_PB & """,""source_user_iden"": """ & STR_USER_SMS_PB & """},""type"": ""push""}"
             Dim byteArray() As Byte = System.Text.Encoding.UTF8.GetBytes(postData)

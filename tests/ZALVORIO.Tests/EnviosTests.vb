@@ -55,7 +55,7 @@ Public Class EnviosTests
         TestSession.Login()
         Ui.Run(Sub()
                    PUSHBULLET(CUENTA("cuentas_pushbullet.txt")(0))
-                   Dim mensaje = "Su pedido " & STR_BD & " ya ha llegado"
+                   Dim mensaje = "Su pedido """ & STR_BD & """ ya ha llegado"
 
                    Assert.True(ENVIAR_SMS("600333444", mensaje))
 
