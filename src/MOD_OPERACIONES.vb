@@ -75,7 +75,7 @@ Module MOD_OPERACIONES
 
         Dim myRegex As Regex
 
-        myRegex = New Regex("^(HT|F)TP(S?)\:\/\/[0-9A-ZA-Z]([-.\W]*[0-9A-ZA-Z])*(:(0-9)*)*(\/?)( [A-ZA-Z0-9\-\.\?\,\'\/\\\+&AMP;%\$#_]*)?$")
+        myRegex = New Regex("^(ht|f)tp(s?)\:\/\/[0-9a-zA-Z]([-.\w]*[0-9a-zA-Z])*(:(0-9)*)*(\/?)([a-zA-Z0-9\-\.\?\,\'\/\\\+&amp;%\$#_]*)?$")
 
         Return myRegex.IsMatch(STR_URL)
 
@@ -297,7 +297,7 @@ Module MOD_OPERACIONES
                 STR_TEXTO = FormatNumber(STR_TEXTO, 0, False, False, False).Replace(",", ".")
                 If STR_TEXTO = "" Then STR_TEXTO = "0"
             Case 8 ' UNIDADES (con numeros)
-
+                Return SQL_FORMATO(STR_TEXTO, 2, INT_DECIMALES)
             Case 10 ' BOOLEAN
                 If STR_TEXTO = "" Then Return "NULL"
                 ' Only "true" and "false" are mapped; any other non-numeric text returns NULL.
