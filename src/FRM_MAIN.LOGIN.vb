@@ -51,7 +51,7 @@ Partial Public Class FRM_MAIN
 
         Try
             Dim req As System.Net.WebRequest
-            req = req.Create("http://servidor.example/version.txt")
+            req = req.Create("https://servidor.example/version.txt")
             Using resp As System.Net.WebResponse = req.GetResponse
                 Using reader As New System.IO.StreamReader(resp.GetResponseStream)
                     strVS = reader.ReadLine.ToString
@@ -65,7 +65,7 @@ Partial Public Class FRM_MAIN
             If MsgBox("la version que tiene instalada del programa es la: " & STR_VERSION & " hay disponible la actualizacion: " & strVS & ". ¿Desea descargarla?", MsgBoxStyle.YesNo) = vbYes Then
                 Dim wb As WebClient
                 Dim BLN_RENOMBRADO As Boolean = False
-                Dim url_to_download_from As String = "http://descargas.example/download/Intacto_Red.exe"
+                Dim url_to_download_from As String = "https://descargas.example/download/Intacto_Red.exe"
                 Try
                     If IO.File.Exists(Application.StartupPath & "\Intacto Red.old") Then
                         IO.File.Delete(Application.StartupPath & "\Intacto Red.old")
