@@ -266,12 +266,7 @@ Public Class JobsAgendaMarketingTests
                                             d.CMB_TIEMPO.Text = "30"
                                             d.CMB_CLIENTE.SelectedIndex = d.CMB_CLIENTE.FindStringExact("ANA PEREZ")
                                             ' a line typed with a description and no product
-                                            d.GRID_LINEAS.Focus()
-                                            d.GRID_LINEAS.CurrentCell = d.GRID_LINEAS.Rows(d.GRID_LINEAS.NewRowIndex).Cells(3)
-                                            d.GRID_LINEAS.BeginEdit(True)
-                                            d.GRID_LINEAS.EditingControl.Text = "TINTE RUBIO"
-                                            d.GRID_LINEAS.NotifyCurrentCellDirty(True)
-                                            d.GRID_LINEAS.EndEdit()
+                                            JobsVentasTests.Teclear(d.GRID_LINEAS, 3, "TINTE RUBIO")
                                             d.CMD_GUARDAR.PerformClick()
                                         End Sub)
         Dim celdas As String() = Nothing

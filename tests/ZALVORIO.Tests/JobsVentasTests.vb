@@ -73,7 +73,7 @@ Public Class JobsVentasTests
     End Function
 
     ' Types in a cell of a sales grid, as the cashier does.
-    Private Shared Sub Teclear(grid As DataGridView, columna As Integer, texto As String, Optional fila As Integer = -1)
+    Friend Shared Sub Teclear(grid As DataGridView, columna As Integer, texto As String, Optional fila As Integer = -1)
         grid.Focus()
         grid.CurrentCell = grid.Rows(If(fila < 0, grid.NewRowIndex, fila)).Cells(columna)
         grid.BeginEdit(True)
