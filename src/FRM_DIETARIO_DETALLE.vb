@@ -420,8 +420,8 @@ Public Class FRM_DIETARIO_DETALLE
             Return False
         End If
 
-        If Me.CMB_TIEMPO.Text = "" Then
-            MsgBox("EL CAMPO TIEMPO NO PUEDE ESTAR VACÍO ... ", MsgBoxStyle.Exclamation, "ERROR: FALTAN DATOS")
+        If Not IsNumeric(Me.CMB_TIEMPO.Text) Then
+            MsgBox("EL CAMPO TIEMPO DEBE SER UN NÚMERO DE MINUTOS ... ", MsgBoxStyle.Exclamation, "ERROR: FALTAN DATOS")
             Me.CMB_TIEMPO.Focus()
             Return False
         End If

@@ -266,7 +266,7 @@ Public Class FRM_DIETARIO_MULTICITA
             Case Keys.F2
                 'Antes de borrar, buscar
                 STR_Sql = "SELECT MIN(ID) AS ID, DESCRIPCION, TIEMPO FROM TBL_DIETARIO WHERE " & _
-                    "ELIMINADO = 0 AND DESCRIPCION LIKE '%" & Replace(TXT_DESCRIPCION.Text, "'", "''") & "%' GROUP BY DESCRIPCION, TIEMPO "
+                    "ELIMINADO = 0 AND ID_USUARIO = " & LID_LOGIN & " AND DESCRIPCION LIKE '%" & Replace(TXT_DESCRIPCION.Text, "'", "''") & "%' GROUP BY DESCRIPCION, TIEMPO "
 
                 ' Grouping by description and time lists each pair once, with its lowest ID as the
                 ' value returned.

@@ -344,7 +344,7 @@ Public Class JobsAgendaMarketingTests
             LID_LOGIN & "," & SQL_FORMATO(Today.ToShortDateString, 1, 2) & ",'10:00',30,'TINTE',1,0,0,0,0,0)")
         Clientes()
         Ui.Messages.Clear()
-        For Each cita In {"10:00|15|1", "09:45|30|1", "10:00|15|2"}
+        For Each cita In {"10:00|15|1", "09:45|30|1", "10:00|15|2", "11:00|1h|1"}
             Dim c = cita.Split("|"c)
             Cuando(Of FRM_DIETARIO_DETALLE)(Sub(d)
                                                 d.CMB_HORA.Text = c(0)
@@ -359,6 +359,7 @@ Public Class JobsAgendaMarketingTests
         Next
 
         Assert.Equal(2, Ui.Messages.Where(Function(m) m.Contains("LA HORA Y/O UBICACION YA ESTAN RESERVADAS")).Count)
+        Assert.Single(Ui.Messages, Function(m) m.StartsWith("EL CAMPO TIEMPO DEBE SER UN NÚMERO"))
         Assert.Equal("TINTE|MANICURA", String.Join("|", Enumerable.Range(0, 2).Select(Function(i) STR_SCALAR("SELECT DESCRIPCION FROM CS_DIETARIO_RESERVAS A INNER JOIN TBL_DIETARIO B ON A.ID = B.ID WHERE B.ID = " & (i + 1)))))
         Assert.Equal(2L, LNG_SCALAR("SELECT EMPLEADO FROM TBL_DIETARIO WHERE ID = 2"))
     End Sub
@@ -485,6 +486,22 @@ Public Class JobsAgendaMarketingTests
 
         Assert.Equal({"HORA RESERVADA EL DIA: " & ocupado.ToShortDateString & " A LAS: 10:00"}, Ui.Messages.ToArray())
         Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO WHERE ID_USUARIO = " & LID_LOGIN))
+
+        ' F2 on the description lists this account's earlier appointments, not another account's
+        Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
+            LID_LOGIN + 1 & "," & SQL_FORMATO(ocupado.ToShortDateString, 1, 2) & ",'10:00',45,'TINTE',1,0,0,0,0,0)")
+        Dim listadas = -1
+        Cuando(Of FRM_DIETARIO_MULTICITA)(Sub(m)
+                                              Cuando(Of FRM_SELECCION)(Sub(s)
+                                                                           listadas = s.GRID.RowCount
+                                                                           s.CMD_SALIR.PerformClick()
+                                                                       End Sub)
+                                              m.TXT_DESCRIPCION.Text = "TINT"
+                                              m.GetType().GetMethod("TXT_DESCRIPCION_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, {m.TXT_DESCRIPCION, New KeyEventArgs(Keys.F2)})
+                                              m.CMD_SALIR.PerformClick()
+                                          End Sub)
+        Ui.Run(Sub() Forms.FRM_DIETARIO_MULTICITA.ShowDialog())
+        Assert.Equal(1, listadas)
     End Sub
 
     ' ---------------------------------------------------------------- L. Company, configuration, security
