@@ -381,6 +381,7 @@ Module MOD_ENVIOS
                     End If
                 End If
             Catch ex As Exception
+                Throw
             End Try
 
             email_cliente.Send(email_mensaje)

@@ -96,6 +96,8 @@ Public Class EnviosTests
         Ui.Run(Sub()
                    STR_USUARIO_EMAIL = c(0) : STR_PASSWORD_EMAIL = c(1)
                    Assert.True(ENVIAR_EMAIL(para, "Presupuesto", "Adjuntamos su presupuesto", adjunto))
+                   ' an attachment that is not there: nothing is sent and the send says so
+                   Assert.False(ENVIAR_EMAIL(para, "Presupuesto", "Adjuntamos su presupuesto", adjunto & ".no"))
                End Sub)
 
         Dim correo = Directory.GetFiles(Path.Combine(DATOS, "mail")).Select(Function(f) File.ReadAllText(f)) _
