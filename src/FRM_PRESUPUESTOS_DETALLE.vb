@@ -60,8 +60,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
             Case 2
 
                 'CARGAR COMBOS
-                Dim THREAD_COMBOS As New Threading.Thread(AddressOf Me.CARGAR_COMBOS)
-                THREAD_COMBOS.Start()
+                CARGAR_COMBOS()
                 'limpiar variables
                 LIMPIAR()
                 TXT_NUMERO.Text = OBTENER_ID("CS_REPORT_PRESUPUESTOS_RESUMEN", "NUMERO").ToString.PadLeft(8, "0")
@@ -176,7 +175,8 @@ Public Class FRM_PRESUPUESTOS_DETALLE
             O_TPVWS = Nothing
 
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO EL PRESUPUESTO", MsgBoxStyle.Exclamation)
+            Exit Sub
         End Try
 
         'autorizaciones
@@ -291,7 +291,7 @@ Public Class FRM_PRESUPUESTOS_DETALLE
             GRID_LINEAS.EndEdit()
 
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LAS LINEAS DEL PRESUPUESTO", MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
