@@ -199,7 +199,8 @@ Public Class FRM_CLIENTES_BONOS
                 STR_SQL = STR_SQL & " COMPLETADO = " & BOOL_FORMATO(CheckBox1.Checked)
                 STR_SQL = STR_SQL & " WHERE ID = " & LID_LOCAL & " AND ID_USUARIO = " & LID_LOGIN
         End Select
-        If SQL_QUERY(STR_SQL, "", "") Then INT_ACCION = 1 Else MsgBox("ERROR ACTUALIZANDO EL BONO", MsgBoxStyle.Exclamation) : Return False
+        If Not SQL_QUERY(STR_SQL, "", "") Then MsgBox("ERROR ACTUALIZANDO EL BONO", MsgBoxStyle.Exclamation) : Return False
+        If INT_ACCION = 2 Then LID_LOCAL = LNG_SCALAR("SELECT MAX(ID) FROM TBL_CLIENTES_BONOS WHERE ID_CLIENTE = " & LID_CLIENTE & " AND ID_USUARIO = " & LID_LOGIN, "", "")
         INT_ACCION = 1
         Return True
     End Function

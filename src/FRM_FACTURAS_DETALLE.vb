@@ -425,6 +425,7 @@ Public Class FRM_FACTURAS_DETALLE
                     MsgBox("ERROR ARCHIVANDO LOS DATOS DE LAS CABECERAS DE LA FACTURA ...", MsgBoxStyle.Exclamation)
                     Return False
                 End If
+                LID_LOCAL = LNG_SCALAR("SELECT MAX(ID) FROM TBL_FACTURAS_CABECERAS WHERE NUMERO = " & SQL_FORMATO(TXT_NUMERO.Text, 6, 2) & " AND TIPO = " & LID_TIPO & " AND CLIENTE = " & COMBO_FORMATO(CMB_CLIENTE) & " AND ID_USUARIO = " & LID_LOGIN)
 
         End Select
 
