@@ -347,7 +347,7 @@ Public Class FRM_DIETARIO
             WS_DIETARIO.Dispose()
             WS_DIETARIO = Nothing
         Catch ex As Exception
-
+            MsgBox("ERROR CARGANDO LAS CITAS DEL DIETARIO", MsgBoxStyle.Exclamation)
         End Try
 
     End Sub

@@ -278,9 +278,9 @@ Module MOD_OPERACIONES
             Case 4 ' PORCENTAJE (con numeros)
                 If STR_TEXTO = "" Then Return "NULL"
                 STR_TEXTO = Regex.Replace(STR_TEXTO, "%", "")
-                ' Val reads only a leading dot-decimal number, so "21" gives 0.21 and "21,5" gives
-                ' 0.21 too.
-                STR_TEXTO = Val(STR_TEXTO) / 100
+                ' Val reads only a dot-decimal number, so a decimal comma is turned into a dot
+                ' first: "21" gives 0.21 and "21,5" gives 0.215.
+                STR_TEXTO = Val(STR_TEXTO.Replace(",", ".")) / 100
                 ' The Double went back to text in the current culture, so a decimal comma is
                 ' turned into the dot SQL expects.
                 STR_TEXTO = Regex.Replace(STR_TEXTO, ",", ".")
