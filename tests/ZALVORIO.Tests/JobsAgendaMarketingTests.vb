@@ -21,6 +21,12 @@ Public Class JobsAgendaMarketingTests
         Assert.True(SQL_QUERY(texto), texto)
     End Sub
 
+    ' A 10:00 "TINTE" appointment stored straight in the account's agenda.
+    Private Shared Sub Tinte(usuario As Long, dia As Date, tiempo As Integer, empleado As Integer)
+        Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
+            usuario & "," & SQL_FORMATO(dia.ToShortDateString, 1, 2) & ",'10:00'," & tiempo & ",'TINTE'," & empleado & ",0,0,0,0,0)")
+    End Sub
+
     Private Shared Function Ultimo(tabla As String) As Long
         Return LNG_SCALAR("SELECT MAX(ID) FROM " & tabla & " WHERE ID_USUARIO = " & LID_LOGIN)
     End Function
@@ -340,8 +346,7 @@ Public Class JobsAgendaMarketingTests
     <Fact>
     Public Sub UnaCitaQuePisaOtraDelMismoEmpleadoSeRechaza()
         Agenda()
-        Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
-            LID_LOGIN & "," & SQL_FORMATO(Today.ToShortDateString, 1, 2) & ",'10:00',30,'TINTE',1,0,0,0,0,0)")
+        Tinte(LID_LOGIN, Today, 30, 1)
         Clientes()
         Ui.Messages.Clear()
         For Each cita In {"10:00|15|1", "09:45|30|1", "10:00|15|2", "11:00|1h|1"}
@@ -479,8 +484,7 @@ Public Class JobsAgendaMarketingTests
         Agenda()
         Dim idCliente = Cliente("LUIS", "600333444")
         Dim ocupado = Today.AddDays((8 - Weekday(Today, FirstDayOfWeek.Monday)) Mod 7 + 7)
-        Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
-            LID_LOGIN & "," & SQL_FORMATO(ocupado.ToShortDateString, 1, 2) & ",'10:00',15,'TINTE',2,0,0,0,0,0)")
+        Tinte(LID_LOGIN, ocupado, 15, 2)
         Ui.Messages.Clear()
         Multicita(idCliente)
 
@@ -488,8 +492,7 @@ Public Class JobsAgendaMarketingTests
         Assert.Equal(1L, LNG_SCALAR("SELECT COUNT(*) FROM TBL_DIETARIO WHERE ID_USUARIO = " & LID_LOGIN))
 
         ' F2 on the description lists this account's earlier appointments, not another account's
-        Sql("INSERT INTO TBL_DIETARIO (ID_USUARIO, FECHA, HORA, TIEMPO, DESCRIPCION, EMPLEADO, CLIENTE, ID_BONO, UBICACION, AVISO, ELIMINADO) VALUES (" &
-            LID_LOGIN + 1 & "," & SQL_FORMATO(ocupado.ToShortDateString, 1, 2) & ",'10:00',45,'TINTE',1,0,0,0,0,0)")
+        Tinte(LID_LOGIN + 1, ocupado, 45, 1)
         Dim listadas = -1
         Cuando(Of FRM_DIETARIO_MULTICITA)(Sub(m)
                                               Cuando(Of FRM_SELECCION)(Sub(s)
